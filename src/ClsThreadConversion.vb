@@ -17,7 +17,6 @@ Imports Atalasoft.Imaging.ImageProcessing.Document
 Imports Microsoft.Win32
 Imports System
 Imports System.Drawing.Drawing2D
-Imports Interop.Scripting
 Imports System.Data.OleDb
 Imports System.Runtime.InteropServices
 Imports Atalasoft.Imaging.ImageProcessing
@@ -55,7 +54,7 @@ Public Class clsThreadConversion
 
     Private objPro As ClsCNC
 
-    Private objPdfPro As PDFPro
+    Private objPdfPro As clsConversion
     Dim CurrPageCount As Integer = 0
     Dim strImageName As String
 
@@ -176,7 +175,7 @@ Public Class clsThreadConversion
         PDFNet.Initialize("YOUR_PDFNET_LICENSE_KEY")
         PDFNet.SetResourcesPath(Application.StartupPath & "\pdfnet.res")
 
-        objPdfPro = New PDFPro
+        objPdfPro = New clsConversion
 
     End Sub
 
@@ -528,7 +527,7 @@ Public Class clsThreadConversion
 
 
                         Dim objGetMeta As New clsCncMetaData
-                        Dim objGetSSN As New IMaskAutozone.iMaskRetStructF3
+                        Dim objGetSSN As New clsStruct.RetStructF3
 
                         Dim iPageCount As Integer = objAnView.Images.Count
                         Dim iCount As Integer = 1
@@ -619,7 +618,7 @@ Public Class clsThreadConversion
         End SyncLock
     End Sub
 
-    Public Sub FillHashTable(ByVal objGetSSN As IMaskAutozone.iMaskRetStructF3, ByVal intCurrentPage As Integer, ByVal strrProFile As String)
+    Public Sub FillHashTable(ByVal objGetSSN As clsStruct.RetStructF3, ByVal intCurrentPage As Integer, ByVal strrProFile As String)
         SyncLock objFillHash
             Dim strProFile As String = Nothing
             Dim strSSNCount As String = Nothing

@@ -260,7 +260,7 @@ Partial Public Class frmIMask_Head
                 Dim ctr, intPagecount As Integer
                 Dim objMetaData As New clsCncMetaData
 
-                Dim objGetSSN As New iMaskRetStructF3 ' Holds IMask function "Getcurrentpagewordcoords Return values
+                Dim objGetSSN As New clsStruct.RetStructF3 ' Holds IMask function "Getcurrentpagewordcoords Return values
                 intPagecount = AnnoteViewerBatch.Images.Count
                 ctr = 1
                 UpdateSSNLog(BatchFile(strProFile.Replace(IO.Path.GetExtension(strProFile), strFileType)), AnnoteView.Images.Count, 3)
@@ -285,7 +285,7 @@ Partial Public Class frmIMask_Head
         'this function have been replaced by LOADTIFNOTPRO  ID5609
     End Sub
 
-    Public Sub FillHashTable(ByVal objGetSSN As iMaskRetStructF3, ByVal intCurrentPage As Integer, ByVal strrProFile As String)
+    Public Sub FillHashTable(ByVal objGetSSN As clsStruct.RetStructF3, ByVal intCurrentPage As Integer, ByVal strrProFile As String)
         Dim Ctr As Integer
         Dim strHashKey, strHashValue As String
 

@@ -52,7 +52,7 @@ Partial Public Class frmIMask_Head
 #Region "Delegate for background worker thread."
 
     Private Delegate Sub SetTextCallback(ByVal text As String)
-    Private Sub SetText(ByVal text As String)
+    Friend Sub SetText(ByVal text As String)
         ' Worker threads must not set control text directly. Invoke marshals the call onto the UI
         ' thread and blocks until it finishes. The re-entered call then takes the Else branch.
         If (Me.Label3.InvokeRequired) Then

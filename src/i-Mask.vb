@@ -20,8 +20,6 @@ Partial Public Class frmIMask_Head
     Friend WithEvents lblFileSize As System.Windows.Forms.Label
     Friend WithEvents AnnoteView As Atalasoft.Annotate.UI.AnnotateViewer
 
-    Public Delegate Sub FinishedCountingCallback(ByVal Count As Integer)
-    Public Delegate Sub SetTextCallback(ByVal text As String)
     Private blnLoad As Boolean
     Public bProcessCancelled As Boolean
 
