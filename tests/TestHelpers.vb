@@ -1,0 +1,89 @@
+Imports System.Reflection
+Imports Xunit
+
+' Windows Forms and i-Mask's shared state want one test at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>Reaches the forms' private members and drives them as a user would.</summary>
+Public Module TestHelpers
+    Private Const AnyMember As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic
+
+    Public Function Field(ByVal obj As Object, ByVal strName As String) As Object
+        Return obj.GetType().GetField(strName, AnyMember).GetValue(obj)
+    End Function
+
+    Public Sub SetField(ByVal obj As Object, ByVal strName As String, ByVal value As Object)
+        obj.GetType().GetField(strName, AnyMember).SetValue(obj, value)
+    End Sub
+
+    Public Function CallPrivate(ByVal obj As Object, ByVal strName As String, ByVal ParamArray args() As Object) As Object
+        Dim types() As Type = Array.ConvertAll(args, Function(a) If(a Is Nothing, GetType(Object), a.GetType()))
+        Dim m As MethodInfo = obj.GetType().GetMethod(strName, AnyMember, Nothing, types, Nothing)
+        If m Is Nothing Then m = obj.GetType().GetMethod(strName, AnyMember)
+        Try
+            Return m.Invoke(obj, args)
+        Catch ex As TargetInvocationException
+            Throw ex.InnerException
+        End Try
+    End Function
+
+    ''' <summary>Clicks a control (or menu item) the way the mouse does: its Click event fires.</summary>
+    Public Sub Click(ByVal control As Object)
+        If TypeOf control Is ToolStripItem Then
+            CType(control, ToolStripItem).PerformClick()
+        Else
+            GetType(Control).GetMethod("OnClick", AnyMember).Invoke(control, New Object() {EventArgs.Empty})
+        End If
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Lets the message loop run until the condition holds or the time is up.</summary>
+    Public Function WaitUntil(ByVal condition As Func(Of Boolean), Optional ByVal intSeconds As Integer = 120) As Boolean
+        Dim dtEnd As DateTime = DateTime.Now.AddSeconds(intSeconds)
+        Do Until condition()
+            If DateTime.Now > dtEnd Then Return False
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+        Return True
+    End Function
+
+    ''' <summary>A new empty folder for a test's files.</summary>
+    Public Function NewFolder(ByVal strName As String) As String
+        Dim strPath As String = IO.Path.Combine(IO.Path.GetTempPath(), "imask-tests", strName)
+        If IO.Directory.Exists(strPath) Then IO.Directory.Delete(strPath, True)
+        IO.Directory.CreateDirectory(strPath)
+        Return strPath
+    End Function
+End Module
+
+''' <summary>
+''' Answers every message box that the code under test shows, with Answer, and keeps their texts.
+''' </summary>
+Public Class MessageBoxAnswerer
+    Implements IDisposable
+    Public ReadOnly Texts As New List(Of String)
+    Public Answer As DialogResult
+    Private WithEvents objTimer As New Timer With {.Interval = 50}
+
+    Public Sub New(Optional ByVal answer As DialogResult = DialogResult.OK)
+        Me.Answer = answer
+        objTimer.Start()
+    End Sub
+
+    Private Sub objTimer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles objTimer.Tick
+        Dim boxes As New List(Of Form)
+        For Each f As Form In Application.OpenForms
+            If f.GetType().Name = "MessageBoxForm" AndAlso f.Visible Then boxes.Add(f)
+        Next
+        For Each f As Form In boxes
+            Texts.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f)))
+            f.DialogResult = Answer
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        objTimer.Stop()
+        objTimer.Dispose()
+    End Sub
+End Class
