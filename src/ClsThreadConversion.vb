@@ -102,7 +102,7 @@ Public Class clsThreadConversion
     Function BatchFile2(ByVal ShortFilePath As String) As String
         Try
             If Not ShortFilePath = Nothing And Not ShortFilePath = "" Then
-                Dim strarray() As String = ShortFilePath.Split("\")
+                Dim strarray() As String = ShortFilePath.Split("\"c, "/"c)
                 ' Returns "parent folder*file name", so "C:\Batch1\doc.tif" gives
                 ' "Batch1*doc.tif". A path with no folder part throws, is logged and returns
                 ' Nothing, and so does an empty input.
@@ -187,7 +187,7 @@ Public Class clsThreadConversion
             If bCanncelled = True Then Exit Sub
 
             Try
-                Dim FileDirectory As String = Filepath.Substring(0, Filepath.LastIndexOf("\"))
+                Dim FileDirectory As String = Filepath.Substring(0, Filepath.LastIndexOfAny("\/".ToCharArray))
                 Dim Tempdirectory As String = Path.GetDirectoryName(Filepath) & "\temp"
 
                 Dim objDrawing As New PDFDraw

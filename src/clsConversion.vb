@@ -51,12 +51,12 @@ Public Class clsConversion
         CurrPageCount = 0 'Counting only those pages converted to Tiff --Tiff Generated 
 
         Dim strTiffPath As String
-        Dim strWorkFLDR As String = Filepath.Substring(0, Filepath.LastIndexOf("\"))
-        Dim strSubFLDR As String = Filepath.Substring(strWorkFLDR.LastIndexOf("\"), strWorkFLDR.Length - strWorkFLDR.LastIndexOf("\"))
+        Dim strWorkFLDR As String = Filepath.Substring(0, Filepath.LastIndexOfAny("\/".ToCharArray))
+        Dim strSubFLDR As String = Filepath.Substring(strWorkFLDR.LastIndexOfAny("\/".ToCharArray), strWorkFLDR.Length - strWorkFLDR.LastIndexOfAny("\/".ToCharArray))
         ' Example: "C:\Work\Case1\doc.pdf" gives "<temp>IRedactTemp\Case1\doc". The last four
         ' characters are dropped as the extension, so a four-character extension such as ".pdf" is
         ' assumed.
-        strTiffPath = Path.GetTempPath().ToString & "IRedactTemp" & strSubFLDR & "\" & Filepath.Substring(Filepath.LastIndexOf("\") + 1, Filepath.Length - (Filepath.LastIndexOf("\") + 5)).ToString
+        strTiffPath = Path.GetTempPath().ToString & "IRedactTemp" & strSubFLDR & "\" & Filepath.Substring(Filepath.LastIndexOfAny("\/".ToCharArray) + 1, Filepath.Length - (Filepath.LastIndexOfAny("\/".ToCharArray) + 5)).ToString
 
         Try
             Dim objDocument As PDFDoc

@@ -356,7 +356,7 @@ Partial Public Class frmIMask_Head
         If bCanncelled Then Exit Sub
         Try
             Dim strFolderName, strOutputFilePath, strTifFilePath As String
-            strFolderName = Filepath.Substring(0, Filepath.LastIndexOf("\"))
+            strFolderName = Filepath.Substring(0, Filepath.LastIndexOfAny("\/".ToCharArray))
             strTifFilePath = Path.GetDirectoryName(Filepath) & "\temp"
             Dim objPDFDraw As pdftron.PDF.PDFDraw
             objPDFDraw = New pdftron.PDF.PDFDraw

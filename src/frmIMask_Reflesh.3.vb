@@ -33,7 +33,7 @@ Partial Public Class frmIMask_Reflesh
             ' The path must have at least a folder and a file name: the second-to-last segment is
             ' shown as the batch and the last as the TIFF name. A bare file name makes the index
             ' -1, and the error is only logged.
-            Dim arryBatchTIFF() As String = strstdfn.ToString.Split("\"c)
+            Dim arryBatchTIFF() As String = strstdfn.ToString.Split("\"c, "/"c)
             tsslBatchNameD.Text = arryBatchTIFF(arryBatchTIFF.Length - 2).ToString
             ' The page counter reads the index of Images.Current, so it is 1-based, for example
             ' "2/5" for the second of five pages.
@@ -126,7 +126,7 @@ Partial Public Class frmIMask_Reflesh
                 Dim BrowseWorkspace As String
                 'In case of multipage tiff, the browse button will return file name. Hence the file name has to be dropped to get the directory
                 If strSelectedFile.EndsWith(".tif", StringComparison.InvariantCultureIgnoreCase) Then
-                    BrowseWorkspace = strSelectedFile.Substring(0, strSelectedFile.LastIndexOf("\"))
+                    BrowseWorkspace = strSelectedFile.Substring(0, strSelectedFile.LastIndexOfAny("\/".ToCharArray))
                     'Else statement is needed if whole directory is selected for redaction
                 Else
                     BrowseWorkspace = strSelectedFile.ToString()
@@ -374,14 +374,14 @@ Partial Public Class frmIMask_Reflesh
 
     ''' <summary>
     ''' "C:\scan\Batch01\doc.tif" gives "Batch01*doc.tif". Empty, Nothing or "*" gives "". A path
-    ''' without a backslash fails on index -1 and also returns "".
+    ''' without a separator fails on index -1 and also returns "".
     ''' </summary>
     Private Function BatchFlName(ByVal FlFilePath As String) As String
         Dim strBatchFlNm As String = ""
         Try
 
             If FlFilePath <> "" And FlFilePath <> Nothing And FlFilePath <> "*" Then
-                Dim arryNm() As String = FlFilePath.ToString.Split("\"c)
+                Dim arryNm() As String = FlFilePath.ToString.Split("\"c, "/"c)
                 strBatchFlNm = arryNm(arryNm.Length - 2) & "*" & arryNm(arryNm.Length - 1)
             End If
         Catch ex As Exception

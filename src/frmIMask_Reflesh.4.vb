@@ -183,10 +183,10 @@ Partial Public Class frmIMask_Reflesh
             Dim filePath As String
 
             If strSelectedFile.EndsWith(".tif", StringComparison.InvariantCultureIgnoreCase) = True Then
-                ' Chr(92) is the backslash, so this keeps only the folder of the chosen TIFF. A
+                ' This keeps only the folder of the chosen TIFF. A
                 ' path without ".tif" is taken as the folder itself, as picOpenBatch_Click stores
                 ' it.
-                filePath = strSelectedFile.Substring(0, strSelectedFile.LastIndexOf(Chr(92)))
+                filePath = strSelectedFile.Substring(0, strSelectedFile.LastIndexOfAny("\/".ToCharArray))
 
             Else
                 filePath = strSelectedFile.ToString

@@ -106,8 +106,8 @@ Module modCommon
         Try
             ' Empty, Nothing or "*" falls through and returns Nothing.
             If Not FullFilePath = "" And Not FullFilePath = Nothing And Not FullFilePath = "*" Then
-                strBatch = FullFilePath.ToString.Split("\")
-                ' With no backslash, Length - 2 is -1 and this throws. The error is logged and
+                strBatch = FullFilePath.ToString.Split("\"c, "/"c)
+                ' With no separator, Length - 2 is -1 and this throws. The error is logged and
                 ' Nothing is returned.
                 If strBatch(strBatch.Length - 2).ToString.ToLower = "temp" Then
                     'return string concatenated with batch and file name
@@ -128,10 +128,10 @@ Module modCommon
         Dim strBatch() As String
         Try
             If Not ShortFilePath = Nothing And Not ShortFilePath = "" Then
-                ' With no backslash, LastIndexOf returns -1 and Substring throws. The error is
+                ' With no separator, LastIndexOfAny returns -1 and Substring throws. The error is
                 ' logged and Nothing is returned.
-                ShortFilePath = ShortFilePath.Substring(0, ShortFilePath.LastIndexOf("\"))
-                strBatch = ShortFilePath.Split("\")
+                ShortFilePath = ShortFilePath.Substring(0, ShortFilePath.LastIndexOfAny("\/".ToCharArray))
+                strBatch = ShortFilePath.Split("\"c, "/"c)
                 Return strBatch(strBatch.Length - 1).ToString
             End If
         Catch ex As Exception
@@ -146,7 +146,7 @@ Module modCommon
         Dim strBatch() As String
         Try
             If Not ShortFilePath = Nothing And Not ShortFilePath = "" Then
-                strBatch = ShortFilePath.Split("\")
+                strBatch = ShortFilePath.Split("\"c, "/"c)
                 Return strBatch(strBatch.Length - 3).ToString & _
                 "*" & strBatch(strBatch.Length - 1).ToString
             End If
@@ -162,7 +162,7 @@ Module modCommon
         Dim strBatch() As String
         Try
             If Not ShortFilePath = Nothing And Not ShortFilePath = "" Then
-                strBatch = ShortFilePath.Split("\")
+                strBatch = ShortFilePath.Split("\"c, "/"c)
                 Return strBatch(strBatch.Length - 2).ToString & _
                 "*" & strBatch(strBatch.Length - 1).ToString
             End If
@@ -220,7 +220,7 @@ Module modCommon
         Dim strBatch() As String
         Try
             If Not FullFilePath = "" And Not FullFilePath = Nothing And Not FullFilePath = "*" Then
-                strBatch = FullFilePath.ToString.Split("\")
+                strBatch = FullFilePath.ToString.Split("\"c, "/"c)
                 Return strBatch(strBatch.Length - 2) & "*" & strBatch(strBatch.Length - 1)
             End If
         Catch ex As Exception
