@@ -395,7 +395,8 @@ Public Class clsThreadConversion
             Dim filter As SDF.Obj = objset.CreateName("JBIG2")
             Dim img As Bitmap
             If File.Exists(InputTiffFile) Then
-                img = New Bitmap(InputTiffFile)
+                ' System.Drawing opens the file natively, where Mono's MONO_IOMAP doesn't turn \ into /.
+                img = New Bitmap(InputTiffFile.Replace("\"c, Path.DirectorySeparatorChar))
             Else
                 MsgBox("File  - " & InputTiffFile & " Does Not Exists.")
                 Exit Sub

@@ -195,7 +195,8 @@ Public Class clsConversion
 
             ' If the TIFF is missing, a message is shown and no PDF is written.
             If File.Exists(InputTiffFile) Then
-                bitMap = New Bitmap(InputTiffFile)
+                ' System.Drawing opens the file natively, where Mono's MONO_IOMAP doesn't turn \ into /.
+                bitMap = New Bitmap(InputTiffFile.Replace("\"c, Path.DirectorySeparatorChar))
             Else
                 MsgBox("File Does Not Exists.")
                 Exit Sub

@@ -45,7 +45,8 @@ Public Class clsRevConvPdf
 
             Dim [Set] As New pdftron.SDF.ObjSet()
             If File.Exists(InputTiffFile) Then
-                TiffImage = New Bitmap(InputTiffFile)
+                ' System.Drawing opens the file natively, where Mono's MONO_IOMAP doesn't turn \ into /.
+                TiffImage = New Bitmap(InputTiffFile.Replace("\"c, Path.DirectorySeparatorChar))
             Else
                 MessageBox.Show("File does not exists.", ProductTitle, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Exit Sub
