@@ -63,12 +63,7 @@ Partial Public Class frmIMask_Head
     ''' </summary>
     Private Sub frmIMask_Head_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If e.CloseReason = CloseReason.ApplicationExitCall Or ExitApp Then Exit Sub
-        If MessageBox.Show("Are you sure you want to exit i-Mask?", ProductTitle, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.No Then
-            e.Cancel = True
-        Else
-            ExitApp = True
-            bCanncelled = True
-        End If
+        e.Cancel = MessageBox.Show("Are you sure you want to exit i-Mask?", ProductTitle, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.No
     End Sub
 
     ''' <summary>

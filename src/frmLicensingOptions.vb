@@ -75,6 +75,8 @@ Public Class frmLicensingOptions
     ''' Closing the dialog by any means ends the whole application, not just this form.
     ''' </summary>
     Private Sub frmLicensingOptions_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        ' Application.Exit closes this form again; Mono does not stop that second call itself.
+        If ExitApp Then Exit Sub
         ExitApp = True
         Application.Exit()
     End Sub
