@@ -1,5 +1,8 @@
 ' Stand-in for the Atalasoft dotAnnotate assembly: annotation objects and the AnnotateViewer
-' control, only the members i-Mask calls, written from its callers.
+' control, only the members i-Mask calls, written from its callers. Annotations live in page
+' pixel coordinates; the viewer maps them to the screen through zoom, view rotation and scroll.
+Imports System.Drawing.Drawing2D
+Imports System.Drawing.Imaging
 Imports Atalasoft.Imaging
 Imports Atalasoft.Imaging.WinControls
 
@@ -23,6 +26,7 @@ Namespace Atalasoft.Annotate
         End Sub
     End Class
 
+    ''' <summary>A font; Size is in page pixels, like every other annotation measure.</summary>
     Public Class AnnotationFont
         Public Name As String
         Public Size As Single
@@ -32,6 +36,7 @@ Namespace Atalasoft.Annotate
         End Sub
     End Class
 
+    ''' <summary>Quarter turns clockwise.</summary>
     Public Enum DocumentRotation
         Rotate90 = 0
         Rotate180 = 1
@@ -62,12 +67,23 @@ Namespace Atalasoft.Annotate.UI
                 Return New RectangleF(Location, Size)
             End Get
         End Property
+
+        ''' <summary>Draws the annotation in page coordinates (the caller sets any view transform).</summary>
+        Friend MustOverride Sub Draw(ByVal g As Graphics)
+
+        Friend Shared Sub DrawOutline(ByVal g As Graphics, ByVal outline As AnnotationPen, ByVal box As RectangleF)
+            If outline Is Nothing OrElse outline.Width <= 0 Then Return
+            Using pen As New Pen(outline.Color, outline.Width)
+                g.DrawRectangle(pen, box.X, box.Y, box.Width, box.Height)
+            End Using
+        End Sub
     End Class
 
     Public Class RectangleAnnotation
         Inherits AnnotationUI
         Public Fill As AnnotationBrush = New AnnotationBrush(Color.Khaki)
         Public Outline As AnnotationPen = New AnnotationPen(Color.Black)
+        ''' <summary>Fills at half strength, so the page shows through (a highlighter).</summary>
         Public Translucent As Boolean
         Public Sub New()
         End Sub
@@ -80,8 +96,18 @@ Namespace Atalasoft.Annotate.UI
             Location = bounds.Location
             Size = bounds.Size
         End Sub
+
+        Friend Overrides Sub Draw(ByVal g As Graphics)
+            If Fill IsNot Nothing Then
+                Using brush As New SolidBrush(Color.FromArgb(If(Translucent, 128, 255), Fill.Color))
+                    g.FillRectangle(brush, Bounds)
+                End Using
+            End If
+            DrawOutline(g, Outline, Bounds)
+        End Sub
     End Class
 
+    ''' <summary>Text in a box: the box is filled with Fill (opaque) and the text clipped to it.</summary>
     Public Class TextAnnotation
         Inherits AnnotationUI
         Public Text As String = ""
@@ -98,6 +124,25 @@ Namespace Atalasoft.Annotate.UI
             Me.FontBrush = fontBrush
             Me.Fill = fill
             Me.Outline = outline
+        End Sub
+
+        Friend Overrides Sub Draw(ByVal g As Graphics)
+            If Fill IsNot Nothing Then
+                Using brush As New SolidBrush(Fill.Color)
+                    g.FillRectangle(brush, Bounds)
+                End Using
+            End If
+            If Text <> "" AndAlso Font IsNot Nothing AndAlso Font.Size > 0 AndAlso FontBrush IsNot Nothing Then
+                Dim clip As Region = g.Clip
+                g.SetClip(Bounds, CombineMode.Intersect)
+                Using f As New Font(Font.Name, Font.Size, GraphicsUnit.Pixel), brush As New SolidBrush(FontBrush.Color),
+                      format As New StringFormat With {.Alignment = Alignment, .Trimming = StringTrimming.None}
+                    format.FormatFlags = StringFormatFlags.NoWrap
+                    g.DrawString(Text, f, brush, Bounds, format)
+                End Using
+                g.Clip = clip
+            End If
+            DrawOutline(g, Outline, Bounds)
         End Sub
     End Class
 
@@ -129,11 +174,21 @@ Namespace Atalasoft.Annotate.UI
         Private Function GetEnumerator1() As IEnumerator Implements IEnumerable.GetEnumerator
             Return GetEnumerator()
         End Function
+        ''' <summary>A copy of the items, safe to walk while handlers change the collection.</summary>
+        Friend Function Snapshot() As AnnotationUI()
+            Return _items.ToArray()
+        End Function
     End Class
 
     Public Class LayerAnnotation
         Inherits AnnotationUI
         Public ReadOnly Items As New AnnotationUICollection
+
+        Friend Overrides Sub Draw(ByVal g As Graphics)
+            For Each item As AnnotationUI In Items.Snapshot()
+                item.Draw(g)
+            Next
+        End Sub
     End Class
 
     Public Class LayerCollection
@@ -150,6 +205,7 @@ Namespace Atalasoft.Annotate.UI
                 Return Layers(Layers.Count - 1)
             End Get
         End Property
+        ''' <summary>A snapshot: callers remove the selected items from the layer while walking it.</summary>
         Public ReadOnly Property SelectedAnnotations() As AnnotationUICollection
             Get
                 Dim selected As New AnnotationUICollection
@@ -159,11 +215,16 @@ Namespace Atalasoft.Annotate.UI
                 Return selected
             End Get
         End Property
+        ''' <summary>Arms the annotation: the next drag on empty page space draws it.</summary>
         Public Sub CreateAnnotation(ByVal annotation As AnnotationUI)
             Pending = annotation
         End Sub
+        ''' <summary>
+        ''' Leaves the layer as it is. Annotations stay in page coordinates and turn with the page
+        ''' view (AnnotateViewer.RotateDocument), so no coordinates need changing; the program
+        ''' calls this only with values outside DocumentRotation (-1, -2) before turning the view.
+        ''' </summary>
         Public Sub RotateDocument(ByVal rotation As DocumentRotation, ByVal layer As LayerAnnotation)
-            Throw New NotImplementedException()
         End Sub
     End Class
 
@@ -177,7 +238,11 @@ Namespace Atalasoft.Annotate.UI
         Public Levels As Integer
     End Class
 
-    ''' <summary>Shows one page of a TIFF with its annotation layer.</summary>
+    ''' <summary>
+    ''' Shows one page of a TIFF with its annotation layers. A left drag on empty page space draws
+    ''' the armed rectangle; a click selects a box; dragging a selected box moves it and dragging
+    ''' one of its corner grips resizes it.
+    ''' </summary>
     Public Class AnnotateViewer
         Inherits UserControl
         Public Event AnnotationCreated As AnnotationEventHandler
@@ -199,19 +264,362 @@ Namespace Atalasoft.Annotate.UI
         Public RotationSnapInterval As Single
         Public RotationSnapThreshold As Single
         Public SmoothingMode As Drawing2D.SmoothingMode
-        Public Zoom As Double = 1
-        Public AutoZoom As AutoZoomMode
-        Public ScrollPosition As Point
-        Public Image As AtalaImage
 
+        Private Const Grip As Integer = 4   ' half the side of a corner grip, in screen pixels
+        Private _zoom As Double = 1
+        Private _autoZoom As AutoZoomMode
+        Private _turns As Integer           ' view rotation, quarter turns clockwise
+        Private _shown As AtalaImage        ' the page the zoom, layout and rotation were set for
+        Private Enum Gesture
+            None
+            Drawing
+            Moving
+            Resizing
+        End Enum
+        Private _gesture As Gesture
+        Private _target As AnnotationUI
+        Private _anchor As PointF           ' drawing: start; resizing: the fixed corner; moving: grab point
+        Private _startLocation As PointF
+        Private _startMouse As Point
+        Private _moved As Boolean
+
+        Public Sub New()
+            SetStyle(ControlStyles.AllPaintingInWmPaint Or ControlStyles.UserPaint Or ControlStyles.OptimizedDoubleBuffer Or
+                     ControlStyles.ResizeRedraw Or ControlStyles.Selectable, True)
+            AutoScroll = True
+            TabStop = True
+            BackColor = SystemColors.AppWorkspace
+        End Sub
+
+        ''' <summary>The page shown; it is the Images collection's current page.</summary>
+        Public Property Image() As AtalaImage
+            Get
+                Return Images.Current
+            End Get
+            Set(ByVal value As AtalaImage)
+                Images.Current = value
+                PageChanged()
+            End Set
+        End Property
+
+        ''' <summary>Screen pixels per page pixel. Setting it switches AutoZoom off.</summary>
+        Public Property Zoom() As Double
+            Get
+                Return _zoom
+            End Get
+            Set(ByVal value As Double)
+                _autoZoom = AutoZoomMode.None
+                If value > 0 Then _zoom = value
+                UpdateLayout()
+            End Set
+        End Property
+
+        ''' <summary>Makes the zoom follow the control's size.</summary>
+        Public Property AutoZoom() As AutoZoomMode
+            Get
+                Return _autoZoom
+            End Get
+            Set(ByVal value As AutoZoomMode)
+                _autoZoom = value
+                UpdateLayout()
+            End Set
+        End Property
+
+        ''' <summary>Where the page's top-left corner sits in the control (0,0 or negative when scrolled).</summary>
+        Public Property ScrollPosition() As Point
+            Get
+                Return AutoScrollPosition
+            End Get
+            Set(ByVal value As Point)
+                AutoScrollPosition = New Point(-value.X, -value.Y)
+                Invalidate()
+            End Set
+        End Property
+
+        ''' <summary>Loads every page of the file into Images and shows the first.</summary>
         Public Sub Open(ByVal fileName As String)
-            Throw New NotImplementedException()
+            Dim pages As List(Of AtalaImage) = AtalaImage.LoadPages(fileName)
+            Images.Clear()
+            For Each page As AtalaImage In pages
+                Images.Add(page)
+            Next
+            Image = Images(0)
         End Sub
+
+        ''' <summary>Turns the view of the page and its annotations; the page's pixels are untouched.</summary>
         Public Sub RotateDocument(ByVal rotation As DocumentRotation)
-            Throw New NotImplementedException()
+            Select Case rotation
+                Case DocumentRotation.Rotate90 : _turns = (_turns + 1) Mod 4
+                Case DocumentRotation.Rotate180 : _turns = (_turns + 2) Mod 4
+                Case DocumentRotation.Rotate270 : _turns = (_turns + 3) Mod 4
+            End Select
+            UpdateLayout()
         End Sub
+
+        ''' <summary>Draws the current layer's annotations into the page's pixels.</summary>
         Public Sub Burn(ByVal image As AtalaImage)
-            Throw New NotImplementedException()
+            Dim page As Bitmap = image.Pixels
+            Dim canvas As New Bitmap(page.Width, page.Height, PixelFormat.Format24bppRgb)
+            If page.HorizontalResolution > 0 Then canvas.SetResolution(page.HorizontalResolution, page.VerticalResolution)
+            Using g As Graphics = Graphics.FromImage(canvas)
+                ' 1 bpp pages cannot be drawn on, so they are drawn onto a colour copy first.
+                g.DrawImage(page, New Rectangle(0, 0, page.Width, page.Height))
+                Annotations.CurrentLayer.Draw(g)
+            End Using
+            image.Pixels = canvas
+            page.Dispose()
+            Invalidate()
+        End Sub
+
+        ' ---- Layout and painting ----
+
+        Private Sub PageChanged()
+            If Image IsNot _shown Then
+                _shown = Image
+                _turns = 0
+                _gesture = Gesture.None
+            End If
+            UpdateLayout()
+        End Sub
+
+        ''' <summary>The page's size as shown (after the view rotation), in page pixels.</summary>
+        Private Function TurnedSize() As SizeF
+            If Image Is Nothing OrElse Image.Pixels Is Nothing Then Return SizeF.Empty
+            Dim s As Size = Image.Pixels.Size
+            Return If(_turns Mod 2 = 0, New SizeF(s.Width, s.Height), New SizeF(s.Height, s.Width))
+        End Function
+
+        Private Sub UpdateLayout()
+            Dim s As SizeF = TurnedSize()
+            If s.IsEmpty Then
+                AutoScrollMinSize = Size.Empty
+            Else
+                Select Case _autoZoom
+                    Case AutoZoomMode.FitToWidth
+                        ' Leaves room for the vertical scroll bar, so it cannot change the fit.
+                        _zoom = Math.Max(1, Width - SystemInformation.VerticalScrollBarWidth - 2) / s.Width
+                    Case AutoZoomMode.BestFit
+                        _zoom = Math.Max(1, Math.Min((Width - 2) / s.Width, (Height - 2) / s.Height))
+                End Select
+                AutoScrollMinSize = New Size(CInt(Math.Floor(s.Width * _zoom)), CInt(Math.Floor(s.Height * _zoom)))
+            End If
+            Invalidate()
+        End Sub
+
+        ''' <summary>Page coordinates to control coordinates: zoom, view rotation, then scroll (or centring).</summary>
+        Private Function ViewMatrix() As Matrix
+            Dim s As SizeF = TurnedSize()
+            Dim w As Single = CSng(s.Width * _zoom), h As Single = CSng(s.Height * _zoom)
+            Dim m As New Matrix()
+            m.Scale(CSng(_zoom), CSng(_zoom))
+            Select Case _turns
+                Case 1 : m.Multiply(New Matrix(0, 1, -1, 0, w, 0), MatrixOrder.Append)
+                Case 2 : m.Multiply(New Matrix(-1, 0, 0, -1, w, h), MatrixOrder.Append)
+                Case 3 : m.Multiply(New Matrix(0, -1, 1, 0, 0, h), MatrixOrder.Append)
+            End Select
+            Dim offset As Point = AutoScrollPosition
+            Dim dx As Single = If(w < ClientSize.Width, (ClientSize.Width - w) / 2, offset.X)
+            Dim dy As Single = If(h < ClientSize.Height, (ClientSize.Height - h) / 2, offset.Y)
+            m.Translate(dx, dy, MatrixOrder.Append)
+            Return m
+        End Function
+
+        Private Function ToPage(ByVal p As Point) As PointF
+            Dim m As Matrix = ViewMatrix()
+            m.Invert()
+            Dim pts() As PointF = {New PointF(p.X, p.Y)}
+            m.TransformPoints(pts)
+            Return pts(0)
+        End Function
+
+        ''' <summary>The four corners of a page box on screen: top-left, top-right, bottom-right, bottom-left.</summary>
+        Private Function ScreenCorners(ByVal box As RectangleF) As PointF()
+            Dim pts() As PointF = {box.Location, New PointF(box.Right, box.Top), New PointF(box.Right, box.Bottom), New PointF(box.Left, box.Bottom)}
+            ViewMatrix().TransformPoints(pts)
+            Return pts
+        End Function
+
+        Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
+            Dim g As Graphics = e.Graphics
+            g.Clear(BackColor)
+            If Image IsNot Nothing AndAlso Image.Pixels IsNot Nothing Then
+                If Image IsNot _shown Then PageChanged()
+                Dim page As Bitmap = Image.Pixels
+                g.Transform = ViewMatrix()
+                g.InterpolationMode = If(_zoom < 1 AndAlso AntialiasDisplay <> AntialiasDisplayMode.None, InterpolationMode.HighQualityBilinear, InterpolationMode.NearestNeighbor)
+                g.PixelOffsetMode = PixelOffsetMode.Half
+                g.DrawImage(page, New RectangleF(0, 0, page.Width, page.Height), New RectangleF(0, 0, page.Width, page.Height), GraphicsUnit.Pixel)
+                g.SmoothingMode = SmoothingMode
+                For Each layer As LayerAnnotation In Annotations.Layers.ToArray()
+                    layer.Draw(g)
+                Next
+                If _gesture = Gesture.Drawing AndAlso _target IsNot Nothing Then _target.Draw(g)
+                g.ResetTransform()
+                ' Selection: a dashed outline and a grip at each corner, in screen pixels.
+                Using dash As New Pen(Color.Blue, 1) With {.DashStyle = DashStyle.Dash}
+                    For Each item As AnnotationUI In Annotations.SelectedAnnotations
+                        Dim c() As PointF = ScreenCorners(item.Bounds)
+                        g.DrawPolygon(dash, c)
+                        If item.EditMode Then
+                            For Each p As PointF In c
+                                g.FillRectangle(Brushes.White, p.X - Grip, p.Y - Grip, 2 * Grip, 2 * Grip)
+                                g.DrawRectangle(Pens.Blue, p.X - Grip, p.Y - Grip, 2 * Grip, 2 * Grip)
+                            Next
+                        End If
+                    Next
+                End Using
+            End If
+            MyBase.OnPaint(e)
+        End Sub
+
+        Protected Overrides Sub OnResize(ByVal e As EventArgs)
+            MyBase.OnResize(e)
+            If _autoZoom <> AutoZoomMode.None Then UpdateLayout()
+        End Sub
+
+        Protected Overrides Sub OnScroll(ByVal se As ScrollEventArgs)
+            MyBase.OnScroll(se)
+            Invalidate()
+        End Sub
+
+        Protected Overrides Sub OnMouseWheel(ByVal e As MouseEventArgs)
+            MyBase.OnMouseWheel(e)
+            Invalidate()
+        End Sub
+
+        ' ---- Mouse and keys ----
+
+        ''' <summary>The corner grip (0-3, as ScreenCorners) of a selected, editable item under the mouse.</summary>
+        Private Function GripAt(ByVal p As Point, ByRef item As AnnotationUI) As Integer
+            For Each a As AnnotationUI In Annotations.SelectedAnnotations
+                If Not a.EditMode Then Continue For
+                Dim c() As PointF = ScreenCorners(a.Bounds)
+                For i As Integer = 0 To 3
+                    If Math.Abs(c(i).X - p.X) <= Grip + 1 AndAlso Math.Abs(c(i).Y - p.Y) <= Grip + 1 Then
+                        item = a
+                        Return i
+                    End If
+                Next
+            Next
+            Return -1
+        End Function
+
+        ''' <summary>The topmost item of the current layer under a page point.</summary>
+        Private Function ItemAt(ByVal pt As PointF) As AnnotationUI
+            Dim items() As AnnotationUI = Annotations.CurrentLayer.Items.Snapshot()
+            For i As Integer = items.Length - 1 To 0 Step -1
+                If items(i).Bounds.Contains(pt) Then Return items(i)
+            Next
+            Return Nothing
+        End Function
+
+        Private Function OnPage(ByVal pt As PointF) As Boolean
+            Return Image IsNot Nothing AndAlso New RectangleF(PointF.Empty, Image.Pixels.Size).Contains(pt)
+        End Function
+
+        Private Function ClampToPage(ByVal pt As PointF) As PointF
+            Dim s As Size = Image.Pixels.Size
+            Return New PointF(Math.Max(0, Math.Min(s.Width, pt.X)), Math.Max(0, Math.Min(s.Height, pt.Y)))
+        End Function
+
+        Private Shared Function Span(ByVal a As PointF, ByVal b As PointF) As RectangleF
+            Return RectangleF.FromLTRB(Math.Min(a.X, b.X), Math.Min(a.Y, b.Y), Math.Max(a.X, b.X), Math.Max(a.Y, b.Y))
+        End Function
+
+        Protected Overrides Sub OnMouseDown(ByVal e As MouseEventArgs)
+            Focus()
+            If e.Button = MouseButtons.Left AndAlso Image IsNot Nothing Then
+                Dim pt As PointF = ToPage(e.Location)
+                Dim item As AnnotationUI = Nothing
+                Dim corner As Integer = GripAt(e.Location, item)
+                _startMouse = e.Location
+                _moved = False
+                _target = item
+                If corner >= 0 Then
+                    _gesture = Gesture.Resizing
+                    Dim c() As PointF = {item.Bounds.Location, New PointF(item.Bounds.Right, item.Bounds.Top),
+                                         New PointF(item.Bounds.Right, item.Bounds.Bottom), New PointF(item.Bounds.Left, item.Bounds.Bottom)}
+                    _anchor = c((corner + 2) Mod 4)
+                Else
+                    item = ItemAt(pt)
+                    For Each a As AnnotationUI In Annotations.CurrentLayer.Items
+                        a.Selected = (a Is item)
+                    Next
+                    _target = item
+                    If item IsNot Nothing Then
+                        RaiseEvent AnnotationClicked(Me, New AnnotationEventArgs(item))
+                        _gesture = If(item.EditMode AndAlso item.Selected, Gesture.Moving, Gesture.None)
+                        _anchor = pt
+                        _startLocation = item.Location
+                    ElseIf Annotations.Pending IsNot Nothing AndAlso OnPage(pt) Then
+                        _gesture = Gesture.Drawing
+                        _target = Annotations.Pending
+                        _anchor = pt
+                        _target.Location = pt
+                        _target.Size = SizeF.Empty
+                    Else
+                        _gesture = Gesture.None
+                    End If
+                End If
+                Invalidate()
+            End If
+            MyBase.OnMouseDown(e)
+        End Sub
+
+        Protected Overrides Sub OnMouseMove(ByVal e As MouseEventArgs)
+            If _gesture <> Gesture.None AndAlso e.Button = MouseButtons.Left Then
+                Dim pt As PointF = ToPage(e.Location)
+                ' A move shorter than the system drag size is still a click.
+                If Math.Abs(e.X - _startMouse.X) >= SystemInformation.DragSize.Width OrElse Math.Abs(e.Y - _startMouse.Y) >= SystemInformation.DragSize.Height Then _moved = True
+                If _moved Then
+                    Select Case _gesture
+                        Case Gesture.Drawing, Gesture.Resizing
+                            Dim box As RectangleF = Span(_anchor, ClampToPage(pt))
+                            _target.Location = box.Location
+                            _target.Size = box.Size
+                        Case Gesture.Moving
+                            _target.Location = New PointF(_startLocation.X + pt.X - _anchor.X, _startLocation.Y + pt.Y - _anchor.Y)
+                            RaiseEvent AnnotationMoving(Me, New AnnotationEventArgs(_target))
+                    End Select
+                    Invalidate()
+                End If
+            ElseIf Image IsNot Nothing Then
+                Dim item As AnnotationUI = Nothing
+                If GripAt(e.Location, item) >= 0 Then
+                    Cursor = Cursors.SizeNWSE
+                ElseIf ItemAt(ToPage(e.Location)) IsNot Nothing Then
+                    Cursor = Cursors.SizeAll
+                Else
+                    Cursor = If(Annotations.Pending IsNot Nothing, Cursors.Cross, Cursors.Default)
+                End If
+            End If
+            MyBase.OnMouseMove(e)
+        End Sub
+
+        Protected Overrides Sub OnMouseUp(ByVal e As MouseEventArgs)
+            Dim done As Gesture = _gesture
+            Dim target As AnnotationUI = _target
+            _gesture = Gesture.None
+            If e.Button = MouseButtons.Left AndAlso target IsNot Nothing AndAlso _moved Then
+                Select Case done
+                    Case Gesture.Drawing
+                        Annotations.Pending = Nothing
+                        Annotations.CurrentLayer.Items.Add(target)
+                        RaiseEvent AnnotationCreated(Me, New AnnotationEventArgs(target))
+                    Case Gesture.Moving
+                        RaiseEvent AnnotationMoved(Me, New AnnotationEventArgs(target))
+                    Case Gesture.Resizing
+                        RaiseEvent AnnotationResized(Me, New AnnotationEventArgs(target))
+                End Select
+            End If
+            Invalidate()
+            MyBase.OnMouseUp(e)
+        End Sub
+
+        Protected Overrides Sub OnKeyDown(ByVal e As KeyEventArgs)
+            MyBase.OnKeyDown(e)
+            ' The handlers remove annotations without repainting.
+            Invalidate()
         End Sub
     End Class
 End Namespace
