@@ -67,10 +67,8 @@ Namespace Atalasoft.Annotate.UI
                 Return New RectangleF(Location, Size)
             End Get
         End Property
-
         ''' <summary>Draws the annotation in page coordinates (the caller sets any view transform).</summary>
         Friend MustOverride Sub Draw(ByVal g As Graphics)
-
         Friend Shared Sub DrawOutline(ByVal g As Graphics, ByVal outline As AnnotationPen, ByVal box As RectangleF)
             If outline Is Nothing OrElse outline.Width <= 0 Then Return
             Using pen As New Pen(outline.Color, outline.Width)
@@ -96,7 +94,6 @@ Namespace Atalasoft.Annotate.UI
             Location = bounds.Location
             Size = bounds.Size
         End Sub
-
         Friend Overrides Sub Draw(ByVal g As Graphics)
             If Fill IsNot Nothing Then
                 Using brush As New SolidBrush(Color.FromArgb(If(Translucent, 128, 255), Fill.Color))
@@ -125,7 +122,6 @@ Namespace Atalasoft.Annotate.UI
             Me.Fill = fill
             Me.Outline = outline
         End Sub
-
         Friend Overrides Sub Draw(ByVal g As Graphics)
             If Fill IsNot Nothing Then
                 Using brush As New SolidBrush(Fill.Color)
@@ -133,14 +129,11 @@ Namespace Atalasoft.Annotate.UI
                 End Using
             End If
             If Text <> "" AndAlso Font IsNot Nothing AndAlso Font.Size > 0 AndAlso FontBrush IsNot Nothing Then
-                Dim clip As Region = g.Clip
-                g.SetClip(Bounds, CombineMode.Intersect)
+                ' DrawString clips to the layout box (no NoClip flag).
                 Using f As New Font(Font.Name, Font.Size, GraphicsUnit.Pixel), brush As New SolidBrush(FontBrush.Color),
-                      format As New StringFormat With {.Alignment = Alignment, .Trimming = StringTrimming.None}
-                    format.FormatFlags = StringFormatFlags.NoWrap
+                      format As New StringFormat(StringFormatFlags.NoWrap) With {.Alignment = Alignment, .Trimming = StringTrimming.None}
                     g.DrawString(Text, f, brush, Bounds, format)
                 End Using
-                g.Clip = clip
             End If
             DrawOutline(g, Outline, Bounds)
         End Sub
@@ -183,7 +176,6 @@ Namespace Atalasoft.Annotate.UI
     Public Class LayerAnnotation
         Inherits AnnotationUI
         Public ReadOnly Items As New AnnotationUICollection
-
         Friend Overrides Sub Draw(ByVal g As Graphics)
             For Each item As AnnotationUI In Items.Snapshot()
                 item.Draw(g)
@@ -250,7 +242,6 @@ Namespace Atalasoft.Annotate.UI
         Public Event AnnotationMoving As AnnotationEventHandler
         Public Event AnnotationMoved As AnnotationEventHandler
         Public Event AnnotationResized As AnnotationEventHandler
-
         Public ReadOnly Annotations As New AnnotationController
         Public ReadOnly Images As New ImageCollection
         Public ReadOnly Magnifier As New Magnifier
@@ -264,12 +255,10 @@ Namespace Atalasoft.Annotate.UI
         Public RotationSnapInterval As Single
         Public RotationSnapThreshold As Single
         Public SmoothingMode As Drawing2D.SmoothingMode
-
         Private Const Grip As Integer = 4   ' half the side of a corner grip, in screen pixels
         Private _zoom As Double = 1
         Private _autoZoom As AutoZoomMode
         Private _turns As Integer           ' view rotation, quarter turns clockwise
-        Private _shown As AtalaImage        ' the page the zoom, layout and rotation were set for
         Private Enum Gesture
             None
             Drawing
@@ -282,26 +271,24 @@ Namespace Atalasoft.Annotate.UI
         Private _startLocation As PointF
         Private _startMouse As Point
         Private _moved As Boolean
-
         Public Sub New()
             SetStyle(ControlStyles.AllPaintingInWmPaint Or ControlStyles.UserPaint Or ControlStyles.OptimizedDoubleBuffer Or
                      ControlStyles.ResizeRedraw Or ControlStyles.Selectable, True)
             AutoScroll = True
-            TabStop = True
             BackColor = SystemColors.AppWorkspace
         End Sub
-
-        ''' <summary>The page shown; it is the Images collection's current page.</summary>
+        ''' <summary>The page shown: the Images collection's current page. Another page resets the view rotation.</summary>
         Public Property Image() As AtalaImage
             Get
                 Return Images.Current
             End Get
             Set(ByVal value As AtalaImage)
+                If value IsNot Images.Current Then _turns = 0
                 Images.Current = value
-                PageChanged()
+                _gesture = Gesture.None
+                UpdateLayout()
             End Set
         End Property
-
         ''' <summary>Screen pixels per page pixel. Setting it switches AutoZoom off.</summary>
         Public Property Zoom() As Double
             Get
@@ -313,7 +300,6 @@ Namespace Atalasoft.Annotate.UI
                 UpdateLayout()
             End Set
         End Property
-
         ''' <summary>Makes the zoom follow the control's size.</summary>
         Public Property AutoZoom() As AutoZoomMode
             Get
@@ -324,8 +310,7 @@ Namespace Atalasoft.Annotate.UI
                 UpdateLayout()
             End Set
         End Property
-
-        ''' <summary>Where the page's top-left corner sits in the control (0,0 or negative when scrolled).</summary>
+        ''' <summary>Where the page's top-left corner sits in the control: (0,0), or negative when scrolled.</summary>
         Public Property ScrollPosition() As Point
             Get
                 Return AutoScrollPosition
@@ -335,27 +320,18 @@ Namespace Atalasoft.Annotate.UI
                 Invalidate()
             End Set
         End Property
-
         ''' <summary>Loads every page of the file into Images and shows the first.</summary>
         Public Sub Open(ByVal fileName As String)
             Dim pages As List(Of AtalaImage) = AtalaImage.LoadPages(fileName)
             Images.Clear()
-            For Each page As AtalaImage In pages
-                Images.Add(page)
-            Next
+            pages.ForEach(AddressOf Images.Add)
             Image = Images(0)
         End Sub
-
-        ''' <summary>Turns the view of the page and its annotations; the page's pixels are untouched.</summary>
+        ''' <summary>Turns the view of the page and its annotations; page pixels and coordinates are untouched.</summary>
         Public Sub RotateDocument(ByVal rotation As DocumentRotation)
-            Select Case rotation
-                Case DocumentRotation.Rotate90 : _turns = (_turns + 1) Mod 4
-                Case DocumentRotation.Rotate180 : _turns = (_turns + 2) Mod 4
-                Case DocumentRotation.Rotate270 : _turns = (_turns + 3) Mod 4
-            End Select
+            If rotation >= DocumentRotation.Rotate90 AndAlso rotation <= DocumentRotation.Rotate270 Then _turns = (_turns + rotation + 1) Mod 4
             UpdateLayout()
         End Sub
-
         ''' <summary>Draws the current layer's annotations into the page's pixels.</summary>
         Public Sub Burn(ByVal image As AtalaImage)
             Dim page As Bitmap = image.Pixels
@@ -370,42 +346,27 @@ Namespace Atalasoft.Annotate.UI
             page.Dispose()
             Invalidate()
         End Sub
-
         ' ---- Layout and painting ----
-
-        Private Sub PageChanged()
-            If Image IsNot _shown Then
-                _shown = Image
-                _turns = 0
-                _gesture = Gesture.None
-            End If
-            UpdateLayout()
-        End Sub
-
         ''' <summary>The page's size as shown (after the view rotation), in page pixels.</summary>
         Private Function TurnedSize() As SizeF
             If Image Is Nothing OrElse Image.Pixels Is Nothing Then Return SizeF.Empty
             Dim s As Size = Image.Pixels.Size
             Return If(_turns Mod 2 = 0, New SizeF(s.Width, s.Height), New SizeF(s.Height, s.Width))
         End Function
-
         Private Sub UpdateLayout()
             Dim s As SizeF = TurnedSize()
-            If s.IsEmpty Then
-                AutoScrollMinSize = Size.Empty
-            Else
+            If Not s.IsEmpty Then
                 Select Case _autoZoom
                     Case AutoZoomMode.FitToWidth
                         ' Leaves room for the vertical scroll bar, so it cannot change the fit.
                         _zoom = Math.Max(1, Width - SystemInformation.VerticalScrollBarWidth - 2) / s.Width
                     Case AutoZoomMode.BestFit
-                        _zoom = Math.Max(1, Math.Min((Width - 2) / s.Width, (Height - 2) / s.Height))
+                        _zoom = Math.Max(1, Math.Min(Width, Height * s.Width / s.Height) - 2) / s.Width
                 End Select
-                AutoScrollMinSize = New Size(CInt(Math.Floor(s.Width * _zoom)), CInt(Math.Floor(s.Height * _zoom)))
             End If
+            AutoScrollMinSize = New Size(CInt(Math.Floor(s.Width * _zoom)), CInt(Math.Floor(s.Height * _zoom)))
             Invalidate()
         End Sub
-
         ''' <summary>Page coordinates to control coordinates: zoom, view rotation, then scroll (or centring).</summary>
         Private Function ViewMatrix() As Matrix
             Dim s As SizeF = TurnedSize()
@@ -417,13 +378,10 @@ Namespace Atalasoft.Annotate.UI
                 Case 2 : m.Multiply(New Matrix(-1, 0, 0, -1, w, h), MatrixOrder.Append)
                 Case 3 : m.Multiply(New Matrix(0, -1, 1, 0, 0, h), MatrixOrder.Append)
             End Select
-            Dim offset As Point = AutoScrollPosition
-            Dim dx As Single = If(w < ClientSize.Width, (ClientSize.Width - w) / 2, offset.X)
-            Dim dy As Single = If(h < ClientSize.Height, (ClientSize.Height - h) / 2, offset.Y)
-            m.Translate(dx, dy, MatrixOrder.Append)
+            m.Translate(If(w < ClientSize.Width, (ClientSize.Width - w) / 2, AutoScrollPosition.X),
+                        If(h < ClientSize.Height, (ClientSize.Height - h) / 2, AutoScrollPosition.Y), MatrixOrder.Append)
             Return m
         End Function
-
         Private Function ToPage(ByVal p As Point) As PointF
             Dim m As Matrix = ViewMatrix()
             m.Invert()
@@ -431,19 +389,16 @@ Namespace Atalasoft.Annotate.UI
             m.TransformPoints(pts)
             Return pts(0)
         End Function
-
-        ''' <summary>The four corners of a page box on screen: top-left, top-right, bottom-right, bottom-left.</summary>
-        Private Function ScreenCorners(ByVal box As RectangleF) As PointF()
+        ''' <summary>A box's corners: top-left, top-right, bottom-right, bottom-left; on screen if asked.</summary>
+        Private Function Corners(ByVal box As RectangleF, ByVal onScreen As Boolean) As PointF()
             Dim pts() As PointF = {box.Location, New PointF(box.Right, box.Top), New PointF(box.Right, box.Bottom), New PointF(box.Left, box.Bottom)}
-            ViewMatrix().TransformPoints(pts)
+            If onScreen Then ViewMatrix().TransformPoints(pts)
             Return pts
         End Function
-
         Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
             Dim g As Graphics = e.Graphics
             g.Clear(BackColor)
             If Image IsNot Nothing AndAlso Image.Pixels IsNot Nothing Then
-                If Image IsNot _shown Then PageChanged()
                 Dim page As Bitmap = Image.Pixels
                 g.Transform = ViewMatrix()
                 g.InterpolationMode = If(_zoom < 1 AndAlso AntialiasDisplay <> AntialiasDisplayMode.None, InterpolationMode.HighQualityBilinear, InterpolationMode.NearestNeighbor)
@@ -453,49 +408,33 @@ Namespace Atalasoft.Annotate.UI
                 For Each layer As LayerAnnotation In Annotations.Layers.ToArray()
                     layer.Draw(g)
                 Next
-                If _gesture = Gesture.Drawing AndAlso _target IsNot Nothing Then _target.Draw(g)
+                If _gesture = Gesture.Drawing Then _target.Draw(g)
                 g.ResetTransform()
                 ' Selection: a dashed outline and a grip at each corner, in screen pixels.
                 Using dash As New Pen(Color.Blue, 1) With {.DashStyle = DashStyle.Dash}
                     For Each item As AnnotationUI In Annotations.SelectedAnnotations
-                        Dim c() As PointF = ScreenCorners(item.Bounds)
+                        Dim c() As PointF = Corners(item.Bounds, True)
                         g.DrawPolygon(dash, c)
-                        If item.EditMode Then
-                            For Each p As PointF In c
-                                g.FillRectangle(Brushes.White, p.X - Grip, p.Y - Grip, 2 * Grip, 2 * Grip)
-                                g.DrawRectangle(Pens.Blue, p.X - Grip, p.Y - Grip, 2 * Grip, 2 * Grip)
-                            Next
-                        End If
+                        For Each p As PointF In If(item.EditMode, c, {})
+                            g.FillRectangle(Brushes.White, p.X - Grip, p.Y - Grip, 2 * Grip, 2 * Grip)
+                            g.DrawRectangle(Pens.Blue, p.X - Grip, p.Y - Grip, 2 * Grip, 2 * Grip)
+                        Next
                     Next
                 End Using
             End If
             MyBase.OnPaint(e)
         End Sub
-
         Protected Overrides Sub OnResize(ByVal e As EventArgs)
             MyBase.OnResize(e)
             If _autoZoom <> AutoZoomMode.None Then UpdateLayout()
         End Sub
-
-        Protected Overrides Sub OnScroll(ByVal se As ScrollEventArgs)
-            MyBase.OnScroll(se)
-            Invalidate()
-        End Sub
-
-        Protected Overrides Sub OnMouseWheel(ByVal e As MouseEventArgs)
-            MyBase.OnMouseWheel(e)
-            Invalidate()
-        End Sub
-
         ' ---- Mouse and keys ----
-
-        ''' <summary>The corner grip (0-3, as ScreenCorners) of a selected, editable item under the mouse.</summary>
+        ''' <summary>The corner grip (0-3, as Corners) of a selected, editable item under the mouse, or -1.</summary>
         Private Function GripAt(ByVal p As Point, ByRef item As AnnotationUI) As Integer
             For Each a As AnnotationUI In Annotations.SelectedAnnotations
-                If Not a.EditMode Then Continue For
-                Dim c() As PointF = ScreenCorners(a.Bounds)
+                Dim c() As PointF = Corners(a.Bounds, True)
                 For i As Integer = 0 To 3
-                    If Math.Abs(c(i).X - p.X) <= Grip + 1 AndAlso Math.Abs(c(i).Y - p.Y) <= Grip + 1 Then
+                    If a.EditMode AndAlso Math.Abs(c(i).X - p.X) <= Grip + 1 AndAlso Math.Abs(c(i).Y - p.Y) <= Grip + 1 Then
                         item = a
                         Return i
                     End If
@@ -503,29 +442,6 @@ Namespace Atalasoft.Annotate.UI
             Next
             Return -1
         End Function
-
-        ''' <summary>The topmost item of the current layer under a page point.</summary>
-        Private Function ItemAt(ByVal pt As PointF) As AnnotationUI
-            Dim items() As AnnotationUI = Annotations.CurrentLayer.Items.Snapshot()
-            For i As Integer = items.Length - 1 To 0 Step -1
-                If items(i).Bounds.Contains(pt) Then Return items(i)
-            Next
-            Return Nothing
-        End Function
-
-        Private Function OnPage(ByVal pt As PointF) As Boolean
-            Return Image IsNot Nothing AndAlso New RectangleF(PointF.Empty, Image.Pixels.Size).Contains(pt)
-        End Function
-
-        Private Function ClampToPage(ByVal pt As PointF) As PointF
-            Dim s As Size = Image.Pixels.Size
-            Return New PointF(Math.Max(0, Math.Min(s.Width, pt.X)), Math.Max(0, Math.Min(s.Height, pt.Y)))
-        End Function
-
-        Private Shared Function Span(ByVal a As PointF, ByVal b As PointF) As RectangleF
-            Return RectangleF.FromLTRB(Math.Min(a.X, b.X), Math.Min(a.Y, b.Y), Math.Max(a.X, b.X), Math.Max(a.Y, b.Y))
-        End Function
-
         Protected Overrides Sub OnMouseDown(ByVal e As MouseEventArgs)
             Focus()
             If e.Button = MouseButtons.Left AndAlso Image IsNot Nothing Then
@@ -535,87 +451,71 @@ Namespace Atalasoft.Annotate.UI
                 _startMouse = e.Location
                 _moved = False
                 _target = item
+                _anchor = pt
+                _gesture = Gesture.None
                 If corner >= 0 Then
                     _gesture = Gesture.Resizing
-                    Dim c() As PointF = {item.Bounds.Location, New PointF(item.Bounds.Right, item.Bounds.Top),
-                                         New PointF(item.Bounds.Right, item.Bounds.Bottom), New PointF(item.Bounds.Left, item.Bounds.Bottom)}
-                    _anchor = c((corner + 2) Mod 4)
+                    _anchor = Corners(item.Bounds, False)((corner + 2) Mod 4)
                 Else
-                    item = ItemAt(pt)
+                    ' A click selects the topmost item under the mouse and deselects the others.
+                    item = Annotations.CurrentLayer.Items.Snapshot().LastOrDefault(Function(a) a.Bounds.Contains(pt))
                     For Each a As AnnotationUI In Annotations.CurrentLayer.Items
                         a.Selected = (a Is item)
                     Next
                     _target = item
                     If item IsNot Nothing Then
                         RaiseEvent AnnotationClicked(Me, New AnnotationEventArgs(item))
-                        _gesture = If(item.EditMode AndAlso item.Selected, Gesture.Moving, Gesture.None)
-                        _anchor = pt
+                        If item.EditMode AndAlso item.Selected Then _gesture = Gesture.Moving
                         _startLocation = item.Location
-                    ElseIf Annotations.Pending IsNot Nothing AndAlso OnPage(pt) Then
+                    ElseIf Annotations.Pending IsNot Nothing AndAlso New RectangleF(PointF.Empty, Image.Pixels.Size).Contains(pt) Then
                         _gesture = Gesture.Drawing
                         _target = Annotations.Pending
-                        _anchor = pt
                         _target.Location = pt
                         _target.Size = SizeF.Empty
-                    Else
-                        _gesture = Gesture.None
                     End If
                 End If
                 Invalidate()
             End If
             MyBase.OnMouseDown(e)
         End Sub
-
         Protected Overrides Sub OnMouseMove(ByVal e As MouseEventArgs)
             If _gesture <> Gesture.None AndAlso e.Button = MouseButtons.Left Then
                 Dim pt As PointF = ToPage(e.Location)
                 ' A move shorter than the system drag size is still a click.
-                If Math.Abs(e.X - _startMouse.X) >= SystemInformation.DragSize.Width OrElse Math.Abs(e.Y - _startMouse.Y) >= SystemInformation.DragSize.Height Then _moved = True
-                If _moved Then
-                    Select Case _gesture
-                        Case Gesture.Drawing, Gesture.Resizing
-                            Dim box As RectangleF = Span(_anchor, ClampToPage(pt))
-                            _target.Location = box.Location
-                            _target.Size = box.Size
-                        Case Gesture.Moving
-                            _target.Location = New PointF(_startLocation.X + pt.X - _anchor.X, _startLocation.Y + pt.Y - _anchor.Y)
-                            RaiseEvent AnnotationMoving(Me, New AnnotationEventArgs(_target))
-                    End Select
-                    Invalidate()
+                _moved = _moved OrElse Math.Abs(e.X - _startMouse.X) >= SystemInformation.DragSize.Width OrElse Math.Abs(e.Y - _startMouse.Y) >= SystemInformation.DragSize.Height
+                If _gesture = Gesture.Moving AndAlso _moved Then
+                    _target.Location = New PointF(_startLocation.X + pt.X - _anchor.X, _startLocation.Y + pt.Y - _anchor.Y)
+                    RaiseEvent AnnotationMoving(Me, New AnnotationEventArgs(_target))
+                ElseIf _moved Then
+                    ' Drawing or resizing: the box spans the anchor and the mouse, kept on the page.
+                    Dim s As Size = Image.Pixels.Size
+                    pt = New PointF(Math.Max(0, Math.Min(s.Width, pt.X)), Math.Max(0, Math.Min(s.Height, pt.Y)))
+                    _target.Location = New PointF(Math.Min(_anchor.X, pt.X), Math.Min(_anchor.Y, pt.Y))
+                    _target.Size = New SizeF(Math.Abs(pt.X - _anchor.X), Math.Abs(pt.Y - _anchor.Y))
                 End If
-            ElseIf Image IsNot Nothing Then
-                Dim item As AnnotationUI = Nothing
-                If GripAt(e.Location, item) >= 0 Then
-                    Cursor = Cursors.SizeNWSE
-                ElseIf ItemAt(ToPage(e.Location)) IsNot Nothing Then
-                    Cursor = Cursors.SizeAll
-                Else
-                    Cursor = If(Annotations.Pending IsNot Nothing, Cursors.Cross, Cursors.Default)
-                End If
+                Invalidate()
             End If
             MyBase.OnMouseMove(e)
         End Sub
-
         Protected Overrides Sub OnMouseUp(ByVal e As MouseEventArgs)
             Dim done As Gesture = _gesture
-            Dim target As AnnotationUI = _target
             _gesture = Gesture.None
-            If e.Button = MouseButtons.Left AndAlso target IsNot Nothing AndAlso _moved Then
+            If e.Button = MouseButtons.Left AndAlso _moved AndAlso done <> Gesture.None Then
+                Dim args As New AnnotationEventArgs(_target)
                 Select Case done
                     Case Gesture.Drawing
                         Annotations.Pending = Nothing
-                        Annotations.CurrentLayer.Items.Add(target)
-                        RaiseEvent AnnotationCreated(Me, New AnnotationEventArgs(target))
+                        Annotations.CurrentLayer.Items.Add(_target)
+                        RaiseEvent AnnotationCreated(Me, args)
                     Case Gesture.Moving
-                        RaiseEvent AnnotationMoved(Me, New AnnotationEventArgs(target))
+                        RaiseEvent AnnotationMoved(Me, args)
                     Case Gesture.Resizing
-                        RaiseEvent AnnotationResized(Me, New AnnotationEventArgs(target))
+                        RaiseEvent AnnotationResized(Me, args)
                 End Select
             End If
             Invalidate()
             MyBase.OnMouseUp(e)
         End Sub
-
         Protected Overrides Sub OnKeyDown(ByVal e As KeyEventArgs)
             MyBase.OnKeyDown(e)
             ' The handlers remove annotations without repainting.

@@ -14,26 +14,20 @@ Namespace Atalasoft.Imaging
     Public Class AtalaImage
         Implements IDisposable
         Friend Property Pixels As Bitmap
-
         ''' <summary>Loads the first page of an image file (TIFF, or anything System.Drawing reads).</summary>
         Public Sub New(ByVal fileName As String)
-            Dim pages As List(Of AtalaImage) = LoadPages(fileName)
-            Pixels = pages(0).Pixels
+            Pixels = LoadPages(fileName)(0).Pixels
         End Sub
-
         Friend Sub New(ByVal bitmap As Bitmap)
             Pixels = bitmap
         End Sub
-
         Public Sub Save(ByVal fileName As String, ByVal encoder As Codec.ImageEncoder, ByVal progress As Object)
             Codec.TiffFile.Write(fileName, New AtalaImage() {Me}, CType(encoder, Codec.TiffEncoder))
         End Sub
-
         Public Sub Dispose() Implements IDisposable.Dispose
             If Pixels IsNot Nothing Then Pixels.Dispose()
             Pixels = Nothing
         End Sub
-
         ''' <summary>Every page of a file, read through a managed stream so that MONO_IOMAP paths work.</summary>
         Friend Shared Function LoadPages(ByVal fileName As String) As List(Of AtalaImage)
             Dim pages As List(Of AtalaImage) = Codec.TiffFile.Read(File.ReadAllBytes(fileName))
@@ -99,73 +93,50 @@ Namespace Atalasoft.Imaging
         ' Resolution in dots per inch; 0 when unknown (Mono's new bitmaps have none).
         Public DpiX As Single
         Public DpiY As Single
-
         Public Sub New(ByVal width As Integer, ByVal height As Integer)
             Me.Width = width
             Me.Height = height
             ReDim Ink(width * height - 1)
         End Sub
-
         ''' <summary>Thresholds any bitmap: pixels darker than mid-grey are ink.</summary>
         Public Shared Function FromBitmap(ByVal bmp As Bitmap) As InkMap
-            Dim map As New InkMap(bmp.Width, bmp.Height) With {.DpiX = bmp.HorizontalResolution, .DpiY = bmp.VerticalResolution}
-            Dim rect As New Rectangle(0, 0, bmp.Width, bmp.Height)
-            If bmp.PixelFormat = PixelFormat.Format1bppIndexed Then
-                Dim inkBit As Integer = If(bmp.Palette.Entries(1).GetBrightness() < 0.5, 1, 0)
-                Dim data As BitmapData = bmp.LockBits(rect, ImageLockMode.ReadOnly, PixelFormat.Format1bppIndexed)
-                Dim row(data.Stride - 1) As Byte
-                For y As Integer = 0 To bmp.Height - 1
-                    Marshal.Copy(data.Scan0 + y * data.Stride, row, 0, data.Stride)
-                    For x As Integer = 0 To bmp.Width - 1
-                        If ((row(x >> 3) >> (7 - (x And 7))) And 1) = inkBit Then map.Ink(y * map.Width + x) = 1
-                    Next
-                Next
-                bmp.UnlockBits(data)
-            Else
-                Dim data As BitmapData = bmp.LockBits(rect, ImageLockMode.ReadOnly, PixelFormat.Format32bppArgb)
-                Dim row(bmp.Width - 1) As Integer
-                For y As Integer = 0 To bmp.Height - 1
-                    Marshal.Copy(data.Scan0 + y * data.Stride, row, 0, bmp.Width)
-                    For x As Integer = 0 To bmp.Width - 1
-                        Dim c As Integer = row(x)
-                        Dim luma As Integer = (((c >> 16) And 255) * 299 + ((c >> 8) And 255) * 587 + (c And 255) * 114) \ 1000
-                        ' Transparent pixels count as paper.
-                        If luma < 128 AndAlso ((c >> 24) And 255) >= 128 Then map.Ink(y * map.Width + x) = 1
-                    Next
-                Next
-                bmp.UnlockBits(data)
-            End If
+            Dim argb(bmp.Width * bmp.Height - 1) As Integer
+            Dim data As BitmapData = bmp.LockBits(New Rectangle(Point.Empty, bmp.Size), ImageLockMode.ReadOnly, PixelFormat.Format32bppArgb)
+            Marshal.Copy(data.Scan0, argb, 0, argb.Length)
+            bmp.UnlockBits(data)
+            Return FromArgb(argb, bmp.Width, bmp.Height, bmp.HorizontalResolution, bmp.VerticalResolution)
+        End Function
+        Public Shared Function FromArgb(ByVal argb() As Integer, ByVal w As Integer, ByVal h As Integer, ByVal dpiX As Single, ByVal dpiY As Single) As InkMap
+            Dim map As New InkMap(w, h) With {.DpiX = dpiX, .DpiY = dpiY}
+            For i As Integer = 0 To argb.Length - 1
+                Dim c As Integer = argb(i)
+                ' Transparent pixels count as paper.
+                If (((c >> 16) And 255) * 299 + ((c >> 8) And 255) * 587 + (c And 255) * 114) < 128000 AndAlso ((c >> 24) And 255) >= 128 Then map.Ink(i) = 1
+            Next
             Return map
         End Function
-
-        ''' <summary>A 1 bpp bitmap (black ink on white) of the map, with its resolution.</summary>
+        ''' <summary>A 1 bpp bitmap (palette: 0 white, 1 black) of the map, with its resolution.</summary>
         Public Function ToBitmap() As Bitmap
             Dim bmp As New Bitmap(Width, Height, PixelFormat.Format1bppIndexed)
             Dim palette As ColorPalette = bmp.Palette
-            palette.Entries(0) = Color.Black
-            palette.Entries(1) = Color.White
+            palette.Entries(0) = Color.White
+            palette.Entries(1) = Color.Black
             bmp.Palette = palette
             If DpiX > 0 AndAlso DpiY > 0 Then bmp.SetResolution(DpiX, DpiY)
             Dim data As BitmapData = bmp.LockBits(New Rectangle(0, 0, Width, Height), ImageLockMode.WriteOnly, PixelFormat.Format1bppIndexed)
             For y As Integer = 0 To Height - 1
-                Marshal.Copy(PackRow(y, False, data.Stride), 0, data.Scan0 + y * data.Stride, data.Stride)
+                Dim row() As Byte = PackRow(y)
+                Marshal.Copy(row, 0, data.Scan0 + y * data.Stride, row.Length)
             Next
             bmp.UnlockBits(data)
             Return bmp
         End Function
-
-        ''' <summary>One row packed 8 pixels a byte, most significant bit first.</summary>
-        Public Function PackRow(ByVal y As Integer, ByVal inkIsOne As Boolean, ByVal length As Integer) As Byte()
-            Dim row(length - 1) As Byte
+        ''' <summary>One row, 8 pixels a byte, most significant bit first, 1 for ink.</summary>
+        Public Function PackRow(ByVal y As Integer) As Byte()
+            Dim row((Width + 7) \ 8 - 1) As Byte
             For x As Integer = 0 To Width - 1
-                If (Ink(y * Width + x) = 1) = inkIsOne Then row(x >> 3) = row(x >> 3) Or CByte(&H80 >> (x And 7))
+                If Ink(y * Width + x) = 1 Then row(x >> 3) = row(x >> 3) Or CByte(&H80 >> (x And 7))
             Next
-            If Not inkIsOne Then
-                ' The padding bits past the last pixel are paper too.
-                For x As Integer = Width To length * 8 - 1
-                    row(x >> 3) = row(x >> 3) Or CByte(&H80 >> (x And 7))
-                Next
-            End If
             Return row
         End Function
     End Class
@@ -209,56 +180,34 @@ Namespace Atalasoft.Imaging.Codec
                 Return pages
             End Using
         End Function
-
         Private Function ReadPage(ByVal tif As Tiff) As Bitmap
             Dim w As Integer = tif.GetField(TiffTag.IMAGEWIDTH)(0).ToInt()
             Dim h As Integer = tif.GetField(TiffTag.IMAGELENGTH)(0).ToInt()
-            Dim bits As Integer = FieldOr(tif, TiffTag.BITSPERSAMPLE, 1)
-            Dim samples As Integer = FieldOr(tif, TiffTag.SAMPLESPERPIXEL, 1)
-            Dim photo As Integer = FieldOr(tif, TiffTag.PHOTOMETRIC, Photometric.MINISWHITE)
-            Dim bmp As Bitmap
-            If bits = 1 AndAlso samples = 1 AndAlso (photo = Photometric.MINISWHITE OrElse photo = Photometric.MINISBLACK) Then
+            Dim raster(w * h - 1) As Integer
+            If Not tif.ReadRGBAImageOriented(w, h, raster, Orientation.TOPLEFT) Then Throw New IOException("Unsupported TIFF page")
+            ' LibTiff packs A,B,G,R from the high byte down; GDI+ wants A,R,G,B.
+            For i As Integer = 0 To raster.Length - 1
+                Dim v As Integer = raster(i)
+                raster(i) = (v And &HFF00FF00) Or ((v And &HFF) << 16) Or ((v >> 16) And &HFF)
+            Next
+            Dim dpi() As Single = {Field(tif, TiffTag.XRESOLUTION), Field(tif, TiffTag.YRESOLUTION)}
+            If Field(tif, TiffTag.RESOLUTIONUNIT) = ResUnit.CENTIMETER Then dpi = {dpi(0) * 2.54F, dpi(1) * 2.54F}
+            If Field(tif, TiffTag.BITSPERSAMPLE) <= 1 AndAlso Field(tif, TiffTag.SAMPLESPERPIXEL) <= 1 Then
                 ' Bilevel pages stay 1 bpp: a 300 DPI letter page is 1 MB instead of 34 MB.
-                Dim map As New InkMap(w, h)
-                Dim inkBit As Integer = If(photo = Photometric.MINISWHITE, 1, 0)
-                Dim row(tif.ScanlineSize() - 1) As Byte
-                For y As Integer = 0 To h - 1
-                    tif.ReadScanline(row, y)
-                    For x As Integer = 0 To w - 1
-                        If ((row(x >> 3) >> (7 - (x And 7))) And 1) = inkBit Then map.Ink(y * w + x) = 1
-                    Next
-                Next
-                bmp = map.ToBitmap()
-            Else
-                Dim raster(w * h - 1) As Integer
-                If Not tif.ReadRGBAImageOriented(w, h, raster, Orientation.TOPLEFT) Then Throw New IOException("Unsupported TIFF page")
-                ' LibTiff packs A,B,G,R from the high byte down; GDI+ wants A,R,G,B.
-                For i As Integer = 0 To raster.Length - 1
-                    Dim v As Integer = raster(i)
-                    raster(i) = (v And &HFF00FF00) Or ((v And &HFF) << 16) Or ((v >> 16) And &HFF)
-                Next
-                bmp = New Bitmap(w, h, PixelFormat.Format32bppArgb)
-                Dim data As BitmapData = bmp.LockBits(New Rectangle(0, 0, w, h), ImageLockMode.WriteOnly, PixelFormat.Format32bppArgb)
-                For y As Integer = 0 To h - 1
-                    Marshal.Copy(raster, y * w, data.Scan0 + y * data.Stride, w)
-                Next
-                bmp.UnlockBits(data)
+                Return InkMap.FromArgb(raster, w, h, dpi(0), dpi(1)).ToBitmap()
             End If
-            Dim res As FieldValue() = tif.GetField(TiffTag.XRESOLUTION)
-            If res IsNot Nothing AndAlso res(0).ToFloat() > 0 Then
-                Dim perInch As Single = If(FieldOr(tif, TiffTag.RESOLUTIONUNIT, ResUnit.INCH) = ResUnit.CENTIMETER, 2.54F, 1.0F)
-                Dim yres As FieldValue() = tif.GetField(TiffTag.YRESOLUTION)
-                Dim dpiY As Single = If(yres Is Nothing OrElse yres(0).ToFloat() <= 0, res(0).ToFloat(), yres(0).ToFloat()) * perInch
-                bmp.SetResolution(res(0).ToFloat() * perInch, dpiY)
-            End If
+            Dim bmp As New Bitmap(w, h, PixelFormat.Format32bppArgb)
+            Dim data As BitmapData = bmp.LockBits(New Rectangle(0, 0, w, h), ImageLockMode.WriteOnly, PixelFormat.Format32bppArgb)
+            Marshal.Copy(raster, 0, data.Scan0, raster.Length)
+            bmp.UnlockBits(data)
+            If dpi(0) > 0 AndAlso dpi(1) > 0 Then bmp.SetResolution(dpi(0), dpi(1))
             Return bmp
         End Function
-
-        Private Function FieldOr(ByVal tif As Tiff, ByVal tag As TiffTag, ByVal fallback As Integer) As Integer
+        ''' <summary>A tag's first value, 0 when the page has none.</summary>
+        Private Function Field(ByVal tif As Tiff, ByVal tag As TiffTag) As Single
             Dim v As FieldValue() = tif.GetField(tag)
-            Return If(v Is Nothing, fallback, v(0).ToInt())
+            Return If(v Is Nothing, 0, v(0).ToFloat())
         End Function
-
         ''' <summary>Writes the pages as one bilevel TIFF, one directory per page.</summary>
         Public Sub Write(ByVal fileName As String, ByVal pages As IList(Of AtalaImage), ByVal encoder As TiffEncoder)
             Dim comp As Compression = If(encoder IsNot Nothing AndAlso encoder.Compression = TiffCompression.NoCompression, Compression.NONE, Compression.CCITTFAX4)
@@ -273,8 +222,6 @@ Namespace Atalasoft.Imaging.Codec
                         tif.SetField(TiffTag.SAMPLESPERPIXEL, 1)
                         tif.SetField(TiffTag.COMPRESSION, comp)
                         tif.SetField(TiffTag.PHOTOMETRIC, Photometric.MINISWHITE)
-                        tif.SetField(TiffTag.FILLORDER, FillOrder.MSB2LSB)
-                        tif.SetField(TiffTag.PLANARCONFIG, PlanarConfig.CONTIG)
                         tif.SetField(TiffTag.ROWSPERSTRIP, map.Height)
                         If map.DpiX > 0 AndAlso map.DpiY > 0 Then
                             tif.SetField(TiffTag.XRESOLUTION, map.DpiX)
@@ -283,7 +230,7 @@ Namespace Atalasoft.Imaging.Codec
                         End If
                         tif.SetField(TiffTag.PAGENUMBER, page, pages.Count)
                         For y As Integer = 0 To map.Height - 1
-                            tif.WriteScanline(map.PackRow(y, True, (map.Width + 7) \ 8), y)
+                            tif.WriteScanline(map.PackRow(y), y)
                         Next
                         tif.WriteDirectory()
                     Next
@@ -313,7 +260,6 @@ Namespace Atalasoft.Imaging.ImageProcessing.Document
     Public Class DocumentDespeckleCommand
         ''' <summary>When False only 1 bpp pages are accepted, as bilevel is what the command is for.</summary>
         Public ApplyToAnyPixelFormat As Boolean
-
         Public Function Apply(ByVal image As AtalaImage) As ImageResults
             If Not ApplyToAnyPixelFormat AndAlso image.Pixels.PixelFormat <> PixelFormat.Format1bppIndexed Then
                 Throw New ArgumentException("The image is not 1 bpp; set ApplyToAnyPixelFormat.")
@@ -324,15 +270,6 @@ Namespace Atalasoft.Imaging.ImageProcessing.Document
             Dim speck As Integer = Math.Max(1, CInt(Math.Round(If(map.DpiX > 0, map.DpiX, 300) / 100)))
             Dim reach As Integer = speck * 2
             Dim tiny As Integer = (speck * speck) \ 4
-            ' Integral image of the ink, to count the ink around a component in constant time.
-            Dim sum((w + 1) * (h + 1) - 1) As Integer
-            For y As Integer = 0 To h - 1
-                Dim rowSum As Integer = 0
-                For x As Integer = 0 To w - 1
-                    rowSum += map.Ink(y * w + x)
-                    sum((y + 1) * (w + 1) + x + 1) = sum(y * (w + 1) + x + 1) + rowSum
-                Next
-            Next
             Dim seen(w * h - 1) As Boolean
             Dim queue(w * h - 1) As Integer
             For start As Integer = 0 To w * h - 1
@@ -360,9 +297,13 @@ Namespace Atalasoft.Imaging.ImageProcessing.Document
                 End While
                 Dim remove As Boolean = tail <= tiny
                 If Not remove AndAlso x1 - x0 < speck AndAlso y1 - y0 < speck Then
-                    Dim ax As Integer = Math.Max(0, x0 - reach), ay As Integer = Math.Max(0, y0 - reach)
-                    Dim bx As Integer = Math.Min(w, x1 + reach + 1), by As Integer = Math.Min(h, y1 + reach + 1)
-                    Dim around As Integer = sum(by * (w + 1) + bx) - sum(ay * (w + 1) + bx) - sum(by * (w + 1) + ax) + sum(ay * (w + 1) + ax)
+                    ' Isolated when all the ink within reach of its box is its own.
+                    Dim around As Integer = 0
+                    For ny As Integer = Math.Max(0, y0 - reach) To Math.Min(h - 1, y1 + reach)
+                        For nx As Integer = Math.Max(0, x0 - reach) To Math.Min(w - 1, x1 + reach)
+                            around += map.Ink(ny * w + nx)
+                        Next
+                    Next
                     remove = (around = tail)
                 End If
                 If remove Then
@@ -414,7 +355,6 @@ Namespace Atalasoft.Imaging.ImageProcessing.Document
             Next
             Return New AutoDeskewResults With {.Image = New AtalaImage(turned.ToBitmap())}
         End Function
-
         ''' <summary>The angle (degrees, y pointing down) in [from, upTo] whose projection is sharpest.</summary>
         Private Shared Function BestAngle(ByVal xs As List(Of Integer), ByVal ys As List(Of Integer), ByVal w As Integer, ByVal h As Integer,
                                           ByVal from As Double, ByVal upTo As Double, ByVal stepSize As Double) As Double
