@@ -201,6 +201,7 @@ Public Class AtalasoftTests
             view.RotateDocument(DocumentRotation.Rotate90)
             view.ScrollPosition = New Point(-300, -50)
             box.Selected = False
+            ' Turned clockwise, page point (500, 450) shows at (2200 - 450, 500) of the turned page.
             ClickAt(view, 2200 - 450, 500, 300, 50)
             Assert.True(box.Selected)
             Assert.Equal(New RectangleF(350, 360, 800, 200), box.Bounds)
@@ -240,7 +241,7 @@ Public Class AtalasoftTests
         Return New Point(CInt(x * view.Zoom) + view.ScrollPosition.X, CInt(y * view.Zoom) + view.ScrollPosition.Y)
     End Function
 
-    ''' <summary>A click at a screen point, less the scroll offset already applied.</summary>
+    ''' <summary>A click at a point of the page as turned on screen (page pixels), the view scrolled by scrollX, scrollY.</summary>
     Private Shared Sub ClickAt(ByVal view As AnnotateViewer, ByVal x As Single, ByVal y As Single, ByVal scrollX As Integer, ByVal scrollY As Integer)
         Dim p As New Point(CInt(x * view.Zoom) - scrollX, CInt(y * view.Zoom) - scrollY)
         CallPrivate(view, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, p.X, p.Y, 0))
