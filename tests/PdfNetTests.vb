@@ -1,0 +1,321 @@
+Imports System.IO
+Imports System.Linq
+Imports System.Drawing.Imaging
+Imports System.Runtime.Serialization
+Imports PdfSharp.Drawing
+Imports PdfSharp.Pdf
+Imports PdfSharp.Pdf.IO
+Imports pdftron.Common
+Imports pdftron.PDF
+Imports Xunit
+
+''' <summary>
+''' The PDFNet stand-in (stubs/PDFNet): reading, rendering and writing PDFs, and the program's
+''' conversions that use it. Test files are made at run time: PDFs with PDFsharp, multi-page TIFFs
+''' with ImageMagick's convert.
+''' </summary>
+Public Class PdfNetTests
+    ' The source PDF's outline as Outline() prints it: title, then ">" and the target page (0: none).
+    Private Const SourceOutline As String =
+        "Chapter 1 >1" & vbLf & "  Section 1.1 >2" & vbLf & "    Part 1.1.a >3" & vbLf & "  Section 1.2 >3" & vbLf &
+        "Chapitre 2 – Résumé >2" & vbLf & "Notes >0" & vbLf & "keywords=ssn, batch 7"
+
+#Region "Reading and rendering"
+    <Fact>
+    Public Sub PdfDocCountsAndWalksThePages()
+        Dim strPdf As String = MakeSourcePdf(NewFolder("PdfNetPages"))
+        ' The program builds paths with "\" after the folder.
+        Dim doc As New PDFDoc(Path.GetDirectoryName(strPdf) & "\x.pdf")
+        doc.InitSecurityHandler()
+        Assert.Equal(3, doc.GetPageCount())
+        Dim indexes As New List(Of Integer)
+        Dim itr As PageIterator = doc.GetPageIterator()
+        While itr.HasNext()
+            indexes.Add(itr.Current().GetIndex())
+            Assert.Equal(1.0, itr.Current().GetUserUnitSize())
+            itr.Next()
+        End While
+        Assert.Equal({1, 2, 3}, indexes.ToArray())
+        Assert.Equal(2, doc.GetPage(2).GetIndex())
+        Assert.Throws(Of PDFNetException)(Function() doc.GetPage(4))
+    End Sub
+
+    <Fact>
+    Public Sub ExportRendersThatPageAt300DpiIntoANewFolder()
+        Dim strFolder As String = NewFolder("PdfNetExport")
+        Dim doc As New PDFDoc(MakeSourcePdf(strFolder))
+        Dim draw As New PDFDraw
+        draw.SetDPI(300)
+        Dim strTif As String = strFolder & "\out\sub\x_2.tif"
+        draw.Export(doc.GetPage(2), strTif, "TIFF")
+        Using bmp As New Bitmap(strTif.Replace("\"c, "/"c))
+            Assert.Equal(New Size(2550, 3300), bmp.Size)
+            ' Page n has a black square 144 * (n - 1) points from the left: page 2's is there.
+            Assert.True(IsDark(bmp, (72 + 144 + 50) * 300 \ 72, (72 + 50) * 300 \ 72))
+            Assert.False(IsDark(bmp, (72 + 50) * 300 \ 72, (72 + 50) * 300 \ 72))
+        End Using
+        ' Exporting again replaces the file.
+        draw.SetDPI(72)
+        draw.Export(doc.GetPage(1), strTif, "TIFF")
+        Using bmp As New Bitmap(strTif.Replace("\"c, "/"c))
+            Assert.Equal(New Size(612, 792), bmp.Size)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MissingOrUnreadablePdfThrowsPDFNetException()
+        Dim strFolder As String = NewFolder("PdfNetBad")
+        File.WriteAllText(Path.Combine(strFolder, "bad.pdf"), "not a PDF")
+        Assert.Throws(Of PDFNetException)(Function() New PDFDoc(Path.Combine(strFolder, "none.pdf")))
+        Assert.Throws(Of PDFNetException)(Function() New PDFDoc(Path.Combine(strFolder, "bad.pdf")))
+    End Sub
+
+    <Fact>
+    Public Sub BookmarksReadAsATreeWithTargetPages()
+        Dim doc As New PDFDoc(MakeSourcePdf(NewFolder("PdfNetBookmarks")))
+        Assert.Equal("ssn, batch 7", doc.GetDocInfo().GetKeywords())
+        Dim ch1 As Bookmark = doc.GetFirstBookmark()
+        Assert.Equal("Chapter 1", ch1.GetTitle())
+        Assert.True(ch1.HasChildren())
+        Dim sec11 As Bookmark = ch1.GetFirstChild()
+        Assert.Equal("Section 1.1", sec11.GetTitle())
+        Assert.Equal(2, sec11.GetAction().GetDest().GetPage().GetIndex())
+        Assert.Equal("Chapter 1", sec11.GetParent().GetTitle())
+        Assert.False(sec11.GetNext().GetNext().IsValid())
+        Assert.False(ch1.GetParent().IsValid())
+        Dim notes As Bookmark = ch1.GetNext().GetNext()
+        Assert.Equal("Notes", notes.GetTitle())
+        Assert.False(notes.GetAction().IsValid())
+        Assert.False(notes.GetNext().IsValid())
+        Assert.Equal("Part 1.1.a", ch1.Find("Part 1.1.a").GetTitle())
+        Assert.False(ch1.Find("Chapter 9").IsValid())
+    End Sub
+
+    <Fact>
+    Public Sub BookmarksFollowGoToActionsAndNamedDestinations()
+        ' Outline items as other PDF writers make them, built from raw dictionaries: a GoTo action,
+        ' a name in the /Dests name tree and a name in the catalog's /Dests.
+        Dim pdf As New PdfDocument()
+        For n As Integer = 1 To 3
+            pdf.AddPage()
+        Next
+        Dim catalog As PdfDictionary = pdf.Internals.Catalog
+        Dim root As PdfDictionary = NewObject(pdf)
+        Dim items() As PdfDictionary = {NewObject(pdf), NewObject(pdf), NewObject(pdf)}
+        Dim action As New PdfDictionary(pdf)
+        action.Elements.SetName("/S", "/GoTo")
+        action.Elements("/D") = New PdfArray(pdf, pdf.Pages(2).Reference, New PdfName("/Fit"))
+        items(0).Elements("/A") = action
+        items(1).Elements("/Dest") = New PdfString("chap2")
+        items(2).Elements("/Dest") = New PdfName("/old")
+        Dim tree As New PdfDictionary(pdf), names As New PdfDictionary(pdf), dests As New PdfDictionary(pdf), old As New PdfDictionary(pdf)
+        tree.Elements("/Names") = New PdfArray(pdf, New PdfString("chap2"), New PdfArray(pdf, pdf.Pages(1).Reference, New PdfName("/Fit")))
+        names.Elements("/Dests") = tree
+        catalog.Elements("/Names") = names
+        old.Elements("/D") = New PdfArray(pdf, pdf.Pages(0).Reference, New PdfName("/Fit"))
+        dests.Elements("/old") = old
+        catalog.Elements("/Dests") = dests
+        For i As Integer = 0 To 2
+            items(i).Elements.SetString("/Title", "Item " & (i + 1))
+            items(i).Elements.SetReference("/Parent", root)
+            If i < 2 Then items(i).Elements.SetReference("/Next", items(i + 1))
+        Next
+        root.Elements.SetReference("/First", items(0))
+        root.Elements.SetReference("/Last", items(2))
+        catalog.Elements.SetReference("/Outlines", root)
+        Dim strPdf As String = Path.Combine(NewFolder("PdfNetDests"), "d.pdf")
+        pdf.Save(strPdf)
+
+        Dim doc As New PDFDoc(strPdf)
+        Dim pages As New List(Of String)
+        Dim bm As Bookmark = doc.GetFirstBookmark()
+        While bm.IsValid()
+            pages.Add(bm.GetTitle() & " >" & bm.GetAction().GetDest().GetPage().GetIndex())
+            bm = bm.GetNext()
+        End While
+        Assert.Equal({"Item 1 >3", "Item 2 >2", "Item 3 >1"}, pages.ToArray())
+    End Sub
+#End Region
+
+#Region "Writing"
+    <Fact>
+    Public Sub ConversionTIFF2PDFWritesEachFrameWithTheSourceBookmarks()
+        Dim strFolder As String = NewFolder("PdfNetTiff2Pdf")
+        MakeSourcePdf(strFolder)
+        MakeTiff(Path.Combine(strFolder, "x.masked.tif"))
+        Dim conv As New clsConversion
+        conv.TIFF2PDF(strFolder & "\x.masked.tif", 3)
+        Dim strOut As String = Path.Combine(strFolder, "x.masked.pdf")
+        AssertFramesArePages(strOut)
+        Assert.Equal(SourceOutline, Outline(strOut))
+    End Sub
+
+    <Fact>
+    Public Sub RefleshCreateBookMarkCopiesBookmarksAndKeywords()
+        Dim strFolder As String = NewFolder("PdfNetReflesh")
+        MakeSourcePdf(strFolder)
+        ' As the form saves: clsRevConvPdf writes the PDF, which is then named "x.masked.pdf".
+        MakeTiff(Path.Combine(strFolder, "x.masked-r.tif"))
+        Call New clsRevConvPdf().TIFF2PDF2(strFolder & "\x.masked-r.tif", 3)
+        File.Move(Path.Combine(strFolder, "x.masked-r.pdf"), Path.Combine(strFolder, "x.masked.pdf"))
+        ' CreateBookMark uses no state of the form, so the form need not be built.
+        Dim form As Object = FormatterServices.GetUninitializedObject(GetType(frmIMask_Reflesh))
+        CallPrivate(form, "CreateBookMark", strFolder & "\x.pdf", strFolder & "\x.masked.pdf")
+        Dim strOut As String = Path.Combine(strFolder, "x.masked.pdf")
+        AssertFramesArePages(strOut)
+        Assert.Equal(SourceOutline, Outline(strOut))
+    End Sub
+
+    <Fact>
+    Public Sub ThreadConversionTIFF2PDFWritesEachFrame()
+        Dim strFolder As String = NewFolder("PdfNetThreadTiff2Pdf")
+        MakeTiff(Path.Combine(strFolder, "y.masked.tif"))
+        Call New clsThreadConversion().TIFF2PDF(strFolder & "\y.masked.tif", 3)
+        AssertFramesArePages(Path.Combine(strFolder, "y.masked.pdf"))
+    End Sub
+
+    <Fact>
+    Public Sub SavingTwiceOverTheOpenedFileKeepsOneCopyOfEachChange()
+        Dim strPdf As String = MakeSourcePdf(NewFolder("PdfNetResave"))
+        Dim doc As New PDFDoc(strPdf)
+        doc.Save(strPdf, pdftron.SDF.SDFDoc.SaveOptions.e_linearized)
+        Dim bm As Bookmark = Bookmark.Create(doc, "Added")
+        doc.GetFirstBookmark().Find("Section 1.2").AddChild(bm)
+        bm.SetAction(pdftron.PDF.Action.CreateGoto(Destination.CreateFit(doc.GetPage(1))))
+        doc.GetDocInfo().SetKeywords("new")
+        doc.Save(strPdf, pdftron.SDF.SDFDoc.SaveOptions.e_linearized)
+        Assert.Equal(SourceOutline.Replace("  Section 1.2 >3" & vbLf, "  Section 1.2 >3" & vbLf & "    Added >1" & vbLf).Replace("ssn, batch 7", "new"), Outline(strPdf))
+    End Sub
+#End Region
+
+#Region "PDF to TIFF conversions (these also need the Atalasoft and OCR stand-ins)"
+    <Fact>
+    Public Sub ThreadConversionGetTiffPDFTronMakesOne3PageTiff()
+        Dim strFolder As String = NewFolder("PdfNetThreadGetTiff")
+        MakeSourcePdf(strFolder)
+        Dim blnLoad1st As Boolean = Load1stFile, intAddF As Integer = AddFIndex, intNoD As Integer = strTIFFNoD
+        Dim arryF() As String = CType(arryAllF.Clone(), String()), blnXml As Boolean = bFirstXmlGenerated, blnCancel As Boolean = bCanncelled
+        Try
+            bCanncelled = False
+            Using New MessageBoxAnswerer()
+                Call New clsThreadConversion().GetTiffPDFTron(strFolder & "\x.pdf")
+            End Using
+            Assert.Equal({"x.tif"}, Directory.GetFiles(Path.Combine(strFolder, "temp"), "*.tif").Select(Function(f) Path.GetFileName(f)).ToArray())
+            AssertTiffOf3PagesAt300Dpi(Path.Combine(strFolder, "temp", "x.tif"))
+        Finally
+            Load1stFile = blnLoad1st : AddFIndex = intAddF : strTIFFNoD = intNoD
+            arryAllF = arryF : bFirstXmlGenerated = blnXml : bCanncelled = blnCancel
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ConversionGetTiffPDFTronMakesOne3PageTiff()
+        Dim strFolder As String = NewFolder("PdfNetConvGetTiff")
+        MakeSourcePdf(strFolder)
+        ' The TIFF goes to <temp>IRedactTemp/<folder name>/<file name>/.
+        Dim strTiffFolder As String = Path.Combine(Path.GetTempPath(), "IRedactTemp", "PdfNetConvGetTiff", "x")
+        If Directory.Exists(strTiffFolder) Then Directory.Delete(strTiffFolder, True)
+        Call New clsConversion().GetTiffPDFTron(strFolder & "\x.pdf")
+        Assert.Equal({"x.tif"}, Directory.GetFiles(strTiffFolder, "*.tif").Select(Function(f) Path.GetFileName(f)).ToArray())
+        AssertTiffOf3PagesAt300Dpi(Path.Combine(strTiffFolder, "x.tif"))
+    End Sub
+#End Region
+
+#Region "Helpers"
+    ''' <summary>
+    ''' Writes folder/x.pdf: three Letter pages, page n with a black square 144 * (n - 1) points
+    ''' from the left, nested bookmarks with target pages, one without, and keywords.
+    ''' </summary>
+    Private Function MakeSourcePdf(ByVal strFolder As String) As String
+        Dim doc As New PdfDocument()
+        For n As Integer = 1 To 3
+            Dim page As PdfPage = doc.AddPage()
+            page.Width = PdfSharp.Drawing.XUnit.FromPoint(612) : page.Height = PdfSharp.Drawing.XUnit.FromPoint(792)
+            Using gfx As XGraphics = XGraphics.FromPdfPage(page)
+                gfx.DrawRectangle(XBrushes.Black, 72 + 144 * (n - 1), 72, 100, 100)
+            End Using
+        Next
+        Dim ch1 As PdfOutline = doc.Outlines.Add("Chapter 1", doc.Pages(0), True)
+        ch1.Outlines.Add("Section 1.1", doc.Pages(1), True).Outlines.Add("Part 1.1.a", doc.Pages(2), False)
+        ch1.Outlines.Add("Section 1.2", doc.Pages(2), False)
+        doc.Outlines.Add("Chapitre 2 – Résumé", doc.Pages(1), False)
+        doc.Outlines.Add("Notes", Nothing, False)
+        doc.Info.Keywords = "ssn, batch 7"
+        Dim strPdf As String = Path.Combine(strFolder, "x.pdf")
+        doc.Save(strPdf)
+        Return strPdf
+    End Function
+
+    ''' <summary>A 3-frame bitonal Group 4 TIFF, 850 x 1100, frame n with a black square 250 * (n - 1) pixels from the left.</summary>
+    Private Sub MakeTiff(ByVal strTif As String)
+        Dim args As New List(Of String)
+        For n As Integer = 1 To 3
+            args.Add(String.Format("( -size 850x1100 xc:white -fill black -draw ""rectangle {0},100 {1},250"" )", 100 + 250 * (n - 1), 250 + 250 * (n - 1)))
+        Next
+        Using proc As Process = Process.Start(New ProcessStartInfo("convert", String.Join(" ", args) & " -monochrome -compress Group4 """ & strTif & """") With {.UseShellExecute = False})
+            proc.WaitForExit()
+            Assert.Equal(0, proc.ExitCode)
+        End Using
+    End Sub
+
+    ''' <summary>The PDF has 3 pages, each showing its frame of MakeTiff's TIFF (placed 612 x 794 at the origin).</summary>
+    Private Sub AssertFramesArePages(ByVal strPdf As String)
+        Dim doc As New PDFDoc(strPdf)
+        Assert.Equal(3, doc.GetPageCount())
+        Dim draw As New PDFDraw
+        draw.SetDPI(72)
+        For n As Integer = 1 To 3
+            Dim strTif As String = Path.Combine(Path.GetDirectoryName(strPdf), "check.tif")
+            draw.Export(doc.GetPage(n), strTif, "TIFF")
+            Using bmp As New Bitmap(strTif)
+                For m As Integer = 1 To 3
+                    ' Frame pixel (x, y) lands at (x * 612 / 850, y * 794 / 1100 - 2) on the page.
+                    Assert.Equal(m = n, IsDark(bmp, (175 + 250 * (m - 1)) * 612 \ 850, 175 * 794 \ 1100 - 2))
+                Next
+            End Using
+        Next
+    End Sub
+
+    Private Sub AssertTiffOf3PagesAt300Dpi(ByVal strTif As String)
+        Using bmp As New Bitmap(strTif)
+            Assert.Equal(3, bmp.GetFrameCount(FrameDimension.Page))
+            For n As Integer = 0 To 2
+                bmp.SelectActiveFrame(FrameDimension.Page, n)
+                ' A Letter page at 300 DPI, give or take what deskewing trims or adds.
+                Assert.InRange(bmp.Width, 2500, 2600)
+                Assert.InRange(bmp.Height, 3250, 3350)
+            Next
+        End Using
+    End Sub
+
+    Private Function NewObject(ByVal pdf As PdfDocument) As PdfDictionary
+        Dim dict As New PdfDictionary(pdf)
+        pdf.Internals.AddObject(dict)
+        Return dict
+    End Function
+
+    Private Function IsDark(ByVal bmp As Bitmap, ByVal x As Integer, ByVal y As Integer) As Boolean
+        Return bmp.GetPixel(x, y).GetBrightness() < 0.5
+    End Function
+
+    ''' <summary>The PDF's outline as PDFsharp reads it, one line per bookmark, then its keywords.</summary>
+    Private Function Outline(ByVal strPdf As String) As String
+        Dim doc As PdfDocument = PdfReader.Open(strPdf, PdfDocumentOpenMode.Modify)
+        Dim lines As New List(Of String)
+        AddOutlines(doc, doc.Outlines, "", lines)
+        lines.Add("keywords=" & doc.Info.Keywords)
+        Return String.Join(vbLf, lines)
+    End Function
+
+    Private Sub AddOutlines(ByVal doc As PdfDocument, ByVal outlines As PdfOutlineCollection, ByVal strIndent As String, ByVal lines As List(Of String))
+        For Each item As PdfOutline In outlines
+            Dim intPage As Integer = 0
+            For i As Integer = 0 To doc.PageCount - 1
+                If item.DestinationPage IsNot Nothing AndAlso item.DestinationPage.Reference.ObjectID.Equals(doc.Pages(i).Reference.ObjectID) Then intPage = i + 1
+            Next
+            lines.Add(strIndent & item.Title & " >" & intPage)
+            AddOutlines(doc, item.Outlines, strIndent & "  ", lines)
+        Next
+    End Sub
+#End Region
+End Class
