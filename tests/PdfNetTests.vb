@@ -63,6 +63,25 @@ Public Class PdfNetTests
     End Sub
 
     <Fact>
+    Public Sub PdfProtectedByAnOwnerPasswordStillReadsAndRenders()
+        Dim strFolder As String = NewFolder("PdfNetOwnerPassword")
+        Dim pdf As PdfDocument = PdfReader.Open(MakeSourcePdf(strFolder), PdfDocumentOpenMode.Modify)
+        pdf.SecuritySettings.OwnerPassword = "owner"
+        pdf.SecuritySettings.PermitModifyDocument = False
+        pdf.Save(Path.Combine(strFolder, "locked.pdf"))
+        Dim doc As New PDFDoc(Path.Combine(strFolder, "locked.pdf"))
+        doc.InitSecurityHandler()
+        Assert.Equal(3, doc.GetPageCount())
+        Assert.Equal("Section 1.1", doc.GetFirstBookmark().GetFirstChild().GetTitle())
+        Dim draw As New PDFDraw
+        draw.SetDPI(72)
+        draw.Export(doc.GetPage(3), Path.Combine(strFolder, "p3.tif"), "TIFF")
+        Using bmp As New Bitmap(Path.Combine(strFolder, "p3.tif"))
+            Assert.True(IsDark(bmp, 72 + 288 + 50, 72 + 50))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub MissingOrUnreadablePdfThrowsPDFNetException()
         Dim strFolder As String = NewFolder("PdfNetBad")
         File.WriteAllText(Path.Combine(strFolder, "bad.pdf"), "not a PDF")

@@ -80,11 +80,17 @@ Namespace pdftron.PDF
         Public Sub New(ByVal fileName As String)
             Try
                 _file = NativePath(fileName)
-                _pdf = PdfReader.Open(New MemoryStream(File.ReadAllBytes(_file)), PdfDocumentOpenMode.Modify)
+                Dim bytes() As Byte = File.ReadAllBytes(_file)
+                Try
+                    _pdf = PdfReader.Open(New MemoryStream(bytes), PdfDocumentOpenMode.Modify)
+                Catch ex As PdfReaderException
+                    ' A file whose owner password forbids changes can still be read and rendered.
+                    _pdf = PdfReader.Open(New MemoryStream(bytes), PdfDocumentOpenMode.Import)
+                End Try
+                ReadOutlines(_pdf.Internals.Catalog.Elements.GetDictionary("/Outlines"), Nothing, _bookmarks, New HashSet(Of PdfDictionary))
             Catch ex As Exception
                 Throw New Common.PDFNetException("Cannot open PDF " & fileName & ": " & ex.Message, ex)
             End Try
-            ReadOutlines(_pdf.Internals.Catalog.Elements.GetDictionary("/Outlines"), Nothing, _bookmarks, New HashSet(Of PdfDictionary))
         End Sub
 
         ''' <summary>PDFsharp decrypts on opening, so there is nothing left to do.</summary>
