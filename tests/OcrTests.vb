@@ -144,6 +144,14 @@ Public Class OcrTests
     End Sub
 
     <Fact>
+    Public Sub TResultLeavesAnEmptyProWhenTesseractFails()
+        Dim strDir As String = NewFolder("ocr-fail")
+        File.WriteAllText(strDir & "/doc.tif", "not an image")
+        Assert.Throws(Of IOException)(Sub() Call New IQOCRT32.clsTro().TResult(strDir & "\doc.tif", strDir, False, False, 0, 0))
+        Assert.Equal(0, New FileInfo(strDir & "/doc.pro").Length)
+    End Sub
+
+    <Fact>
     Public Sub LoadPROFileGivesMinusOneForWhatItCannotRead()
         Dim strDir As String = NewFolder("ocr-reader")
         Dim objCnc As New ClsCNC

@@ -90,10 +90,10 @@ Namespace IMaskAutozone
                 Next
             Next
 
-            ' Reading order: by page, line and place in the line.
-            For Each s In lstFound.Select(Function(t, i) New With {.Item = t, .Index = i}).OrderBy(Function(x) x.Item.Item1.PageNo).ThenBy(Function(x) x.Item.Item1.Line).ThenBy(Function(x) x.Item.Item2).ThenBy(Function(x) x.Index)
-                ret.Words.Add(s.Item.Item1)
-                ret.ConfidenceLevelofSuspect.Add(s.Item.Item1.Confidence)
+            ' Reading order: by page, line and place in the line (OrderBy keeps ties in kind order).
+            For Each t In lstFound.OrderBy(Function(x) x.Item1.PageNo).ThenBy(Function(x) x.Item1.Line).ThenBy(Function(x) x.Item2)
+                ret.Words.Add(t.Item1)
+                ret.ConfidenceLevelofSuspect.Add(t.Item1.Confidence)
             Next
             ret.NoOfieldsSuspects = ret.Words.Count
             ret.Status = "S"

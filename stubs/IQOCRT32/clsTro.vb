@@ -11,7 +11,8 @@
 '                                                      page, in reading order), its box in the
 '                                                      image's pixels, and tesseract's confidence
 '                                                      (0 to 100)
-' iQDataProvider.ClsCNC reads it back.
+' The PAGE records come first, then the WORD records in reading order. An empty file means the
+' OCR failed. iQDataProvider.ClsCNC reads it back.
 Imports System.IO
 Imports System.Linq
 Imports System.Net
