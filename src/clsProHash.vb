@@ -193,11 +193,14 @@ Public Class clsProHash
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Removes every entry whose key contains RemoveKey, such as all of one document's entries.
+    ''' </summary>
     Public Sub RemoveFromHash(ByVal RemoveKey As String)
         Try
-            For Each hashElem As DictionaryEntry In ProHT
+            For Each hashElem As DictionaryEntry In New Hashtable(ProHT)
                 If hashElem.Key.ToString.Contains(RemoveKey) = True Then
-                    ProHT.Remove(RemoveKey)
+                    ProHT.Remove(hashElem.Key)
                 End If
             Next
         Catch ex As Exception

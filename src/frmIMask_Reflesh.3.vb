@@ -511,9 +511,9 @@ Partial Public Class frmIMask_Reflesh
 
     End Sub
 
-    Private Sub AnnoteView_AnnotationMoved(ByVal sender As Object, ByVal e As Atalasoft.Annotate.AnnotationEventArgs) Handles AnnoteView.AnnotationMoved
+    Private Sub AnnoteView_AnnotationMoved(ByVal sender As Object, ByVal e As Atalasoft.Annotate.AnnotationEventArgs) Handles AnnoteView.AnnotationMoved, AnnoteView.AnnotationResized
         Try
-            ' A moved rectangle overwrites its entry under the same key, and its confidence is
+            ' A moved or resized rectangle overwrites its entry under the same key, and its confidence is
             ' reset to 90 with source "ManuallySelected".
             If e.Annotation.GetType().Name = "RectangleAnnotation" And e.Annotation.UserName.Length > 0 Then
                 Dim strData As String = ""
