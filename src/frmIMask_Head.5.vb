@@ -31,6 +31,12 @@ Partial Public Class frmIMask_Head
             ' missing, and nothing here catches it.
             .FileName = Application.StartupPath & "\" & HlpFileName
             .WindowStyle = ProcessWindowStyle.Normal
+            ' Mono's shell execute tries to run a document instead of opening it, so on Linux the
+            ' desktop's opener gets the file.
+            If Environment.OSVersion.Platform = PlatformID.Unix Then
+                .Arguments = """" & .FileName.Replace("\"c, "/"c) & """"
+                .FileName = "xdg-open"
+            End If
         End With
         p.Start()
     End Sub

@@ -8,7 +8,10 @@ Imports Xunit
 Public Module TestHelpers
     Private Const AnyMember As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic
 
+    ''' <summary>A field of obj; for a WithEvents field, the property VB makes of it.</summary>
     Public Function Field(ByVal obj As Object, ByVal strName As String) As Object
+        Dim p As PropertyInfo = obj.GetType().GetProperty(strName, AnyMember)
+        If p IsNot Nothing Then Return p.GetValue(obj, Nothing)
         Return obj.GetType().GetField(strName, AnyMember).GetValue(obj)
     End Function
 
@@ -47,6 +50,29 @@ Public Module TestHelpers
         Loop
         Return True
     End Function
+
+    ''' <summary>
+    ''' Runs act on the first visible form of type T (and of that type name, when given) once it
+    ''' opens, e.g. inside a ShowDialog that the code under test calls.
+    ''' </summary>
+    Public Sub WhenShown(Of T As Form)(ByVal act As Action(Of T), Optional ByVal strTypeName As String = Nothing)
+        Dim objTimer As New Timer With {.Interval = 100}
+        AddHandler objTimer.Tick, Sub(sender, e)
+                                      For Each f As Form In Application.OpenForms
+                                          If TypeOf f Is T AndAlso f.Visible AndAlso (strTypeName Is Nothing OrElse f.GetType().Name = strTypeName) Then
+                                              objTimer.Dispose()
+                                              act(CType(f, T))
+                                              Exit For
+                                          End If
+                                      Next
+                                  End Sub
+        objTimer.Start()
+    End Sub
+
+    ''' <summary>Presses OK on a common dialog (such as a FolderBrowserDialog) once it opens.</summary>
+    Public Sub WhenDialogShownPressOK()
+        WhenShown(Of Form)(Sub(dlg) dlg.Controls.OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick(), "DialogForm")
+    End Sub
 
     ''' <summary>A new empty folder for a test's files.</summary>
     Public Function NewFolder(ByVal strName As String) As String

@@ -1,0 +1,160 @@
+Imports System.IO
+Imports Xunit
+
+''' <summary>Options, About, Tips, Help and Exit, opened from the main window's buttons.</summary>
+Public Class DialogTests
+    Private Shared Function AppFile(ByVal strName As String) As String
+        Return Path.Combine(Application.StartupPath, strName)
+    End Function
+
+    Private Shared Function NewMainWindow() As frmIMask_Head
+        Dim frm As New frmIMask_Head
+        frm.Show()
+        Application.DoEvents()
+        Return frm
+    End Function
+
+    <Fact>
+    Public Sub MainWindowBehindTheGateOpensWithItsTabsAndStartupChecks()
+        Using mb As New MessageBoxAnswerer, frm As frmIMask_Head = NewMainWindow()
+            Dim tabs As TabControl = Field(frm, "TCTools")
+            Assert.Equal(New String() {"Files", "Verification", "Review", "Help"}, tabs.TabPages.Cast(Of TabPage).Select(Function(t) t.Text).ToArray)
+            Assert.Empty(mb.Texts)
+            Assert.False(ExitApp)
+            Assert.Equal("2026", strYear)
+            Assert.Equal(8, clsGlobal.sbInstruction.Count)
+            tabs.SelectedIndex = 3
+            Assert.True(CType(Field(frm, "pcToolTips"), PictureBox).Visible)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub OptionsSetTheKindsAndOutputsWriteTheYearAndDeactivateFindsNoLicence()
+        Dim strSettings As String = File.ReadAllText(AppFile("Settings.xml"))
+        Dim blnSaved() As Boolean = {blnSSN, blnEmailId, blnCountry, blnSaveAsPDF, blnSaveAsTIFF, blnCruiseMode}
+        Try
+            Using mb As New MessageBoxAnswerer(DialogResult.No), frm As frmIMask_Head = NewMainWindow()
+                WhenShown(Of frmOption)(Sub(dlg)
+                                            dlg.ckbEmailId.Checked = True
+                                            dlg.radiobtnUK.Checked = True
+                                            dlg.chkPdf.Checked = False
+                                            dlg.ckbCruise.Checked = True
+                                            dlg.drpYear.SelectedItem = (DateTime.Now.Year - 1).ToString
+                                            Click(dlg.btnDeactivate)
+                                            Click(dlg.btnOk)
+                                        End Sub)
+                Click(Field(frm, "pcOption"))
+                Assert.True(blnEmailId)
+                Assert.False(blnCountry)
+                Assert.True(blnSaveAsTIFF)
+                Assert.False(blnSaveAsPDF)
+                Assert.False(blnCruiseMode)
+                Assert.Equal(New String() {"It is advisable to review all pages. This option will only show pages with all the information that is being masked. Do you wish to continue?",
+                                           "Valid license not found"}, mb.Texts.ToArray)
+                Assert.Contains("<LicenseRequest>", File.ReadAllText(AppFile("SendEmail")))
+                Assert.Contains("Value=""" & (DateTime.Now.Year - 1).ToString & """", File.ReadAllText(AppFile("Settings.xml")))
+            End Using
+        Finally
+            File.WriteAllText(AppFile("Settings.xml"), strSettings)
+            blnSSN = blnSaved(0) : blnEmailId = blnSaved(1) : blnCountry = blnSaved(2)
+            blnSaveAsPDF = blnSaved(3) : blnSaveAsTIFF = blnSaved(4) : blnCruiseMode = blnSaved(5)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub OptionsBrowseWritesPathIniAndTheLicenceMailMakesADraft()
+        For Each strDraft As String In Directory.GetFiles(Application.StartupPath, "Draft *.eml")
+            File.Delete(strDraft)
+        Next
+        Try
+            Using mb As New MessageBoxAnswerer, frm As New frmOption
+                frm.Show()
+                WhenDialogShownPressOK()
+                Click(frm.btnBrowse)
+                ' Browse starts the dialog at D:\, which OK keeps.
+                Assert.Equal("D:\", File.ReadAllLines(AppFile("Path.ini"))(0))
+                Assert.Equal("D:\", strTempPath)
+                File.WriteAllText(AppFile("SendEmail"), "request")
+                Click(frm.btnRequest_Email)
+                Dim strDraft As String = File.ReadAllText(Directory.GetFiles(Application.StartupPath, "Draft *.eml").Single)
+                Assert.Contains("X-Attachment: SendEmail" & Environment.NewLine, strDraft)
+                Assert.True(ExitApp)
+            End Using
+        Finally
+            ExitApp = False
+            File.Delete(AppFile("Path.ini"))
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AboutShowsTheSettingsContactsVersionAndCopyrightAndItsLinksFallBack()
+        For Each strDraft As String In Directory.GetFiles(Application.StartupPath, "Draft *.eml")
+            File.Delete(strDraft)
+        Next
+        Dim lstSeen As New List(Of String)
+        Using mb As New MessageBoxAnswerer, frm As frmIMask_Head = NewMainWindow()
+            WhenShown(Of frmAbout)(Sub(dlg)
+                                       lstSeen.AddRange({dlg.lblWebsite.Text, dlg.lblContact.Text, dlg.lblPhone.Text, dlg.lblCopy.Text, dlg.lblIQVersion.Text})
+                                       For Each lbl As LinkLabel In {dlg.lblContact, dlg.lblWebsite}
+                                           CallPrivate(lbl, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(lbl.Links(0)))
+                                       Next
+                                       Click(dlg.btnOK)
+                                   End Sub)
+            Click(Field(frm, "pcAbout"))
+            Assert.Equal(New String() {"http://www.example.com/imask", "support@example.com", "1-800-555-0100", "Copyright © Mireno Technologies Inc. " & DateTime.Now.Year}, lstSeen.Take(4).ToArray)
+            Assert.Matches("\d+\.\d\d\.\d\d$", lstSeen(4))
+            Dim strDraft As String = File.ReadAllText(Directory.GetFiles(Application.StartupPath, "Draft *.eml").Single)
+            Assert.Contains("To: support@example.com", strDraft)
+            Assert.Contains("Subject: Query regarding i-Mask", strDraft)
+            Assert.Equal(New String() {"Not able to open browser on your machine, please paste the given path in your browser address bar. Thanks."}, mb.Texts.ToArray)
+            Assert.True(Only1About)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TipsListTheSettingsTipsAndTheShortcutKeysAndEscCloses()
+        Dim intTips, intKeys As Integer
+        Using frm As frmIMask_Head = NewMainWindow()
+            WhenShown(Of frmInstruction)(Sub(dlg)
+                                             intTips = dlg.dgInstruction.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow)
+                                             intKeys = dlg.DGSK.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow)
+                                             CallPrivate(dlg, "OnKeyDown", New KeyEventArgs(Keys.Escape))
+                                         End Sub)
+            Click(Field(frm, "pcToolTips"))
+            Assert.Equal(8, intTips)
+            Assert.Equal(14, intKeys)
+            Assert.True(Only1Help)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub HelpHandsTheHelpFileBesideTheProgramToTheDesktopsOpener()
+        Dim strBin As String = NewFolder("opener")
+        File.WriteAllText(Path.Combine(strBin, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$@"" > """ & strBin & "/opened.txt""" & vbLf)
+        Process.Start("chmod", "+x """ & Path.Combine(strBin, "xdg-open") & """").WaitForExit()
+        Dim strPath As String = Environment.GetEnvironmentVariable("PATH")
+        Environment.SetEnvironmentVariable("PATH", strBin & ":" & strPath)
+        Try
+            Using frm As frmIMask_Head = NewMainWindow()
+                Click(Field(frm, "pcHelp"))
+                Assert.True(WaitUntil(Function() File.Exists(Path.Combine(strBin, "opened.txt")), 20))
+                Assert.Equal(Application.StartupPath & "/I-MASK.HLP", File.ReadAllText(Path.Combine(strBin, "opened.txt")).Trim)
+            End Using
+        Finally
+            Environment.SetEnvironmentVariable("PATH", strPath)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ExitAndClosingTheWindowAskAndOnlyYesEndsTheProgram()
+        Using mb As New MessageBoxAnswerer(DialogResult.No), frm As frmIMask_Head = NewMainWindow()
+            Click(Field(frm, "pcExit"))
+            frm.Close()
+            Assert.True(frm.Visible)
+            mb.Answer = DialogResult.Yes
+            Click(Field(frm, "pcExit"))
+            Assert.False(frm.Visible)
+            Assert.Equal(Enumerable.Repeat("Are you sure you want to exit i-Mask?", 3).ToArray, mb.Texts.ToArray)
+        End Using
+    End Sub
+End Class
