@@ -23,6 +23,7 @@ Public Class LicenceTests
         modMain.Main()
         Assert.Equal(New String() {"frmLicensingOptions"}, lstForms.ToArray)
         Assert.True(ExitApp)
+        ExitApp = False
         Assert.Contains("<MachineName>", File.ReadAllText(AppFile("SendEmail.xml")))
     End Sub
 
@@ -40,6 +41,7 @@ Public Class LicenceTests
                 Assert.Equal(New String() {"Please enter the reactivation code", "License Reactivation failed"}, mb.Texts.ToArray)
             End Using
         Finally
+            ExitApp = False
             File.Delete(AppFile("ReactivationCode.txt"))
         End Try
     End Sub
@@ -64,5 +66,6 @@ Public Class LicenceTests
                 "Please send mail to licensing@example.com and attach DeactivationCode.txt file for reactivate your license.",
                 "Please go the site http://www.example.com/imask for reactivating the license."}, mb.Texts.ToArray)
         End Using
+        ExitApp = False
     End Sub
 End Class
