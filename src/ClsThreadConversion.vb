@@ -273,9 +273,10 @@ Public Class clsThreadConversion
                 If bCanncelled = True Then Exit Sub
                 GenerateXml(strImageName)
                 If bCanncelled = True Then Exit Sub
-                ' AddFIndex advances for every document except on the first load. arryAllF grows
-                ' to hold this image path at that index.
-                If Not Load1stFile Then
+                ' AddFIndex advances for every document except the list's first. arryAllF grows
+                ' to hold this image path at that index. The first may be stored before the
+                ' viewer has loaded it, so bFirstXmlGenerated tells that it is there.
+                If Not Load1stFile Or bFirstXmlGenerated Then
                     AddFIndex = AddFIndex + 1
                 End If
                 strTIFFNoD = strTIFFNoD + 1
@@ -484,7 +485,7 @@ Public Class clsThreadConversion
             If bCanncelled = True Then Exit Sub
             Call GenerateXml(TIF2DESKEW)
             If bCanncelled = True Then Exit Sub
-            If Not Load1stFile Then
+            If Not Load1stFile Or bFirstXmlGenerated Then
                 AddFIndex = AddFIndex + 1
             End If
             strTIFFNoD = strTIFFNoD + 1

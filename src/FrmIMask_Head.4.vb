@@ -43,6 +43,9 @@ Partial Public Class frmIMask_Head
                 ReDim Preserve arryAllF(-1)
                 AddFIndex = 0
                 AllFIndex = 0
+                ' A new list loads its own first document.
+                Load1stFile = True
+                bFirstXmlGenerated = False
             End If
             LblDiplayOutputFiles.Text = "0"
             Dim lstAllFiles As New List(Of System.IO.FileInfo)
@@ -206,6 +209,9 @@ Partial Public Class frmIMask_Head
                 Exit Sub
 
             End If
+            ' The queued workers convert their documents on a background thread.
+            LM = New MTManager(Me, mtWorkerIndex)
+            LM.Start()
         Catch ex As Exception
             ErrorLog(ex)
         End Try

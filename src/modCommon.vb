@@ -48,7 +48,8 @@ Module modCommon
     Public blnWebsite As Boolean = False
     Public blnTelephone As Boolean = False
     Public blnZip As Boolean = False
-    Public blnCountry As Boolean = False
+    ' True searches US forms, False UK forms; US is what Options shows first.
+    Public blnCountry As Boolean = True
     Public Only1Review As Boolean = True
     Public Only1About As Boolean = True
     Public Only1Help As Boolean = True

@@ -1,3 +1,4 @@
+Imports System.IO
 Imports System.Reflection
 Imports Xunit
 
@@ -72,6 +73,43 @@ Public Module TestHelpers
     ''' <summary>Presses OK on a common dialog (such as a FolderBrowserDialog) once it opens.</summary>
     Public Sub WhenDialogShownPressOK()
         WhenShown(Of Form)(Sub(dlg) dlg.Controls.OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick(), "DialogForm")
+    End Sub
+
+    ''' <summary>
+    ''' Makes a scanned-looking document with ImageMagick: one page per argument, its lines split
+    ''' by "|", 150 DPI; a .tif is bitonal Group 4, a .pdf holds the page images.
+    ''' </summary>
+    Public Sub MakeDocument(ByVal strFile As String, ByVal ParamArray strPages() As String)
+        Dim sb As New Text.StringBuilder
+        For Each strPage As String In strPages
+            sb.Append(" ( -size 1275x1650 xc:white -fill black -font DejaVu-Sans -pointsize 34")
+            Dim intY As Integer = 200
+            For Each strLine As String In strPage.Split("|"c)
+                sb.AppendFormat(" -annotate +120+{0} ""{1}""", intY, strLine)
+                intY += 90
+            Next
+            sb.Append(" )")
+        Next
+        ' ImageMagick may not write PDF here, so a PDF's pages are drawn as PNGs and placed with PDFsharp.
+        Dim blnPdf As Boolean = strFile.EndsWith(".pdf")
+        Dim strOut As String = If(blnPdf, strFile & "-%d.png", strFile)
+        If Not blnPdf Then sb.Append(" -type bilevel -compress Group4")
+        sb.AppendFormat(" -density 150 -units PixelsPerInch ""{0}""", strOut)
+        Process.Start(New ProcessStartInfo("convert", sb.ToString) With {.UseShellExecute = False}).WaitForExit()
+        If Not blnPdf Then Exit Sub
+        Dim doc As New PdfSharp.Pdf.PdfDocument
+        For intPage As Integer = 0 To strPages.Length - 1
+            Dim page As PdfSharp.Pdf.PdfPage = doc.AddPage()
+            page.Width = PdfSharp.Drawing.XUnit.FromPoint(612)
+            page.Height = PdfSharp.Drawing.XUnit.FromPoint(792)
+            Using gfx As PdfSharp.Drawing.XGraphics = PdfSharp.Drawing.XGraphics.FromPdfPage(page)
+                gfx.DrawImage(PdfSharp.Drawing.XImage.FromFile(strFile & "-" & intPage & ".png"), 0, 0, 612, 792)
+            End Using
+        Next
+        doc.Save(strFile)
+        For intPage As Integer = 0 To strPages.Length - 1
+            File.Delete(strFile & "-" & intPage & ".png")
+        Next
     End Sub
 
     ''' <summary>A new empty folder for a test's files.</summary>

@@ -69,6 +69,10 @@ Namespace Atalasoft.Annotate.UI
         End Property
         ''' <summary>Draws the annotation in page coordinates (the caller sets any view transform).</summary>
         Friend MustOverride Sub Draw(ByVal g As Graphics)
+        ''' <summary>What the drawing shows of it, so that the viewer sees when a caller changed it.</summary>
+        Friend Overridable Function State() As Integer
+            Return Selected.GetHashCode() Xor (Location.GetHashCode() << 3) Xor (Size.GetHashCode() << 7)
+        End Function
         Friend Shared Sub DrawOutline(ByVal g As Graphics, ByVal outline As AnnotationPen, ByVal box As RectangleF)
             If outline Is Nothing OrElse outline.Width <= 0 Then Return
             Using pen As New Pen(outline.Color, outline.Width)
@@ -102,6 +106,9 @@ Namespace Atalasoft.Annotate.UI
             End If
             DrawOutline(g, Outline, Bounds)
         End Sub
+        Friend Overrides Function State() As Integer
+            Return MyBase.State() Xor If(Fill Is Nothing, 0, Fill.Color.ToArgb() << 11)
+        End Function
     End Class
 
     ''' <summary>Text in a box: the box is filled with Fill (opaque) and the text clipped to it.</summary>
@@ -137,6 +144,9 @@ Namespace Atalasoft.Annotate.UI
             End If
             DrawOutline(g, Outline, Bounds)
         End Sub
+        Friend Overrides Function State() As Integer
+            Return MyBase.State() Xor (Text.GetHashCode() << 11)
+        End Function
     End Class
 
     Public Class AnnotationUICollection
@@ -271,12 +281,32 @@ Namespace Atalasoft.Annotate.UI
         Private _startLocation As PointF
         Private _startMouse As Point
         Private _moved As Boolean
+        Private _drawnState As Integer
         Public Sub New()
             SetStyle(ControlStyles.AllPaintingInWmPaint Or ControlStyles.UserPaint Or ControlStyles.OptimizedDoubleBuffer Or
                      ControlStyles.ResizeRedraw Or ControlStyles.Selectable, True)
             AutoScroll = True
             BackColor = SystemColors.AppWorkspace
+            AddHandler Application.Idle, AddressOf RepaintChanges
         End Sub
+        Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+            RemoveHandler Application.Idle, AddressOf RepaintChanges
+            MyBase.Dispose(disposing)
+        End Sub
+        ''' <summary>
+        ''' The forms change annotations directly (selection, colour, text, place, removal) without
+        ''' always calling Refresh, so the view repaints when what it last drew has changed.
+        ''' </summary>
+        Private Sub RepaintChanges(ByVal sender As Object, ByVal e As EventArgs)
+            If LayerState() <> _drawnState Then Invalidate()
+        End Sub
+        Private Function LayerState() As Integer
+            Dim intState As Integer = Annotations.CurrentLayer.Items.Count
+            For Each item As AnnotationUI In Annotations.CurrentLayer.Items
+                intState = (intState << 5) Xor item.State()
+            Next
+            Return intState
+        End Function
         ''' <summary>The page shown: the Images collection's current page. Another page resets the view rotation.</summary>
         Public Property Image() As AtalaImage
             Get
@@ -396,6 +426,7 @@ Namespace Atalasoft.Annotate.UI
             Return pts
         End Function
         Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
+            _drawnState = LayerState()
             Dim g As Graphics = e.Graphics
             g.Clear(BackColor)
             If Image IsNot Nothing AndAlso Image.Pixels IsNot Nothing Then

@@ -1,0 +1,63 @@
+Imports System.IO
+Imports Xunit
+
+''' <summary>Select Batches, Select Files, Cancel and Pending Verifications on the main window.</summary>
+Public Class ProcessingTests
+    Private Shared Function NewMainWindow() As frmIMask_Head
+        Dim frm As New frmIMask_Head
+        frm.Show()
+        Application.DoEvents()
+        Return frm
+    End Function
+
+    Private Shared Function SSNLogRows() As String()
+        Dim strLog As String = Directory.GetFiles(Application.StartupPath, "SSNLog *.txt").Single
+        Return File.ReadAllLines(strLog).Where(Function(l) l.Length >= 140).Skip(1).ToArray
+    End Function
+
+    Private Shared Function Viewer(ByVal frm As frmIMask_Head) As Atalasoft.Annotate.UI.AnnotateViewer
+        Return frm.AnnoteView
+    End Function
+
+    <Fact>
+    Public Sub SelectBatchesProcessesEveryDocumentLogsItAndOpensTheFirst()
+        Dim strRoot As String = NewFolder("batches")
+        Directory.CreateDirectory(strRoot & "/B1")
+        Directory.CreateDirectory(strRoot & "/B2")
+        MakeDocument(strRoot & "/B1/a.tif", "Social Security 123-45-6789")
+        MakeDocument(strRoot & "/B1/b.pdf", "Page one", "SSN 234-56-7890")
+        MakeDocument(strRoot & "/B2/c.tif", "Employee 345-67-8901")
+        MakeDocument(strRoot & "/B2/d.tif", "Done 456-78-9012")
+        File.Copy(strRoot & "/B2/d.tif", strRoot & "/B2/d.masked.tif")
+        Using mb As New MessageBoxAnswerer, frm As frmIMask_Head = NewMainWindow()
+            CType(Field(frm, "Browser"), FolderBrowserDialog).SelectedPath = strRoot
+            WhenDialogShownPressOK()
+            Click(Field(frm, "pcOpen"))
+            Assert.Equal(New String() {"B1", "B2"}, frm.chkSubDirListBox.Items.Cast(Of String).OrderBy(Function(s) s).ToArray)
+            frm.chkSelectAll.Checked = True
+            Assert.Equal(2, frm.chkSubDirListBox.CheckedItems.Count)
+            Click(frm.btnOK)
+            Assert.True(WaitUntil(Function() bAllThreadCompleted AndAlso Viewer(frm).Image IsNot Nothing, 600))
+            For Each strDoc As String In {"B1/temp/a", "B1/temp/b", "B2/temp/c"}
+                For Each strExt As String In {".tif", ".pro", ".xml"}
+                    Assert.True(File.Exists(strRoot & "/" & strDoc & strExt), strDoc & strExt)
+                Next
+            Next
+            Assert.False(File.Exists(strRoot & "/B2/temp/d.xml"))
+            Assert.Equal("3", frm.LblDiplayOutputFiles.Text)
+            Dim rows() As String = SSNLogRows()
+            Assert.Equal(3, rows.Length)
+            For Each strRow As String In rows
+                Assert.Equal("1", strRow.Substring(60, 20).Trim)
+                Assert.Matches("\d+:\d\d", strRow.Substring(80, 20))
+                Assert.Matches("\d+:\d\d", strRow.Substring(100, 20))
+                Assert.Equal("Completed", strRow.Substring(120).Trim)
+            Next
+            Assert.Equal("2", rows.Single(Function(r) r.Contains("b.pdf")).Substring(40, 20).Trim)
+            ' The first document is shown with its SSN's box and confidence label.
+            Assert.True(Viewer(frm).Annotations.CurrentLayer.Items.Count >= 2)
+            Assert.Contains("There are some files which are alread Masked. They will not be processed", mb.Texts)
+            Assert.Contains("Generating pro in batch mode will take some time. Please check the application after sometime.", mb.Texts)
+        End Using
+    End Sub
+End Class
