@@ -227,20 +227,6 @@ Public Class AtalasoftTests
         Assert.Equal(0.0, InkShare(saved(1).Ink, New Rectangle(0, 0, 1700, 2200)))
     End Sub
 
-    ''' <summary>A left-button drag between two page points, at the view's zoom and scroll.</summary>
-    Private Shared Sub Drag(ByVal view As AnnotateViewer, ByVal x0 As Single, ByVal y0 As Single, ByVal x1 As Single, ByVal y1 As Single)
-        Dim a As Point = ToScreen(view, x0, y0), b As Point = ToScreen(view, x1, y1)
-        CallPrivate(view, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, a.X, a.Y, 0))
-        CallPrivate(view, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, (a.X + b.X) \ 2, (a.Y + b.Y) \ 2, 0))
-        CallPrivate(view, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, b.X, b.Y, 0))
-        CallPrivate(view, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, b.X, b.Y, 0))
-        Application.DoEvents()
-    End Sub
-
-    Private Shared Function ToScreen(ByVal view As AnnotateViewer, ByVal x As Single, ByVal y As Single) As Point
-        Return New Point(CInt(x * view.Zoom) + view.ScrollPosition.X, CInt(y * view.Zoom) + view.ScrollPosition.Y)
-    End Function
-
     ''' <summary>A click at a point of the page as turned on screen (page pixels), the view scrolled by scrollX, scrollY.</summary>
     Private Shared Sub ClickAt(ByVal view As AnnotateViewer, ByVal x As Single, ByVal y As Single, ByVal scrollX As Integer, ByVal scrollY As Integer)
         Dim p As New Point(CInt(x * view.Zoom) - scrollX, CInt(y * view.Zoom) - scrollY)

@@ -69,7 +69,7 @@ Public Class DialogTests
         Try
             Using mb As New MessageBoxAnswerer, frm As New frmOption
                 frm.Show()
-                WhenDialogShownPressOK()
+                WhenDialogShownPress("OK")
                 Click(frm.btnBrowse)
                 ' Browse starts the dialog at D:\, which OK keeps.
                 Assert.Equal("D:\", File.ReadAllLines(AppFile("Path.ini"))(0))

@@ -31,7 +31,7 @@ Public Class ProcessingTests
         File.Copy(strRoot & "/B2/d.tif", strRoot & "/B2/d.masked.tif")
         Using mb As New MessageBoxAnswerer, frm As frmIMask_Head = NewMainWindow()
             CType(Field(frm, "Browser"), FolderBrowserDialog).SelectedPath = strRoot
-            WhenDialogShownPressOK()
+            WhenDialogShownPress("OK")
             Click(Field(frm, "pcOpen"))
             Assert.Equal(New String() {"B1", "B2"}, frm.chkSubDirListBox.Items.Cast(Of String).OrderBy(Function(s) s).ToArray)
             frm.chkSelectAll.Checked = True
@@ -59,5 +59,72 @@ Public Class ProcessingTests
             Assert.Contains("There are some files which are alread Masked. They will not be processed", mb.Texts)
             Assert.Contains("Generating pro in batch mode will take some time. Please check the application after sometime.", mb.Texts)
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub SelectFilesProcessesTheChosenFileWithoutGeneratingProFirst()
+        Dim strRoot As String = NewFolder("files")
+        Directory.CreateDirectory(strRoot & "/B3")
+        MakeDocument(strRoot & "/B3/e.tif", "Applicant 567-89-0123")
+        Using mb As New MessageBoxAnswerer, frm As frmIMask_Head = NewMainWindow()
+            frm.chkGenPROBatch.Checked = False
+            WhenDialogShownPress("Open", strRoot & "/B3/e.tif")
+            Click(Field(frm, "pcSelectFile"))
+            Assert.True(WaitUntil(Function() bAllThreadCompleted AndAlso Viewer(frm).Image IsNot Nothing, 300))
+            For Each strExt As String In {".tif", ".pro", ".xml"}
+                Assert.True(File.Exists(strRoot & "/B3/temp/e" & strExt))
+            Next
+            Assert.Equal("1", SSNLogRows().Single.Substring(60, 20).Trim)
+            Assert.Equal("e.tif", frm.tsslTIFFNameD.Text)
+            Assert.Empty(mb.Texts)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CancelStopsTheRunBeforeTheRestOfTheQueue()
+        Dim strRoot As String = NewFolder("cancel")
+        Directory.CreateDirectory(strRoot & "/B1")
+        For Each strName As String In {"f", "g", "h", "i"}
+            MakeDocument(strRoot & "/B1/" & strName & ".tif", "Number 678-90-1234")
+        Next
+        Using mb As New MessageBoxAnswerer, frm As frmIMask_Head = NewMainWindow()
+            frm.chkGenPROBatch.Checked = False
+            CType(Field(frm, "Browser"), FolderBrowserDialog).SelectedPath = strRoot
+            WhenDialogShownPress("OK")
+            Click(Field(frm, "pcOpen"))
+            frm.chkSelectAll.Checked = True
+            Click(frm.btnOK)
+            Click(frm.btnCancle)
+            Assert.True(WaitUntil(Function() bAllThreadCompleted, 120))
+            Assert.True(Directory.GetFiles(strRoot & "/B1/temp", "*.xml").Length <= 1)
+            Assert.True(SSNLogRows().Count(Function(r) r.Substring(120).Trim = "") >= 3)
+        End Using
+        bCanncelled = False
+    End Sub
+
+    <Fact>
+    Public Sub PendingVerificationsLoadsTheProcessedDocumentsNotYetSavedMasked()
+        Dim strRoot As String = NewFolder("pending")
+        Directory.CreateDirectory(strRoot & "/B1/temp")
+        For Each strName As String In {"j", "k", "l"}
+            MakeDocument(strRoot & "/B1/" & strName & ".tif", "Tax form 789-01-2345")
+            Call New clsThreadConversion().ConvertFiles(strRoot & "/B1/" & strName & ".tif", strRoot & "/B1/temp")
+        Next
+        File.Copy(strRoot & "/B1/l.tif", strRoot & "/B1/l.masked.tif")
+        objProHash.ProHashClear()
+        Dim strOldPath As String = strTempPath
+        File.WriteAllText(Path.Combine(Application.StartupPath, "Path.ini"), strRoot)
+        Try
+            Using mb As New MessageBoxAnswerer, frm As frmIMask_Head = NewMainWindow()
+                Click(Field(frm, "pcPending"))
+                Assert.Equal("2", frm.lblQueue.Text)
+                Assert.Equal("1/2", frm.tsslTIFFNoD.Text)
+                Assert.Contains(frm.tsslTIFFNameD.Text, {"j.tif", "k.tif"})
+                Assert.True(Viewer(frm).Annotations.CurrentLayer.Items.Count >= 2)
+            End Using
+        Finally
+            File.Delete(Path.Combine(Application.StartupPath, "Path.ini"))
+            strTempPath = strOldPath
+        End Try
     End Sub
 End Class

@@ -70,10 +70,34 @@ Public Module TestHelpers
         objTimer.Start()
     End Sub
 
-    ''' <summary>Presses OK on a common dialog (such as a FolderBrowserDialog) once it opens.</summary>
-    Public Sub WhenDialogShownPressOK()
-        WhenShown(Of Form)(Sub(dlg) dlg.Controls.OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick(), "DialogForm")
+    ''' <summary>
+    ''' Once a common dialog opens (a folder or file dialog), types strFileName into its file name
+    ''' box, when given, and presses the button captioned strButton.
+    ''' </summary>
+    Public Sub WhenDialogShownPress(ByVal strButton As String, Optional ByVal strFileName As String = Nothing)
+        WhenShown(Of Form)(Sub(dlg)
+                               If strFileName IsNot Nothing Then dlg.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = strFileName
+                               dlg.Controls.OfType(Of Button).First(Function(b) b.Text = strButton).PerformClick()
+                           End Sub, "DialogForm")
     End Sub
+
+    ''' <summary>A left-button drag between two page points, at the view's zoom and scroll.</summary>
+    Public Sub Drag(ByVal view As Atalasoft.Annotate.UI.AnnotateViewer, ByVal x0 As Single, ByVal y0 As Single, ByVal x1 As Single, ByVal y1 As Single)
+        Dim a As Point = ToScreen(view, x0, y0), b As Point = ToScreen(view, x1, y1)
+        CallPrivate(view, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, a.X, a.Y, 0))
+        CallPrivate(view, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, (a.X + b.X) \ 2, (a.Y + b.Y) \ 2, 0))
+        CallPrivate(view, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, b.X, b.Y, 0))
+        CallPrivate(view, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, b.X, b.Y, 0))
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Where a page point is on the viewer's screen, through its zoom, rotation, centring and scroll.</summary>
+    Public Function ToScreen(ByVal view As Atalasoft.Annotate.UI.AnnotateViewer, ByVal x As Single, ByVal y As Single) As Point
+        Dim pts() As PointF = {New PointF(x, y)}
+        CType(CallPrivate(view, "ViewMatrix"), Drawing2D.Matrix).TransformPoints(pts)
+        Return Point.Round(pts(0))
+    End Function
+
 
     ''' <summary>
     ''' Makes a scanned-looking document with ImageMagick: one page per argument, its lines split
