@@ -157,4 +157,36 @@ Public Class DialogTests
             Assert.Equal(Enumerable.Repeat("Are you sure you want to exit i-Mask?", 3).ToArray, mb.Texts.ToArray)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub ReviewOpensOnceAndSavesAMaskedTiffAsPdfWithTheSourceBookmarks()
+        Dim strDir As String = NewFolder("review") & "/R1"
+        Directory.CreateDirectory(strDir)
+        MakeDocument(strDir & "/x.masked.tif", "Review 111-22-3333", "Second page")
+        Dim source As New PdfSharp.Pdf.PdfDocument
+        source.AddPage() : source.AddPage()
+        source.Outlines.Add("Chapter", source.Pages(1), True)
+        source.Info.Keywords = "reviewed"
+        source.Save(strDir & "/x.pdf")
+        Using mb As New MessageBoxAnswerer, frm As frmIMask_Head = NewMainWindow()
+            Click(Field(frm, "pcReview"))
+            Click(Field(frm, "pcReview"))
+            Dim reviews() As frmIMask_Reflesh = Application.OpenForms.OfType(Of frmIMask_Reflesh).ToArray
+            Assert.Single(reviews)
+            Assert.False(Only1Review)
+            WhenDialogShownPress("Open", strDir & "/x.masked.tif")
+            Click(Field(reviews(0), "pcSelectFile"))
+            Assert.Equal(2, reviews(0).AnnoteView.Images.Count)
+            Drag(reviews(0).AnnoteView, 300, 150, 700, 230)
+            Click(Field(reviews(0), "pcSave"))
+            Assert.Equal("File x.masked.pdf has been Saved with Data redaction", mb.Texts.Single)
+            Dim saved As New pdftron.PDF.PDFDoc(strDir & "/x.masked.pdf")
+            Assert.Equal(2, saved.GetPageCount)
+            Assert.Equal("Chapter", saved.GetFirstBookmark.GetTitle)
+            Assert.Equal(2, saved.GetFirstBookmark.GetAction.GetDest.GetPage.GetIndex)
+            Assert.Equal("reviewed", saved.GetDocInfo.GetKeywords)
+            reviews(0).Close()
+            Assert.True(Only1Review)
+        End Using
+    End Sub
 End Class
