@@ -7,13 +7,6 @@ Public Class DialogTests
         Return Path.Combine(Application.StartupPath, strName)
     End Function
 
-    Private Shared Function NewMainWindow() As frmIMask_Head
-        Dim frm As New frmIMask_Head
-        frm.Show()
-        Application.DoEvents()
-        Return frm
-    End Function
-
     <Fact>
     Public Sub MainWindowBehindTheGateOpensWithItsTabsAndStartupChecks()
         Using mb As New MessageBoxAnswerer, frm As frmIMask_Head = NewMainWindow()
@@ -63,9 +56,7 @@ Public Class DialogTests
 
     <Fact>
     Public Sub OptionsBrowseWritesPathIniAndTheLicenceMailMakesADraft()
-        For Each strDraft As String In Directory.GetFiles(Application.StartupPath, "Draft *.eml")
-            File.Delete(strDraft)
-        Next
+        DeleteDrafts()
         Try
             Using mb As New MessageBoxAnswerer, frm As New frmOption
                 frm.Show()
@@ -76,7 +67,7 @@ Public Class DialogTests
                 Assert.Equal("D:\", strTempPath)
                 File.WriteAllText(AppFile("SendEmail"), "request")
                 Click(frm.btnRequest_Email)
-                Dim strDraft As String = File.ReadAllText(Directory.GetFiles(Application.StartupPath, "Draft *.eml").Single)
+                Dim strDraft As String = TheDraft()
                 Assert.Contains("X-Attachment: SendEmail" & Environment.NewLine, strDraft)
                 Assert.True(ExitApp)
             End Using
@@ -88,9 +79,7 @@ Public Class DialogTests
 
     <Fact>
     Public Sub AboutShowsTheSettingsContactsVersionAndCopyrightAndItsLinksFallBack()
-        For Each strDraft As String In Directory.GetFiles(Application.StartupPath, "Draft *.eml")
-            File.Delete(strDraft)
-        Next
+        DeleteDrafts()
         Dim lstSeen As New List(Of String)
         Using mb As New MessageBoxAnswerer, frm As frmIMask_Head = NewMainWindow()
             WhenShown(Of frmAbout)(Sub(dlg)
@@ -103,7 +92,7 @@ Public Class DialogTests
             Click(Field(frm, "pcAbout"))
             Assert.Equal(New String() {"http://www.example.com/imask", "support@example.com", "1-800-555-0100", "Copyright © Mireno Technologies Inc. " & DateTime.Now.Year}, lstSeen.Take(4).ToArray)
             Assert.Matches("\d+\.\d\d\.\d\d$", lstSeen(4))
-            Dim strDraft As String = File.ReadAllText(Directory.GetFiles(Application.StartupPath, "Draft *.eml").Single)
+            Dim strDraft As String = TheDraft()
             Assert.Contains("To: support@example.com", strDraft)
             Assert.Contains("Subject: Query regarding i-Mask", strDraft)
             Assert.Equal(New String() {"Not able to open browser on your machine, please paste the given path in your browser address bar. Thanks."}, mb.Texts.ToArray)

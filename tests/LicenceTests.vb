@@ -48,15 +48,13 @@ Public Class LicenceTests
 
     <Fact>
     Public Sub LicenceMailLeavesADraftAndMissingFilesOrBrowserFallBackToMessages()
-        For Each strDraft As String In Directory.GetFiles(Application.StartupPath, "Draft *.eml")
-            File.Delete(strDraft)
-        Next
+        DeleteDrafts()
         ManageLicenseExtended.generateSendEmailFile()
         Using mb As New MessageBoxAnswerer, frm As New frmLicensingOptions
             frm.Show()
             Assert.True(frm.grpLicense.Visible)
             Click(frm.btnRequest_Email)
-            Dim strDraft As String = File.ReadAllText(Directory.GetFiles(Application.StartupPath, "Draft *.eml").Single)
+            Dim strDraft As String = TheDraft()
             Assert.Contains("To: licensing@example.com", strDraft)
             Assert.Contains("X-Attachment: SendEmail.xml", strDraft)
             ' No DeactivationCode.txt to attach, and no browser at the fixed path.

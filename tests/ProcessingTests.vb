@@ -3,13 +3,6 @@ Imports Xunit
 
 ''' <summary>Select Batches, Select Files, Cancel and Pending Verifications on the main window.</summary>
 Public Class ProcessingTests
-    Private Shared Function NewMainWindow() As frmIMask_Head
-        Dim frm As New frmIMask_Head
-        frm.Show()
-        Application.DoEvents()
-        Return frm
-    End Function
-
     Private Shared Function SSNLogRows() As String()
         Dim strLog As String = Directory.GetFiles(Application.StartupPath, "SSNLog *.txt").Single
         Return File.ReadAllLines(strLog).Where(Function(l) l.Length >= 140).Skip(1).ToArray

@@ -136,6 +136,26 @@ Public Module TestHelpers
         Next
     End Sub
 
+    ''' <summary>The main window, shown as a try behind the licence gate shows it.</summary>
+    Public Function NewMainWindow() As frmIMask_Head
+        Dim frm As New frmIMask_Head
+        frm.Show()
+        Application.DoEvents()
+        Return frm
+    End Function
+
+    ''' <summary>Removes the mail drafts that the Outlook stand-in left beside the program.</summary>
+    Public Sub DeleteDrafts()
+        For Each strDraft As String In Directory.GetFiles(Application.StartupPath, "Draft *.eml")
+            File.Delete(strDraft)
+        Next
+    End Sub
+
+    ''' <summary>The text of the one mail draft beside the program.</summary>
+    Public Function TheDraft() As String
+        Return File.ReadAllText(Directory.GetFiles(Application.StartupPath, "Draft *.eml").Single)
+    End Function
+
     ''' <summary>A new empty folder for a test's files.</summary>
     Public Function NewFolder(ByVal strName As String) As String
         Dim strPath As String = IO.Path.Combine(IO.Path.GetTempPath(), "imask-tests", strName)
