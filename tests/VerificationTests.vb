@@ -106,6 +106,10 @@ Public Class VerificationTests
         Dim drawn As RectangleAnnotation = Boxes.Single(Function(b) Math.Abs(b.Bounds.Left - 900) < 1 / view.Zoom + 1 And Math.Abs(b.Bounds.Bottom - 1260) < 1 / view.Zoom + 1)
         Assert.Equal(drawn.Bounds.Left & "*" & drawn.Bounds.Top & "*" & drawn.Bounds.Right & "*" & drawn.Bounds.Bottom & "*90*ManuallySelected", objProHash.GetCoordies(drawn.UserName))
         Assert.Equal("90", Label(drawn).Text)
+        ' Dragging the box moves it, and the table follows.
+        Drag(view, drawn.Bounds.Left + 100, drawn.Bounds.Top + 30, drawn.Bounds.Left + 300, drawn.Bounds.Top + 130)
+        Assert.Equal(drawn.Location.X & "*" & drawn.Location.Y & "*" & (drawn.Location.X + drawn.Size.Width) & "*" & (drawn.Location.Y + drawn.Size.Height) & "*90*ManuallySelected", objProHash.GetCoordies(drawn.UserName))
+        Assert.True(drawn.Bounds.Left > 1000)
         Dim victim As RectangleAnnotation = Boxes.First(Function(b) b IsNot drawn)
         For Each item As AnnotationUI In view.Annotations.CurrentLayer.Items
             item.Selected = item Is victim
