@@ -3,10 +3,6 @@ Imports Xunit
 
 ''' <summary>Options, About, Tips, Help and Exit, opened from the main window's buttons.</summary>
 Public Class DialogTests
-    Private Shared Function AppFile(ByVal strName As String) As String
-        Return Path.Combine(Application.StartupPath, strName)
-    End Function
-
     <Fact>
     Public Sub MainWindowBehindTheGateOpensWithItsTabsAndStartupChecks()
         Using mb As New MessageBoxAnswerer, frm As frmIMask_Head = NewMainWindow()

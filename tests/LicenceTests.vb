@@ -3,10 +3,6 @@ Imports Xunit
 Imports PRIVETIX.Imask.Remoting.UnManagedManagerExtended
 
 Public Class LicenceTests
-    Private Shared Function AppFile(ByVal strName As String) As String
-        Return Path.Combine(Application.StartupPath, strName)
-    End Function
-
     <Fact>
     Public Sub StartWithoutLicenceOpensOnlyLicensingOptionsAndCancelEndsIt()
         Dim lstForms As New List(Of String)

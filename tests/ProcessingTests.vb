@@ -106,7 +106,7 @@ Public Class ProcessingTests
         File.Copy(strRoot & "/B1/l.tif", strRoot & "/B1/l.masked.tif")
         objProHash.ProHashClear()
         Dim strOldPath As String = strTempPath
-        File.WriteAllText(Path.Combine(Application.StartupPath, "Path.ini"), strRoot)
+        File.WriteAllText(AppFile("Path.ini"), strRoot)
         Try
             Using mb As New MessageBoxAnswerer, frm As frmIMask_Head = NewMainWindow()
                 Click(Field(frm, "pcPending"))
@@ -116,7 +116,7 @@ Public Class ProcessingTests
                 Assert.True(Viewer(frm).Annotations.CurrentLayer.Items.Count >= 2)
             End Using
         Finally
-            File.Delete(Path.Combine(Application.StartupPath, "Path.ini"))
+            File.Delete(AppFile("Path.ini"))
             strTempPath = strOldPath
         End Try
     End Sub

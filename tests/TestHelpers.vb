@@ -136,6 +136,11 @@ Public Module TestHelpers
         Next
     End Sub
 
+    ''' <summary>A file beside the program.</summary>
+    Public Function AppFile(ByVal strName As String) As String
+        Return Path.Combine(Application.StartupPath, strName)
+    End Function
+
     ''' <summary>The main window, shown as a try behind the licence gate shows it.</summary>
     Public Function NewMainWindow() As frmIMask_Head
         Dim frm As New frmIMask_Head

@@ -31,7 +31,7 @@ Public Class VerificationTests
             File.Copy(strFile, strRoot & strFile.Substring(batch.Folder.Length))
         Next
         objProHash.ProHashClear()
-        File.WriteAllText(Path.Combine(Application.StartupPath, "Path.ini"), strRoot)
+        File.WriteAllText(AppFile("Path.ini"), strRoot)
         frm = New frmIMask_Head
         frm.Show()
         Click(Field(frm, "pcPending"))
@@ -42,7 +42,7 @@ Public Class VerificationTests
     Public Sub Dispose() Implements IDisposable.Dispose
         frm.Dispose()
         mb.Dispose()
-        File.Delete(Path.Combine(Application.StartupPath, "Path.ini"))
+        File.Delete(AppFile("Path.ini"))
         objProHash.ProHashClear()
     End Sub
 
