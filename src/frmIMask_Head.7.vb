@@ -101,13 +101,9 @@ Partial Public Class frmIMask_Head
         GoToNextException()
     End Sub
 
-    ''' <summary>Arms a new box, which the next drag on the page draws.</summary>
+    ''' <summary>Arms a new box, which the next drag on the page draws, as a double-click does.</summary>
     Private Sub pcSelect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pcSelect.Click
-        If AnnoteView.Image Is Nothing Then Exit Sub
-        objRectAnnote = New Atalasoft.Annotate.UI.RectangleAnnotation(New Atalasoft.Annotate.AnnotationBrush(Color.Yellow), New Atalasoft.Annotate.AnnotationPen(Color.Black))
-        objRectAnnote.Translucent = True
-        objRectAnnote.Fill.Color = Color.Khaki
-        AnnoteView.Annotations.CreateAnnotation(objRectAnnote)
+        AnnoteView_MouseDoubleClick(sender, Nothing)
     End Sub
 
     Private Sub pcUNmask_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pcUNmask.Click, tsmDeleteAnnot.Click
