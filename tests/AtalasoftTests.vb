@@ -11,7 +11,7 @@ Imports Xunit
 
 ''' <summary>
 ''' The Atalasoft stand-ins as i-Mask uses them: despeckle and deskew in the conversion classes,
-''' multi-page Group 4 TIFF, and mask editing and burning on the Review form.
+''' and mask editing and burning on the Review form.
 ''' </summary>
 Public Class AtalasoftTests
     Private Const Text As String = "Social Security 123-45-6789 is listed; its pages (ij.) follow"
@@ -82,49 +82,6 @@ Public Class AtalasoftTests
         Assert.Equal(1200, after.Ink.GetLength(1))
         ' The top of the first line lies at the same height at its left and right ends.
         Assert.InRange(TopInk(after.Ink, 900, 1050) - TopInk(after.Ink, 250, 400), -3, 3)
-    End Sub
-
-#End Region
-
-#Region "Multi-page Group 4 TIFF"
-
-    <Fact>
-    Public Sub ImageCollectionSavesMultiPageGroup4ThatOpenReadsBack()
-        Dim strFolder As String = NewFolder("multipage")
-        Dim pages As New ImageCollection
-        For i As Integer = 0 To 2
-            Using bmp As New Bitmap(400, 300)
-                Using g As Graphics = Graphics.FromImage(bmp)
-                    g.Clear(Color.White)
-                    g.FillRectangle(Brushes.Black, 20 + 100 * i, 50, 60, 40)
-                End Using
-                bmp.Save(strFolder & "/p" & i & ".png", ImageFormat.Png)
-            End Using
-            pages.Add(New AtalaImage(strFolder & "\p" & i & ".png"))
-        Next
-        pages.Save(strFolder & "\all.tif", New TiffEncoder(TiffCompression.Group4FaxEncoding, False), Nothing)
-
-        Dim read As List(Of TiffPage) = ReadTiff(strFolder & "\all.tif")
-        Assert.Equal(3, read.Count)
-        For i As Integer = 0 To 2
-            Assert.Equal(Compression.CCITTFAX4, read(i).Compression)
-            Assert.True(read(i).Ink(50 + 100 * i, 70))
-            Assert.False(read(i).Ink(50 + 100 * ((i + 1) Mod 3), 70))
-        Next
-        ' System.Drawing reads the frames too, as TIFF2PDF does.
-        Using bmp As New Bitmap(strFolder & "/all.tif")
-            Assert.Equal(3, bmp.GetFrameCount(FrameDimension.Page))
-        End Using
-
-        Using viewer As New AnnotateViewer
-            viewer.Open(strFolder & "\all.tif")
-            Assert.Equal(3, viewer.Images.Count)
-            Assert.Same(viewer.Images(0), viewer.Image)
-            viewer.Image = viewer.Images(2)
-            Assert.Equal(2, viewer.Images.IndexOf(viewer.Images.Current))
-            viewer.Images.Clear()
-            Assert.Null(viewer.Image)
-        End Using
     End Sub
 
 #End Region

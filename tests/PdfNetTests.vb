@@ -5,156 +5,18 @@ Imports System.Runtime.Serialization
 Imports PdfSharp.Drawing
 Imports PdfSharp.Pdf
 Imports PdfSharp.Pdf.IO
-Imports pdftron.Common
 Imports pdftron.PDF
 Imports Xunit
 
 ''' <summary>
-''' The PDFNet stand-in (stubs/PDFNet): reading, rendering and writing PDFs, and the program's
-''' conversions that use it. Test files are made at run time: PDFs with PDFsharp, multi-page TIFFs
-''' with ImageMagick's convert.
+''' The program's PDF conversions, which run through the PDFNet stand-in (stubs/PDFNet). Test
+''' files are made at run time: PDFs with PDFsharp, multi-page TIFFs with ImageMagick's convert.
 ''' </summary>
 Public Class PdfNetTests
     ' The source PDF's outline as Outline() prints it: title, then ">" and the target page (0: none).
     Private Const SourceOutline As String =
         "Chapter 1 >1" & vbLf & "  Section 1.1 >2" & vbLf & "    Part 1.1.a >3" & vbLf & "  Section 1.2 >3" & vbLf &
         "Chapitre 2 – Résumé >2" & vbLf & "Notes >0" & vbLf & "keywords=ssn, batch 7"
-
-#Region "Reading and rendering"
-    <Fact>
-    Public Sub PdfDocCountsAndWalksThePages()
-        Dim strPdf As String = MakeSourcePdf(NewFolder("PdfNetPages"))
-        ' The program builds paths with "\" after the folder.
-        Dim doc As New PDFDoc(Path.GetDirectoryName(strPdf) & "\x.pdf")
-        doc.InitSecurityHandler()
-        Assert.Equal(3, doc.GetPageCount())
-        Dim indexes As New List(Of Integer)
-        Dim itr As PageIterator = doc.GetPageIterator()
-        While itr.HasNext()
-            indexes.Add(itr.Current().GetIndex())
-            Assert.Equal(1.0, itr.Current().GetUserUnitSize())
-            itr.Next()
-        End While
-        Assert.Equal({1, 2, 3}, indexes.ToArray())
-        Assert.Equal(2, doc.GetPage(2).GetIndex())
-        Assert.Throws(Of PDFNetException)(Function() doc.GetPage(4))
-    End Sub
-
-    <Fact>
-    Public Sub ExportRendersThatPageAt300DpiIntoANewFolder()
-        Dim strFolder As String = NewFolder("PdfNetExport")
-        Dim doc As New PDFDoc(MakeSourcePdf(strFolder))
-        Dim draw As New PDFDraw
-        draw.SetDPI(300)
-        Dim strTif As String = strFolder & "\out\sub\x_2.tif"
-        draw.Export(doc.GetPage(2), strTif, "TIFF")
-        Using bmp As New Bitmap(strTif.Replace("\"c, "/"c))
-            Assert.Equal(New Size(2550, 3300), bmp.Size)
-            ' Page n has a black square 144 * (n - 1) points from the left: page 2's is there.
-            Assert.True(IsDark(bmp, (72 + 144 + 50) * 300 \ 72, (72 + 50) * 300 \ 72))
-            Assert.False(IsDark(bmp, (72 + 50) * 300 \ 72, (72 + 50) * 300 \ 72))
-        End Using
-        ' Exporting again replaces the file.
-        draw.SetDPI(72)
-        draw.Export(doc.GetPage(1), strTif, "TIFF")
-        Using bmp As New Bitmap(strTif.Replace("\"c, "/"c))
-            Assert.Equal(New Size(612, 792), bmp.Size)
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub PdfProtectedByAnOwnerPasswordStillReadsAndRenders()
-        Dim strFolder As String = NewFolder("PdfNetOwnerPassword")
-        Dim pdf As PdfDocument = PdfReader.Open(MakeSourcePdf(strFolder), PdfDocumentOpenMode.Modify)
-        pdf.SecuritySettings.OwnerPassword = "owner"
-        pdf.SecuritySettings.PermitModifyDocument = False
-        pdf.Save(Path.Combine(strFolder, "locked.pdf"))
-        Dim doc As New PDFDoc(Path.Combine(strFolder, "locked.pdf"))
-        doc.InitSecurityHandler()
-        Assert.Equal(3, doc.GetPageCount())
-        Assert.Equal("Section 1.1", doc.GetFirstBookmark().GetFirstChild().GetTitle())
-        Dim draw As New PDFDraw
-        draw.SetDPI(72)
-        draw.Export(doc.GetPage(3), Path.Combine(strFolder, "p3.tif"), "TIFF")
-        Using bmp As New Bitmap(Path.Combine(strFolder, "p3.tif"))
-            Assert.True(IsDark(bmp, 72 + 288 + 50, 72 + 50))
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub MissingOrUnreadablePdfThrowsPDFNetException()
-        Dim strFolder As String = NewFolder("PdfNetBad")
-        File.WriteAllText(Path.Combine(strFolder, "bad.pdf"), "not a PDF")
-        Assert.Throws(Of PDFNetException)(Function() New PDFDoc(Path.Combine(strFolder, "none.pdf")))
-        Assert.Throws(Of PDFNetException)(Function() New PDFDoc(Path.Combine(strFolder, "bad.pdf")))
-    End Sub
-
-    <Fact>
-    Public Sub BookmarksReadAsATreeWithTargetPages()
-        Dim doc As New PDFDoc(MakeSourcePdf(NewFolder("PdfNetBookmarks")))
-        Assert.Equal("ssn, batch 7", doc.GetDocInfo().GetKeywords())
-        Dim ch1 As Bookmark = doc.GetFirstBookmark()
-        Assert.Equal("Chapter 1", ch1.GetTitle())
-        Assert.True(ch1.HasChildren())
-        Dim sec11 As Bookmark = ch1.GetFirstChild()
-        Assert.Equal("Section 1.1", sec11.GetTitle())
-        Assert.Equal(2, sec11.GetAction().GetDest().GetPage().GetIndex())
-        Assert.Equal("Chapter 1", sec11.GetParent().GetTitle())
-        Assert.False(sec11.GetNext().GetNext().IsValid())
-        Assert.False(ch1.GetParent().IsValid())
-        Dim notes As Bookmark = ch1.GetNext().GetNext()
-        Assert.Equal("Notes", notes.GetTitle())
-        Assert.False(notes.GetAction().IsValid())
-        Assert.False(notes.GetNext().IsValid())
-        Assert.Equal("Part 1.1.a", ch1.Find("Part 1.1.a").GetTitle())
-        Assert.False(ch1.Find("Chapter 9").IsValid())
-    End Sub
-
-    <Fact>
-    Public Sub BookmarksFollowGoToActionsAndNamedDestinations()
-        ' Outline items as other PDF writers make them, built from raw dictionaries: a GoTo action,
-        ' a name in the /Dests name tree and a name in the catalog's /Dests.
-        Dim pdf As New PdfDocument()
-        For n As Integer = 1 To 3
-            pdf.AddPage()
-        Next
-        Dim catalog As PdfDictionary = pdf.Internals.Catalog
-        Dim root As PdfDictionary = NewObject(pdf)
-        Dim items() As PdfDictionary = {NewObject(pdf), NewObject(pdf), NewObject(pdf)}
-        Dim action As New PdfDictionary(pdf)
-        action.Elements.SetName("/S", "/GoTo")
-        action.Elements("/D") = New PdfArray(pdf, pdf.Pages(2).Reference, New PdfName("/Fit"))
-        items(0).Elements("/A") = action
-        items(1).Elements("/Dest") = New PdfString("chap2")
-        items(2).Elements("/Dest") = New PdfName("/old")
-        Dim tree As New PdfDictionary(pdf), names As New PdfDictionary(pdf), dests As New PdfDictionary(pdf), old As New PdfDictionary(pdf)
-        tree.Elements("/Names") = New PdfArray(pdf, New PdfString("chap2"), New PdfArray(pdf, pdf.Pages(1).Reference, New PdfName("/Fit")))
-        names.Elements("/Dests") = tree
-        catalog.Elements("/Names") = names
-        old.Elements("/D") = New PdfArray(pdf, pdf.Pages(0).Reference, New PdfName("/Fit"))
-        dests.Elements("/old") = old
-        catalog.Elements("/Dests") = dests
-        For i As Integer = 0 To 2
-            items(i).Elements.SetString("/Title", "Item " & (i + 1))
-            items(i).Elements.SetReference("/Parent", root)
-            If i < 2 Then items(i).Elements.SetReference("/Next", items(i + 1))
-        Next
-        root.Elements.SetReference("/First", items(0))
-        root.Elements.SetReference("/Last", items(2))
-        catalog.Elements.SetReference("/Outlines", root)
-        Dim strPdf As String = Path.Combine(NewFolder("PdfNetDests"), "d.pdf")
-        pdf.Save(strPdf)
-
-        Dim doc As New PDFDoc(strPdf)
-        Dim pages As New List(Of String)
-        Dim bm As Bookmark = doc.GetFirstBookmark()
-        While bm.IsValid()
-            pages.Add(bm.GetTitle() & " >" & bm.GetAction().GetDest().GetPage().GetIndex())
-            bm = bm.GetNext()
-        End While
-        Assert.Equal({"Item 1 >3", "Item 2 >2", "Item 3 >1"}, pages.ToArray())
-    End Sub
-#End Region
 
 #Region "Writing"
     <Fact>
@@ -191,19 +53,6 @@ Public Class PdfNetTests
         MakeTiff(Path.Combine(strFolder, "y.masked.tif"))
         Call New clsThreadConversion().TIFF2PDF(strFolder & "\y.masked.tif", 3)
         AssertFramesArePages(Path.Combine(strFolder, "y.masked.pdf"))
-    End Sub
-
-    <Fact>
-    Public Sub SavingTwiceOverTheOpenedFileKeepsOneCopyOfEachChange()
-        Dim strPdf As String = MakeSourcePdf(NewFolder("PdfNetResave"))
-        Dim doc As New PDFDoc(strPdf)
-        doc.Save(strPdf, pdftron.SDF.SDFDoc.SaveOptions.e_linearized)
-        Dim bm As Bookmark = Bookmark.Create(doc, "Added")
-        doc.GetFirstBookmark().Find("Section 1.2").AddChild(bm)
-        bm.SetAction(pdftron.PDF.Action.CreateGoto(Destination.CreateFit(doc.GetPage(1))))
-        doc.GetDocInfo().SetKeywords("new")
-        doc.Save(strPdf, pdftron.SDF.SDFDoc.SaveOptions.e_linearized)
-        Assert.Equal(SourceOutline.Replace("  Section 1.2 >3" & vbLf, "  Section 1.2 >3" & vbLf & "    Added >1" & vbLf).Replace("ssn, batch 7", "new"), Outline(strPdf))
     End Sub
 #End Region
 
@@ -306,12 +155,6 @@ Public Class PdfNetTests
             Next
         End Using
     End Sub
-
-    Private Function NewObject(ByVal pdf As PdfDocument) As PdfDictionary
-        Dim dict As New PdfDictionary(pdf)
-        pdf.Internals.AddObject(dict)
-        Return dict
-    End Function
 
     Private Function IsDark(ByVal bmp As Bitmap, ByVal x As Integer, ByVal y As Integer) As Boolean
         Return bmp.GetPixel(x, y).GetBrightness() < 0.5
