@@ -28,7 +28,8 @@ Public Class MTManager
         For intIndex As Integer = 0 To intWorkers - 1
             If bCanncelled Then Exit For
             arrMTWorker(intIndex).Run(objForm)
-            ShowProgress(intIndex + 1)
+            ' A run that Cancel stopped is not a completed document.
+            ShowProgress(If(bCanncelled, intIndex, intIndex + 1))
         Next
         bAllThreadCompleted = True
     End Sub
