@@ -90,8 +90,9 @@ Public Class ProcessingTests
             Click(frm.btnCancle)
             Assert.True(WaitUntil(Function() bAllThreadCompleted, 120))
             Assert.True(Directory.GetFiles(strRoot & "/B1/temp", "*.xml").Length <= 1)
-            Assert.True(SSNLogRows().Count(Function(r) r.Substring(120).Trim = "") >= 3)
-            Assert.Equal(SSNLogRows().Count(Function(r) r.Substring(120).Trim = "Completed").ToString, frm.LblDiplayOutputFiles.Text)
+            Dim rows() As String = SSNLogRows()
+            Assert.True(rows.Count(Function(r) r.Substring(120).Trim = "") >= 3)
+            Assert.Equal(rows.Count(Function(r) r.Substring(120).Trim = "Completed").ToString, frm.LblDiplayOutputFiles.Text)
         End Using
         bCanncelled = False
     End Sub
