@@ -93,7 +93,7 @@ Public Class clsThreadConversion
             End If
             File.Copy(strFileName, strTmpSubDir & "\" & Path.GetFileNameWithoutExtension(strFileName).ToString & ".tif", True)
             ' TIFDeskew itself runs OCR, zone detection and XML generation for the copied image.
-            Call TIFDeskew(strTmpSubDir.Trim("\") & "\" & Path.GetFileNameWithoutExtension(strFileName).ToString & ".tif")
+            Call TIFDeskew(strTmpSubDir.TrimEnd("\"c) & "\" & Path.GetFileNameWithoutExtension(strFileName).ToString & ".tif")
             If bCanncelled = True Then Exit Function
         End If
         Return True
@@ -121,10 +121,10 @@ Public Class clsThreadConversion
         Dim arrybatch As New ArrayList
         Dim arrfilevalue() As String = BatchFile.Split("*")
         Dim strBatch As String
-        ' The batch and file names are each padded to 20 characters, so this key matches the first
-        ' 40 characters of that document's log line. "Batch1*doc.tif" gives "Batch1" and
-        ' "doc.tif", each padded to 20.
-        strBatch = arrfilevalue(0).ToString.PadRight(20, " ") & arrfilevalue(1).ToString.PadRight(20, " ")
+        ' The batch and file names are each padded or cut to 20 characters, as BulidSSNLog writes
+        ' them, so this key matches the first 40 characters of that document's log line.
+        ' "Batch1*doc.tif" gives "Batch1" and "doc.tif", each padded to 20.
+        strBatch = arrfilevalue(0).ToString.PadRight(20, " ").Substring(0, 20) & arrfilevalue(1).ToString.PadRight(20, " ").Substring(0, 20)
         Dim objStreamWriter As StreamWriter
         Try
             Do While objStrRead.Peek <> -1
@@ -155,7 +155,8 @@ Public Class clsThreadConversion
             Loop
             ' The reader must be closed before the same file is reopened for writing. The whole
             ' log is then rewritten from the buffered lines. A line shorter than 140 characters
-            ' throws before this point, and the log is left as it was.
+            ' throws before this point, and the log is left as it was; Finally still closes the
+            ' reader.
             objStrRead.Close()
             objStreamWriter = New StreamWriter(strSSNLog)
             For Each strFileLine In arrybatch
@@ -164,14 +165,16 @@ Public Class clsThreadConversion
             objStreamWriter.Close()
 
         Catch ex As Exception
+            modCommon.ErrorLog(ex, "UpdateSSNLog")
         Finally
-
+            objStrRead.Close()
         End Try
     End Sub
 
     Sub New()
         ' Each instance initialises PDFNet and loads its resources from pdfnet.res in the program
-        ' folder. GetTiffPDFTron and TIFF2PDF terminate PDFNet when they finish.
+        ' folder. GetTiffPDFTron and TIFF2PDF initialise PDFNet again when they start and terminate
+        ' it when they finish.
         PDFNet.Initialize("YOUR_PDFNET_LICENSE_KEY")
         PDFNet.SetResourcesPath(Application.StartupPath & "\pdfnet.res")
 
@@ -185,6 +188,7 @@ Public Class clsThreadConversion
         ' order, which is the same order TIFDeskew uses.
         SyncLock objGetTiffPDFTron
             If bCanncelled = True Then Exit Sub
+            PDFNet.Initialize("YOUR_PDFNET_LICENSE_KEY")
 
             Try
                 Dim FileDirectory As String = Filepath.Substring(0, Filepath.LastIndexOfAny("\/".ToCharArray))
@@ -209,7 +213,7 @@ Public Class clsThreadConversion
 
                 ' The combined image goes into a "temp" folder under the PDF's folder. This path
                 ' is passed to OCR, zone detection and XML generation below.
-                strImageName = Tempdirectory.Trim("\") & "\" & Path.GetFileNameWithoutExtension(Filepath) & ".tif"
+                strImageName = Tempdirectory.TrimEnd("\"c) & "\" & Path.GetFileNameWithoutExtension(Filepath) & ".tif"
 
                 While (iter.HasNext())
 
@@ -253,16 +257,17 @@ Public Class clsThreadConversion
                 objAnView.Dispose()
                 collection.Clear()
                 collection.Dispose()
+                doc.Close()
 
                 Dim dirNew As New DirectoryInfo(Tempdirectory)
                 Dim ff As FileInfo
                 For Each ff In dirNew.GetFiles()
                     ' This removes the per-page files "<name>_<n>.tif" left by the export and
-                    ' keeps the combined "<name>.tif".
+                    ' keeps the combined "<name>.tif" and other documents' "<name>_<text>.tif".
                     If ff.Extension.ToUpper.Contains("TIF") Then
                         Dim strmcheck As String = Tempdirectory + "\" + System.IO.Path.GetFileNameWithoutExtension(Filepath) & "_"
                         Dim strmfname As String = Tempdirectory + "\" + System.IO.Path.GetFileNameWithoutExtension(ff.FullName)
-                        If strmfname.Contains(strmcheck) Then
+                        If strmfname.Contains(strmcheck) AndAlso IsNumeric(strmfname.Substring(strmcheck.Length)) Then
                             File.Delete(ff.FullName)
                         End If
                     End If
@@ -275,14 +280,17 @@ Public Class clsThreadConversion
                 If bCanncelled = True Then Exit Sub
                 ' AddFIndex advances for every document except the list's first. arryAllF grows
                 ' to hold this image path at that index. The first may be stored before the
-                ' viewer has loaded it, so bFirstXmlGenerated tells that it is there.
-                If Not Load1stFile Or bFirstXmlGenerated Then
-                    AddFIndex = AddFIndex + 1
-                End If
-                strTIFFNoD = strTIFFNoD + 1
-                ReDim Preserve arryAllF(AddFIndex)
-                arryAllF.SetValue(strImageName, AddFIndex)
-                bFirstXmlGenerated = True
+                ' viewer has loaded it, so bFirstXmlGenerated tells that it is there. TIFDeskew
+                ' changes the same list under the same lock.
+                SyncLock objConvertFiles
+                    If Not Load1stFile Or bFirstXmlGenerated Then
+                        AddFIndex = AddFIndex + 1
+                    End If
+                    strTIFFNoD = strTIFFNoD + 1
+                    ReDim Preserve arryAllF(AddFIndex)
+                    arryAllF.SetValue(strImageName, AddFIndex)
+                    bFirstXmlGenerated = True
+                End SyncLock
                 If bCanncelled = True Then Exit Sub
                 objDrawing.Dispose()
                 objDrawing = Nothing
@@ -387,6 +395,7 @@ Public Class clsThreadConversion
 
     Public Sub TIFF2PDF(ByVal InputTiffFile As String, ByVal intPageCnt As Integer)
         If bCanncelled Then Exit Sub
+        PDFNet.Initialize("YOUR_PDFNET_LICENSE_KEY")
         Try
             Dim doc As PDFDoc = New PDFDoc()
             Dim builder As ElementBuilder = New ElementBuilder()
@@ -466,10 +475,11 @@ Public Class clsThreadConversion
                 collection.Add(objDespeckleResults.Image)
 
             Next
-            collection.Save(strDirectot.Trim("\") & "\Deskew.tif", objencode, Nothing)
+            collection.Save(strDirectot.TrimEnd("\"c) & "\Deskew.tif", objencode, Nothing)
 
             collection.Clear()
             collection.Dispose()
+            objAnView.Dispose()
 
             objDespeck2 = Nothing
             objDespeck = Nothing
@@ -477,7 +487,7 @@ Public Class clsThreadConversion
             ' The original must be deleted first because File.Move fails when the target exists.
             ' The cleaned image then takes its name, so the later steps read the cleaned file.
             File.Delete(TIF2DESKEW)
-            File.Move(strDirectot.Trim("\") & "\Deskew.tif", TIF2DESKEW)
+            File.Move(strDirectot.TrimEnd("\"c) & "\Deskew.tif", TIF2DESKEW)
             If bCanncelled = True Then Exit Sub
             Call TIFF2PRO(TIF2DESKEW)
             If bCanncelled = True Then Exit Sub
@@ -485,13 +495,15 @@ Public Class clsThreadConversion
             If bCanncelled = True Then Exit Sub
             Call GenerateXml(TIF2DESKEW)
             If bCanncelled = True Then Exit Sub
-            If Not Load1stFile Or bFirstXmlGenerated Then
-                AddFIndex = AddFIndex + 1
-            End If
-            strTIFFNoD = strTIFFNoD + 1
-            ReDim Preserve arryAllF(AddFIndex)
-            arryAllF.SetValue(TIF2DESKEW, AddFIndex)
-            bFirstXmlGenerated = True
+            SyncLock objConvertFiles
+                If Not Load1stFile Or bFirstXmlGenerated Then
+                    AddFIndex = AddFIndex + 1
+                End If
+                strTIFFNoD = strTIFFNoD + 1
+                ReDim Preserve arryAllF(AddFIndex)
+                arryAllF.SetValue(TIF2DESKEW, AddFIndex)
+                bFirstXmlGenerated = True
+            End SyncLock
             If bCanncelled = True Then Exit Sub
         End SyncLock
     End Sub
@@ -615,6 +627,7 @@ Public Class clsThreadConversion
                 objAnView.Dispose()
                 modCommon.ErrorLog(ex, "LoadBatchPro")
             Finally
+                If objAnView IsNot Nothing Then objAnView.Dispose()
                 objAutoProFinalSucc = Nothing
             End Try
         End SyncLock

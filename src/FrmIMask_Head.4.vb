@@ -73,7 +73,7 @@ Partial Public Class frmIMask_Head
 
             End If
         Catch ex As Exception
-
+            ErrorLog(ex)
         End Try
     End Sub
 
@@ -269,9 +269,14 @@ Partial Public Class frmIMask_Head
                 Dim objGetSSN As New clsStruct.RetStructF3 ' Holds IMask function "Getcurrentpagewordcoords Return values
                 intPagecount = AnnoteViewerBatch.Images.Count
                 ctr = 1
-                UpdateSSNLog(BatchFile(strProFile.Replace(IO.Path.GetExtension(strProFile), strFileType)), AnnoteView.Images.Count, 3)
+                UpdateSSNLog(BatchFile(strProFile.Replace(IO.Path.GetExtension(strProFile), strFileType)), intPagecount, 3)
                 objMetaData = objPro.GetMetaData(2) 'To read the metadata on call function
                 objFilLHash.CNC = objPro 'Copy the object of pro file to object filhash
+                ' The selected data kinds go packed from index 0 and the country picks the
+                ' threshold, as clsThreadConversion.LoadBatchPro passes them.
+                Dim strFields(9) As String
+                Call (New String() {If(blnSSN, "1", Nothing), If(blnFID, "2", Nothing), If(blnNamNAdd, "8", Nothing), If(blnAgeNDOB, "9", Nothing), If(blnCredit, "10", Nothing), If(blnEmailId, "7", Nothing), If(blnTelephone, "5", Nothing), If(blnZip, "4", Nothing), If(blnWebsite, "6", Nothing)}).Where(Function(s) s IsNot Nothing).ToArray().CopyTo(strFields, 0)
+                objGetSSN = objFilLHash.GetSuspectFormats(strFields, If(blnCountry, "001", "044"))
 
                 ' Pages are walked from 1 to the image count, so page numbers in keys are 1-based.
                 For ctr = ctr To intPagecount   'refer each page in pro and reads ssn masked info and save in hash table
@@ -283,6 +288,7 @@ Partial Public Class frmIMask_Head
         Catch ex As Exception
             ErrorLog(ex)
         Finally 'flush out all memory
+            AnnoteViewerBatch.Dispose()
             objFilLHash = Nothing
         End Try
     End Sub
@@ -544,6 +550,7 @@ Partial Public Class frmIMask_Head
                 End If
             End If
         Catch ex As Exception
+            ErrorLog(ex)
         End Try
     End Sub
 

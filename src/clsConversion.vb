@@ -35,8 +35,8 @@ Public Class clsConversion
 
 #Region "<Construtor>"
     Sub New()
-        ' PDFNet must be initialised before any PDFDoc or PDFDraw is used. Terminate is called at
-        ' the end of GetTiffPDFTron and TIFF2PDF.
+        ' PDFNet must be initialised before any PDFDoc or PDFDraw is used. GetTiffPDFTron and
+        ' TIFF2PDF initialise it again when they start, as they call Terminate at their end.
         pdftron.PDFNet.Initialize("YOUR_PDFNET_LICENSE_KEY")
         Dim bStatus As Boolean
         bStatus = pdftron.PDFNet.SetResourcesPath(Application.StartupPath + "\pdfnet.res")
@@ -59,6 +59,7 @@ Public Class clsConversion
         strTiffPath = Path.GetTempPath().ToString & "IRedactTemp" & strSubFLDR & "\" & Filepath.Substring(Filepath.LastIndexOfAny("\/".ToCharArray) + 1, Filepath.Length - (Filepath.LastIndexOfAny("\/".ToCharArray) + 5)).ToString
 
         Try
+            pdftron.PDFNet.Initialize("YOUR_PDFNET_LICENSE_KEY")
             Dim objDocument As PDFDoc
             objDocument = New PDFDoc(Filepath)
             objDocument.InitSecurityHandler()
@@ -112,6 +113,7 @@ Public Class clsConversion
 
             objImageColl.Clear()
             objImageColl.Dispose()
+            objDocument.Close()
 
             ' Removes the per-page files. The combined TIFF has no "_" after the base name, so it
             ' is kept.
@@ -137,7 +139,7 @@ Public Class clsConversion
 
     Public Sub GetPdfPageNo(ByVal Filepath As String, ByVal FilePageCount As Integer, ByVal CurrentPageCount As Integer)
         Try
-            Dim strPgNo As Integer = 0
+            Dim strPgNo As String = ""
             Select Case FilePageCount.ToString.Length
                 Case 1
                     strPgNo = CurrentPageCount.ToString("0")
@@ -183,6 +185,7 @@ Public Class clsConversion
     Public Sub TIFF2PDF(ByVal InputTiffFile As String, ByVal intPageCnt As Integer)
 
         Try
+            pdftron.PDFNet.Initialize("YOUR_PDFNET_LICENSE_KEY")
             Dim doc As New PDFDoc
             Dim eb As New ElementBuilder
             Dim img As pdftron.PDF.Image
@@ -263,6 +266,7 @@ Public Class clsConversion
             objImageColl.Save(strWFLDR & "\Deskew.tif", objTiffEnc, Nothing)
             objImageColl.Clear()
             objImageColl.Dispose()
+            imgTiff.Dispose()
 
             ' The original is deleted first because File.Move fails when the target exists.
             File.Delete(TIF2DESKEW)
@@ -286,6 +290,8 @@ Public Class clsConversion
             Dim inputDoc As PDFDoc = New PDFDoc(inDoc)
             Dim outputDoc As PDFDoc = New PDFDoc(outDoc)
             AddRootBookMark(inputDoc.GetFirstBookmark(), outputDoc, outDoc, inputDoc.GetDocInfo.GetKeywords.ToString)
+            inputDoc.Close()
+            outputDoc.Close()
         Catch ex As Exception
             ErrorLog(ex, "")
         End Try
@@ -297,7 +303,7 @@ Public Class clsConversion
     ''' </summary>
     Public Sub AddRootBookMark(ByVal inputBkMark As pdftron.PDF.Bookmark, ByVal pdDoc As PDFDoc, ByVal outFile As String, ByVal keyWords As String, Optional ByVal isChild As Boolean = False)
         Try
-            Do
+            Do While inputBkMark IsNot Nothing AndAlso inputBkMark.IsValid()
                 Dim inBookMark As Bookmark = Bookmark.Create(pdDoc, inputBkMark.GetTitle())
 
                 If isChild = True Then
@@ -315,7 +321,7 @@ Public Class clsConversion
                     inputBkMark = inputBkMark.GetParent()
                 End If
                 inputBkMark = inputBkMark.GetNext()
-            Loop While inputBkMark IsNot Nothing AndAlso inputBkMark.IsValid()
+            Loop
             pdDoc.GetDocInfo.SetKeywords(keyWords)
             pdDoc.Save(outFile, pdftron.SDF.SDFDoc.SaveOptions.e_linearized)
         Catch ex As Exception

@@ -49,6 +49,9 @@ Public Class clsRevConvPdf
                 TiffImage = New Bitmap(InputTiffFile.Replace("\"c, Path.DirectorySeparatorChar))
             Else
                 MessageBox.Show("File does not exists.", ProductTitle, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                Builder.Dispose()
+                Writer.Dispose()
+                Doc.Close()
                 Exit Sub
             End If
 

@@ -9,7 +9,8 @@ Public Class frmAbout
 
     Private Sub frmAbout_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Any exception, such as a missing Settings.xml, node or Value attribute, ends the load
-        ' with no message, and every later label keeps its designer text.
+        ' with no message, only a line in the error log, and every later label keeps its designer
+        ' text.
         Try
             Me.Text = "About " & ProductTitle
             lblVersion.Text = ProductTitle
@@ -40,6 +41,7 @@ Public Class frmAbout
                 pnlPRIVETIX.Visible = True
             End If
         Catch ex As Exception
+            ErrorLog(ex, "frmAbout_Load")
         End Try
     End Sub
 
@@ -72,6 +74,7 @@ Public Class frmAbout
             p1.StartInfo = New System.Diagnostics.ProcessStartInfo("C:\Program Files\Internet Explorer\IEXPLORE.EXE", lblWebsite.Text)
             ' Start the process. 
             p1.Start()
+            p1.Close()
         Catch ex As Exception
             p1.Close()
             ErrorLog(ex, "About Us- Website")

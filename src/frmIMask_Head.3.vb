@@ -212,6 +212,9 @@ Partial Public Class frmIMask_Head
                 intConfidence = Convert.ToInt32(strAnnotString.Substring(0, strAnnotString.IndexOf("*")))
                 modCommon.objProHash.DeleteFromHash(strAnnotString)
                 AnnoteView.Annotations.CurrentLayer.Items.Remove(objAnnotUI)
+                ' Each removed box takes its "<key>Confid" label with it.
+                Dim objLabel As Atalasoft.Annotate.UI.AnnotationUI = AnnoteView.Annotations.CurrentLayer.Items.Cast(Of Atalasoft.Annotate.UI.AnnotationUI).FirstOrDefault(Function(a) a.UserName = strAnnotString & "Confid")
+                If objLabel IsNot Nothing Then AnnoteView.Annotations.CurrentLayer.Items.Remove(objLabel)
             Next
             Dim objText As Atalasoft.Annotate.UI.AnnotationUI
             For Each objText In AnnoteView.Annotations.CurrentLayer.Items
@@ -264,7 +267,9 @@ Partial Public Class frmIMask_Head
             lblPoint.Font = New System.Drawing.Font("Arial", CSng(IIf((Y2 - Y1) > 35, 35, (Y2 - Y1))))
             ' The extra "0" widens the measured label by about one character.
             lblPoint.Text = Confid.ToString() & "0"
-            txtUI.Size = New SizeF(Me.CreateGraphics.MeasureString(lblPoint.Text, lblPoint.Font))
+            Using g As Graphics = Me.CreateGraphics
+                txtUI.Size = New SizeF(g.MeasureString(lblPoint.Text, lblPoint.Font))
+            End Using
             txtUI.EditMode = False
             AnnoteView.Annotations.CurrentLayer.Items.Add(txtUI)
             AnnoteView.Refresh()
@@ -302,13 +307,14 @@ Partial Public Class frmIMask_Head
         Try
             Dim clsTroObject As IQOCRT32.clsTro = New IQOCRT32.clsTro
             ' If a Deskew.tif exists next to the file, it is OCRed instead, and its .pro output is
-            ' moved to sit beside the original with a .pro extension. File.Move throws if that
-            ' target already exists, and the exception is logged.
+            ' moved into strOutputFilePath under the file's name, where GenerateProFiles looks
+            ' for it. File.Move throws if that target already exists, and the exception is
+            ' logged.
             If File.Exists(System.IO.Path.GetDirectoryName(filepath) & "\Deskew.tif") Then
                 clsTroObject.StartTOCR()
                 clsTroObject.TResult(Path.GetDirectoryName(filepath) & "\Deskew.tif", Path.GetDirectoryName(filepath), False, False, 0, 0)
                 clsTroObject.StopTOCR()
-                File.Move(System.IO.Path.GetDirectoryName(filepath) & "\Deskew.pro", filepath.Replace(System.IO.Path.GetExtension(filepath), ".pro"))
+                File.Move(System.IO.Path.GetDirectoryName(filepath) & "\Deskew.pro", strOutputFilePath & System.IO.Path.GetFileNameWithoutExtension(filepath) & ".pro")
             Else
                 clsTroObject.StartTOCR()
                 clsTroObject.TResult(filepath, strOutputFilePath, False, False, 0, 0)
@@ -355,6 +361,7 @@ Partial Public Class frmIMask_Head
     Public Sub ConvertPDFtoTiff(ByVal Filepath As String)
         If bCanncelled Then Exit Sub
         Try
+            pdftron.PDFNet.Initialize("YOUR_PDFNET_LICENSE_KEY")
             Dim strFolderName, strOutputFilePath, strTifFilePath As String
             strFolderName = Filepath.Substring(0, Filepath.LastIndexOfAny("\/".ToCharArray))
             strTifFilePath = Path.GetDirectoryName(Filepath) & "\temp"
@@ -376,7 +383,7 @@ Partial Public Class frmIMask_Head
 
             Dim awe As New Atalasoft.Annotate.UI.AnnotateViewer
             Dim Page As pdftron.PDF.Page
-            strOutputFilePath = strTifFilePath.Trim("\"c) + "\" + System.IO.Path.GetFileNameWithoutExtension(Filepath) + ".tif"
+            strOutputFilePath = strTifFilePath.TrimEnd("\"c) + "\" + System.IO.Path.GetFileNameWithoutExtension(Filepath) + ".tif"
             While i.HasNext() ' Read every page
                 ' Returning on cancel here also skips the deletion of per-page files and the
                 ' Terminate call below.
@@ -407,15 +414,16 @@ Partial Public Class frmIMask_Head
             awe.Dispose()
             imgCol.Clear()
             imgCol.Dispose()
+            doc.Close()
 
             Dim directory1 As New DirectoryInfo(strTifFilePath)
             For Each objFile As FileInfo In directory1.GetFiles
                 If objFile.Extension.ToUpper.Contains("TIF") Then
-                    ' Every TIF whose name contains "<name>_" is deleted, which matches the
-                    ' per-page files written above.
+                    ' Every TIF named "<name>_" and a page number is deleted, which matches the
+                    ' per-page files written above and keeps other documents' "<name>_<text>.tif".
                     Dim sourcePage As String = strTifFilePath + "\" & Path.GetFileNameWithoutExtension(Filepath) + "_"
                     Dim compStr As String = strTifFilePath + "\" & Path.GetFileNameWithoutExtension(objFile.FullName)
-                    If compStr.Contains(sourcePage) Then
+                    If compStr.Contains(sourcePage) AndAlso IsNumeric(compStr.Substring(sourcePage.Length)) Then
                         File.Delete(objFile.FullName)
                     End If
                 End If
@@ -427,7 +435,7 @@ Partial Public Class frmIMask_Head
             ErrorLog(ex, "Head_GetTiffPDFTron")
         End Try
         ' This runs after every call that is not cancelled and does not fail with anything other
-        ' than a PDFNetException.
+        ' than a PDFNetException. The next call initialises PDFNet again.
         pdftron.PDFNet.Terminate()
     End Sub
 

@@ -171,14 +171,16 @@ Partial Public Class frmIMask_Head
         Try
             ' Deletes every file in the "temp" subfolder whose name without extension matches the
             ' saved file, ignoring case; saving doc1.tif removes temp\doc1.png and temp\DOC1.xml
-            ' alike. If the temp folder is absent, GetFiles throws and the catch below skips the
-            ' marking steps as well.
+            ' alike. If the temp folder is absent there is nothing to delete, and the marking
+            ' steps still run.
             Dim objtDir As DirectoryInfo = New DirectoryInfo(IO.Path.GetDirectoryName(strFileName) & "\temp")
-            For Each ftFil As System.IO.FileInfo In objtDir.GetFiles("*.*")
-                If IO.Path.GetFileNameWithoutExtension(ftFil.Name).ToLower.Equals(IO.Path.GetFileNameWithoutExtension(strFileName).ToLower) Then
-                    System.IO.File.Delete(ftFil.FullName)
-                End If
-            Next
+            If objtDir.Exists Then
+                For Each ftFil As System.IO.FileInfo In objtDir.GetFiles("*.*")
+                    If IO.Path.GetFileNameWithoutExtension(ftFil.Name).ToLower.Equals(IO.Path.GetFileNameWithoutExtension(strFileName).ToLower) Then
+                        System.IO.File.Delete(ftFil.FullName)
+                    End If
+                Next
+            End If
             ' This must run before the next line, because the hash key is built from the file name
             ' that the "*" then overwrites.
             objProHash.RemoveFromHash(BatchFileName(arryAllF(AllFIndex)))
@@ -202,7 +204,7 @@ Partial Public Class frmIMask_Head
         Catch ex As System.AccessViolationException
             MessageBox.Show("This is  hardware related exception,pls stop the application and start again. ", ProductTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Catch ex As Exception
-
+            ErrorLog(ex, "AfterSave1")
 
         End Try
     End Sub
@@ -229,7 +231,7 @@ Partial Public Class frmIMask_Head
                 If Int32.Parse(strTemp(0)) = 1 Then
                     Move2NextDoc()
                 Else
-                    If strTemp(0).ToString <= strTemp(1).ToString Then
+                    If Int32.Parse(strTemp(0)) <= Int32.Parse(strTemp(1)) Then
                         If arryAllF.Length <> udfGethtStarCount() Then
                             Move2PrevDoc()
                         Else
@@ -476,9 +478,9 @@ Partial Public Class frmIMask_Head
             ' Count - 1.
             If intNextCount = AnnoteView.Images.Count - 1 And AnnoteView.Images.Count > 1 And intCurPgNo > 0 And intkey <> AnnoteView.Images.Count - 1 Then
                 MessageBox.Show("There are no more suspects on the document.You'll be directly taken to the last page.", ProductTitle, MessageBoxButtons.OK, MessageBoxIcon.Information)
-            ElseIf intCurPgNo = 0 And intNextCount = AnnoteView.Images.Count - 1 Then
+            ElseIf intCurPgNo = 0 And intNextCount = AnnoteView.Images.Count - 1 And intkey <> AnnoteView.Images.Count - 1 Then
                 ' Starting from the first page with no entries at all stays on page 0 instead of
-                ' jumping to the last page.
+                ' jumping to the last page; a hit on the last page is kept.
                 intNextCount = 0
             End If
         Catch ex As Exception

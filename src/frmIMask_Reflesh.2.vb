@@ -61,10 +61,13 @@ Partial Public Class frmIMask_Reflesh
                   My.Application.Info.Version.Minor.ToString().PadLeft(2, "0"c)
             End If
 
-            ' ExtractAssociatedIcon throws when the logo file is missing, and the Catch then skips
-            ' every step below, so the form opens with no annotation layer and default save
-            ' buttons.
-            Me.Icon = Icon.ExtractAssociatedIcon(Application.StartupPath & "/" & modCommon.CompanyLogo)
+            ' ExtractAssociatedIcon throws when the logo file is missing. That is only logged, and
+            ' the form keeps its default icon and goes on with the steps below.
+            Try
+                Me.Icon = Icon.ExtractAssociatedIcon(Application.StartupPath & "/" & modCommon.CompanyLogo)
+            Catch exIcon As Exception
+                modCommon.ErrorLog(exIcon, "IMask_Reflesh_Load")
+            End Try
 
             ' The PDF and TIFF save buttons follow separate flags, so either, both or neither may
             ' be shown.

@@ -125,7 +125,7 @@ Partial Public Class frmIMask_Reflesh
                 Dim imCollTiff As New ImageCollection
                 Dim BrowseWorkspace As String
                 'In case of multipage tiff, the browse button will return file name. Hence the file name has to be dropped to get the directory
-                If strSelectedFile.EndsWith(".tif", StringComparison.InvariantCultureIgnoreCase) Then
+                If strSelectedFile.EndsWith(".tif", StringComparison.InvariantCultureIgnoreCase) Or strSelectedFile.EndsWith(".tiff", StringComparison.InvariantCultureIgnoreCase) Then
                     BrowseWorkspace = strSelectedFile.Substring(0, strSelectedFile.LastIndexOfAny("\/".ToCharArray))
                     'Else statement is needed if whole directory is selected for redaction
                 Else
@@ -143,7 +143,7 @@ Partial Public Class frmIMask_Reflesh
                     'This will load the tiff in the verification stage; for this pass the value of the array index for files
                     'The following sub will load all the masks listed in the hash table (with coordinates)
                     LoadTiffNotPro(arryMDir(arryMI), intPage)
-                    tslProgress.Increment(CInt((intPage + 1) / AnnoteView.Images.Count))
+                    tslProgress.Value = CInt(100 * (intPage + 1) / AnnoteView.Images.Count)
                     ' Intermediate pages are named stem_N with the source extension, for example
                     ' doc_0.tif and doc_1.tif for C:\scan\Batch01\doc.tif.
                     Dim TiffNameToBurn As String = Path.GetDirectoryName(arryMDir(arryMI)) & "\" & Path.GetFileNameWithoutExtension(arryMDir(arryMI)) _
@@ -167,11 +167,11 @@ Partial Public Class frmIMask_Reflesh
                 'The following code will make sure all the intermediate burned tiffs (ecah tiff is burned first (single page) and then put togather to come-up with a redacted multi page)
                 Dim dirinfo As New System.IO.DirectoryInfo(BrowseWorkspace)
                 Dim tiffiles As System.IO.FileInfo
-                ' Intermediate files are found by name: any file in the workspace whose name
-                ' contains the source stem followed by "_" is deleted.
+                ' Intermediate files are found by name: any file in the workspace named the source
+                ' stem followed by "_" and a page number is deleted.
                 For Each tiffiles In dirinfo.GetFiles()
-                    'Checks if the file name contains the tiff (multi page) name followed by "_ and a single digit"
-                    If (Path.GetFileNameWithoutExtension(tiffiles.Name)).Contains(Path.GetFileNameWithoutExtension(arryMDir(arryMI)) & "_") Then
+                    'Checks if the file name is the tiff (multi page) name followed by "_ and a page number"
+                    If (Path.GetFileNameWithoutExtension(tiffiles.Name)).StartsWith(Path.GetFileNameWithoutExtension(arryMDir(arryMI)) & "_") AndAlso IsNumeric(Path.GetFileNameWithoutExtension(tiffiles.Name).Substring(Path.GetFileNameWithoutExtension(arryMDir(arryMI)).Length + 1)) Then
                         File.Delete(tiffiles.FullName)
                     End If
                 Next
@@ -222,6 +222,10 @@ Partial Public Class frmIMask_Reflesh
 
         Catch ex As Exception
             ErrorLog(ex, "IMask_Reflesh_burn2tif")
+            ' The viewer and show mode come back, and a PDF save in progress is called off.
+            AnnoteView.Visible = True
+            BurnOrShow = False
+            blnBurnTiffPDF = False
         End Try
     End Sub
 

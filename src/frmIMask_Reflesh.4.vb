@@ -109,7 +109,7 @@ Partial Public Class frmIMask_Reflesh
                 If AnnoteView.Images.Count > 0 Then
                     If AnnoteView.Images.IndexOf(AnnoteView.Images.Current) < AnnoteView.Images.Count - 1 Then
                         LoadTiffNotPro(arryMDir(arryMI), AnnoteView.Images.IndexOf(AnnoteView.Images.Current) + 1)
-                    ElseIf AnnoteView.Images.IndexOf(AnnoteView.Images.Current) - 1 = AnnoteView.Images.Count Then
+                    ElseIf AnnoteView.Images.IndexOf(AnnoteView.Images.Current) = AnnoteView.Images.Count - 1 Then
                         MsgBox("You are on last page of the document.", MsgBoxStyle.Information)
                     End If
                 End If
@@ -175,6 +175,8 @@ Partial Public Class frmIMask_Reflesh
             ' "-r.tif" it converts.
             PageCount = AnnoteView.Images.Count
             BURN2TIF()
+            ' A failed burn clears blnBurnTiffPDF, and the files are then left as they are.
+            If blnBurnTiffPDF = False Then Exit Sub
             Dim fileList() As String
             ' Element 1 of the "*"-split value is used as the TIFF file name, and every delete,
             ' move and bookmark path below is built from it.
@@ -182,10 +184,10 @@ Partial Public Class frmIMask_Reflesh
 
             Dim filePath As String
 
-            If strSelectedFile.EndsWith(".tif", StringComparison.InvariantCultureIgnoreCase) = True Then
+            If strSelectedFile.EndsWith(".tif", StringComparison.InvariantCultureIgnoreCase) = True Or strSelectedFile.EndsWith(".tiff", StringComparison.InvariantCultureIgnoreCase) = True Then
                 ' This keeps only the folder of the chosen TIFF. A
-                ' path without ".tif" is taken as the folder itself, as picOpenBatch_Click stores
-                ' it.
+                ' path without ".tif" or ".tiff" is taken as the folder itself, as
+                ' picOpenBatch_Click stores it.
                 filePath = strSelectedFile.Substring(0, strSelectedFile.LastIndexOfAny("\/".ToCharArray))
 
             Else
@@ -458,9 +460,12 @@ Partial Public Class frmIMask_Reflesh
             Dim pdDocIn As pdftron.PDF.PDFDoc = New pdftron.PDF.PDFDoc(inDoc)
             Dim pdDocOut As pdftron.PDF.PDFDoc = New pdftron.PDF.PDFDoc(outDoc)
 
-            ' Copying starts at the first root bookmark as a top-level entry. The keywords come
-            ' from the source document's info.
+            ' Copying starts at the first root bookmark as a top-level entry; a source without
+            ' bookmarks gets only its keywords copied. The keywords come from the source
+            ' document's info.
             AddRootBookMark(pdDocIn.GetFirstBookmark, pdDocOut, outDoc, pdDocIn.GetDocInfo.GetKeywords.ToString, False)
+            pdDocIn.Close()
+            pdDocOut.Close()
         Catch ex As Exception
             modCommon.ErrorLog(ex, "")
         End Try
@@ -469,7 +474,7 @@ Partial Public Class frmIMask_Reflesh
     Sub AddRootBookMark(ByVal inputBkMark As pdftron.PDF.Bookmark, ByVal pdDoc As pdftron.PDF.PDFDoc, ByVal outFile As String, ByVal keyWords As String, Optional ByVal isChild As Boolean = False)
 
         Try
-            Do
+            Do While (inputBkMark IsNot Nothing AndAlso inputBkMark.IsValid)
                 Dim newBookMark As pdftron.PDF.Bookmark = pdftron.PDF.Bookmark.Create(pdDoc, inputBkMark.GetTitle)
                 If isChild Then
                     ' A child is attached to the output bookmark found by its parent's title, so
@@ -489,7 +494,7 @@ Partial Public Class frmIMask_Reflesh
                     inputBkMark = inputBkMark.GetParent
                 End If
                 inputBkMark = inputBkMark.GetNext()
-            Loop While (inputBkMark IsNot Nothing AndAlso inputBkMark.IsValid)
+            Loop
 
             ' This runs at every level of recursion, so keywords are set and the file saved once
             ' per sibling list. The root call makes the last save.

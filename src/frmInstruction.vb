@@ -10,7 +10,11 @@ Public Class frmInstruction
     Private Sub frmInstruction_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             Me.Text = "Help - " & modCommon.CompanyName
-            Me.Icon = System.Drawing.Icon.ExtractAssociatedIcon(Application.StartupPath & "/" & CompanyLogo)
+            Try
+                Me.Icon = System.Drawing.Icon.ExtractAssociatedIcon(Application.StartupPath & "/" & CompanyLogo)
+            Catch exIcon As Exception
+                ErrorLog(exIcon, "frmInstruction_Load")
+            End Try
 
             ' CreateDTStructure must run before LoadDataGrid, which adds rows to dtInstruction.
             CreateDTStructure()

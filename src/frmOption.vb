@@ -26,7 +26,7 @@ Public Class frmOption
             blnZip = ckbZipCode.Checked
             blnSaveAsPDF = chkPdf.Checked
             blnSaveAsTIFF = chkTiff.Checked
-            strYear = CStr(drpYear.SelectedItem)
+            strYear = If(drpYear.SelectedItem Is Nothing, strYear, CStr(drpYear.SelectedItem))
             blnCruiseMode = ckbCruise.Checked
             Dim xmldoc As New Xml.XmlDocument
             ' Setting XmlResolver to Nothing stops loading from fetching external DTDs or
@@ -37,14 +37,15 @@ Public Class frmOption
             nodexml = xmldoc.SelectSingleNode("//Year")
             ' Only the year is written to Settings.xml, and only when it changed. The other
             ' options live only in the shared globals. If the Year node or its Value attribute is
-            ' missing, the Catch below leaves the dialog open with the globals already updated.
+            ' missing, the Catch below logs it and leaves the dialog open with the globals already
+            ' updated.
             If (nodexml.Attributes("Value").Value <> strYear) Then
                 nodexml.Attributes("Value").Value = strYear
                 xmldoc.Save(Application.StartupPath + "\Settings.xml")
             End If
             Me.Close()
         Catch ex As Exception
-
+            ErrorLog(ex, "frmOption_btnOk_Click")
         End Try
     End Sub
 
@@ -57,6 +58,20 @@ Public Class frmOption
         ckbFedID.Checked = blnFID
         chkDoc.Checked = blnDocumentVerify
         chkPage.Checked = blnPageVerify
+        ckbNameNAdd.Checked = blnNamNAdd
+        ckbAgeNDOB.Checked = blnAgeNDOB
+        ckbCreditCard.Checked = blnCredit
+        ckbEmailId.Checked = blnEmailId
+        ckbWebsite.Checked = blnWebsite
+        ckbTelephone.Checked = blnTelephone
+        ckbZipCode.Checked = blnZip
+        chkPdf.Checked = blnSaveAsPDF
+        chkTiff.Checked = blnSaveAsTIFF
+        If blnCountry Then
+            radiobtnUS.Checked = True
+        Else
+            radiobtnUK.Checked = True
+        End If
         ' Checking ckbCruise here raises its CheckedChanged handler, so the cruise-mode warning
         ' appears while the form loads.
         If (blnCruiseMode = True) Then
@@ -94,7 +109,8 @@ Public Class frmOption
         If strYear Is Nothing Then
             drpYear.SelectedIndex = 2
         Else
-            ' A saved year outside this three-year range matches no item, so no year is selected.
+            ' A saved year outside this three-year range matches no item, so no year is selected
+            ' and OK keeps the saved year.
             drpYear.SelectedItem = strYear
         End If
 
@@ -132,9 +148,10 @@ Public Class frmOption
     Private Sub btnBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowse.Click
         Dim SelectPath As New FolderBrowserDialog
         SelectPath.SelectedPath = "D:\"
-        SelectPath.ShowDialog()
-        strTempPath = SelectPath.SelectedPath
-        WritePath(strTempPath)
+        If SelectPath.ShowDialog() = DialogResult.OK Then
+            strTempPath = SelectPath.SelectedPath
+            WritePath(strTempPath)
+        End If
     End Sub
     ''' <summary>
     ''' Path.ini is replaced whole, so it always holds a single line.

@@ -233,6 +233,7 @@ Module modCommon
     'Function will create text file if it's not exists in Application 
     ' Path and it will write Error Description into that file with Timestamp
     '*******************************************************************
+    <System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)>
     Public Sub ErrorLog(ByVal ex As Exception, Optional ByVal FunctionName As String = "")
         Try
             Try
@@ -267,6 +268,7 @@ Module modCommon
     'Function will create text file if it's not exists in Application 
     ' Path and it will write Error Description into that file with Timestamp
     '*******************************************************************
+    <System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)>
     Public Sub ErrorLog(ByVal msg As String)
         Try
             Try

@@ -23,9 +23,9 @@ Module modSSNLog
                 strBatch = strFile.Split("*")
                 objTxtWr = File.AppendText(strSSNLog)
                 ' Five blank columns pad the row to 140 characters, so UpdateSSNLog can cut every
-                ' column at fixed offsets. The {n,-20} format pads but does not truncate, so a
-                ' name over 20 characters shifts every later column.
-                objTxtWr.WriteLine("{0,-20}{1,-20}{2,-20}{3,-20}{4,-20}{5,-20}{6,-20}", strBatch(0), strBatch(1), "", "", "", "", "")
+                ' column at fixed offsets. The {n,-20} format pads but does not truncate, so names
+                ' over 20 characters are cut to 20 first, as UpdateSSNLog's key cuts them.
+                objTxtWr.WriteLine("{0,-20}{1,-20}{2,-20}{3,-20}{4,-20}{5,-20}{6,-20}", strBatch(0).PadRight(20).Substring(0, 20), strBatch(1).PadRight(20).Substring(0, 20), "", "", "", "", "")
             Catch ex As Exception
                 MsgBox(ex.Message)
             Finally
@@ -78,13 +78,13 @@ Module modSSNLog
             strReadLine = ""
             arlValue = New ArrayList
             strBatch = BatchFile.Split("*")
-            strSearchString = strBatch(0).ToString.PadRight(20, " ") & _
-            strBatch(1).ToString.PadRight(20, " ")
+            strSearchString = strBatch(0).ToString.PadRight(20, " ").Substring(0, 20) & _
+            strBatch(1).ToString.PadRight(20, " ").Substring(0, 20)
             Try
                 Do While objTxtRe.Peek <> -1
                     strReadLine = objTxtRe.ReadLine()
                     ' Each matching row must be at least 140 characters, or Substring throws. The
-                    ' error is then swallowed and the file is left as it was.
+                    ' error is then swallowed, the reader closed and the file left as it was.
                     If strReadLine.StartsWith(strSearchString) Then
                         Select Case AtPosition
                             Case 3
@@ -148,6 +148,7 @@ Module modSSNLog
                 objTxtRw.Close()
             Catch ex As Exception
             Finally
+                objTxtRe.Close()
             End Try
         End SyncLock
 
