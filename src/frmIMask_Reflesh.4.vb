@@ -221,17 +221,17 @@ Partial Public Class frmIMask_Reflesh
                          & "-r.pdf", filePath & "\" & IO.Path.GetFileNameWithoutExtension(fileList(1).ToString) & ".pdf")
 
             ' CreateBookMark reads the bookmarks and keywords from the source PDF and writes them
-            ' into the new one. For "doc.masked.tif" it reads "doc.pdf" and writes into
-            ' "doc.masked.pdf", the file just moved into place.
-            CreateBookMark(filePath & "\" & fileList(1).ToString.Replace(".masked.tif", ".pdf") _
-                           , filePath & "\" & fileList(1).ToString.Replace(".tif", ".pdf"))
+            ' into the new one. For "doc.masked.tif" or "doc.masked.tiff" it reads "doc.pdf" and
+            ' writes into "doc.masked.pdf", the file just moved into place.
+            CreateBookMark(filePath & "\" & IO.Path.ChangeExtension(fileList(1).ToString, ".pdf").Replace(".masked.pdf", ".pdf") _
+                           , filePath & "\" & IO.Path.ChangeExtension(fileList(1).ToString, ".pdf"))
 
             AnnoteView.Visible = True
             btnTIFF2PDF.Visible = False
             blnBurnTiffPDF = False
             EnableVerifyControls()
 
-            MsgBox("File " & fileList(1).ToString.Replace(".tif", ".pdf") & " has been Saved with Data redaction")
+            MsgBox("File " & IO.Path.ChangeExtension(fileList(1).ToString, ".pdf") & " has been Saved with Data redaction")
 
             BurnOrShow = False
 

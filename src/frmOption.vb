@@ -67,11 +67,6 @@ Public Class frmOption
         ckbZipCode.Checked = blnZip
         chkPdf.Checked = blnSaveAsPDF
         chkTiff.Checked = blnSaveAsTIFF
-        If blnCountry Then
-            radiobtnUS.Checked = True
-        Else
-            radiobtnUK.Checked = True
-        End If
         ' Checking ckbCruise here raises its CheckedChanged handler, so the cruise-mode warning
         ' appears while the form loads.
         If (blnCruiseMode = True) Then

@@ -20,7 +20,7 @@ Public Class DialogTests
     <Fact>
     Public Sub OptionsSetTheKindsAndOutputsWriteTheYearAndDeactivateFindsNoLicence()
         Dim strSettings As String = File.ReadAllText(AppFile("Settings.xml"))
-        Dim blnSaved() As Boolean = {blnSSN, blnEmailId, blnCountry, blnSaveAsPDF, blnSaveAsTIFF, blnCruiseMode}
+        Dim blnSaved() As Boolean = {blnSSN, blnEmailId, blnCountry, blnSaveAsPDF, blnSaveAsTIFF, blnCruiseMode, blnZip}
         Try
             Using mb As New MessageBoxAnswerer(DialogResult.No), frm As frmIMask_Head = NewMainWindow()
                 WhenShown(Of frmOption)(Sub(dlg)
@@ -42,11 +42,21 @@ Public Class DialogTests
                                            "Valid license not found"}, mb.Texts.ToArray)
                 Assert.Contains("<LicenseRequest>", File.ReadAllText(AppFile("SendEmail")))
                 Assert.Contains("Value=""" & (DateTime.Now.Year - 1).ToString & """", File.ReadAllText(AppFile("Settings.xml")))
+                ' A box ticked and then cancelled shows unticked again, so OK alone leaves it off.
+                WhenShown(Of frmOption)(Sub(dlg)
+                                            dlg.ckbZipCode.Checked = True
+                                            Click(dlg.btnCancel)
+                                        End Sub)
+                Click(Field(frm, "pcOption"))
+                WhenShown(Of frmOption)(Sub(dlg) Click(dlg.btnOk))
+                Click(Field(frm, "pcOption"))
+                Assert.False(blnZip)
+                Assert.True(blnEmailId)
             End Using
         Finally
             File.WriteAllText(AppFile("Settings.xml"), strSettings)
             blnSSN = blnSaved(0) : blnEmailId = blnSaved(1) : blnCountry = blnSaved(2)
-            blnSaveAsPDF = blnSaved(3) : blnSaveAsTIFF = blnSaved(4) : blnCruiseMode = blnSaved(5)
+            blnSaveAsPDF = blnSaved(3) : blnSaveAsTIFF = blnSaved(4) : blnCruiseMode = blnSaved(5) : blnZip = blnSaved(6)
         End Try
     End Sub
 
@@ -56,6 +66,11 @@ Public Class DialogTests
         Try
             Using mb As New MessageBoxAnswerer, frm As New frmOption
                 frm.Show()
+                Dim strOldPath As String = strTempPath
+                WhenDialogShownPress("Cancel")
+                Click(frm.btnBrowse)
+                Assert.False(File.Exists(AppFile("Path.ini")))
+                Assert.Equal(strOldPath, strTempPath)
                 WhenDialogShownPress("OK")
                 Click(frm.btnBrowse)
                 ' Browse starts the dialog at D:\, which OK keeps.
@@ -172,6 +187,42 @@ Public Class DialogTests
             Assert.Equal("reviewed", saved.GetDocInfo.GetKeywords)
             reviews(0).Close()
             Assert.True(Only1Review)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ReviewSavesADotTiffBesideItAndKeepsOtherDocumentsFiles()
+        Dim strDir As String = NewFolder("review-tiff") & "/R2"
+        Directory.CreateDirectory(strDir)
+        MakeDocument(strDir & "/y.masked.tiff", "Review 222-33-4444")
+        File.WriteAllText(strDir & "/old-y.masked_1.tif", "another document")
+        Using mb As New MessageBoxAnswerer, frm As frmIMask_Head = NewMainWindow()
+            Click(Field(frm, "pcReview"))
+            Dim review As frmIMask_Reflesh = Application.OpenForms.OfType(Of frmIMask_Reflesh).Single
+            WhenDialogShownPress("Open", strDir & "/y.masked.tiff")
+            Click(Field(review, "pcSelectFile"))
+            Click(Field(review, "pcSave"))
+            Assert.Equal("File y.masked.pdf has been Saved with Data redaction", mb.Texts.Single)
+            Assert.Equal(1, New pdftron.PDF.PDFDoc(strDir & "/y.masked.pdf").GetPageCount)
+            Assert.Equal(New String() {"old-y.masked_1.tif", "y.masked.pdf", "y.masked.tiff"}, Directory.GetFiles(strDir).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(s) s, StringComparer.Ordinal).ToArray)
+            review.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ReviewOpensReadyToMaskWhenTheLogoCannotBeRead()
+        Dim strLogo As String = AppFile(CompanyLogo)
+        Using mb As New MessageBoxAnswerer, frm As frmIMask_Head = NewMainWindow()
+            File.Move(strLogo, strLogo & ".away")
+            Try
+                Click(Field(frm, "pcReview"))
+                Dim review As frmIMask_Reflesh = Application.OpenForms.OfType(Of frmIMask_Reflesh).Single
+                Assert.Contains(Field(review, "mylayer"), review.AnnoteView.Annotations.Layers)
+                Assert.Equal(blnSaveAsTIFF, CType(Field(review, "pcTiffSave"), PictureBox).Visible)
+                review.Close()
+            Finally
+                File.Move(strLogo & ".away", strLogo)
+            End Try
         End Using
     End Sub
 End Class

@@ -48,6 +48,20 @@ Public Class PdfNetTests
     End Sub
 
     <Fact>
+    Public Sub ASourceWithoutBookmarksStillGivesItsKeywords()
+        Dim strFolder As String = NewFolder("PdfNetNoBookmarks")
+        MakeSourcePdf(strFolder, False)
+        MakeTiff(Path.Combine(strFolder, "x.masked.tif"))
+        Call New clsConversion().TIFF2PDF(strFolder & "\x.masked.tif", 3)
+        Assert.Equal("keywords=ssn, batch 7", Outline(Path.Combine(strFolder, "x.masked.pdf")))
+        MakeTiff(Path.Combine(strFolder, "z.tif"))
+        Call New clsRevConvPdf().TIFF2PDF2(strFolder & "\z.tif", 3)
+        Dim form As Object = FormatterServices.GetUninitializedObject(GetType(frmIMask_Reflesh))
+        CallPrivate(form, "CreateBookMark", strFolder & "\x.pdf", strFolder & "\z.pdf")
+        Assert.Equal("keywords=ssn, batch 7", Outline(Path.Combine(strFolder, "z.pdf")))
+    End Sub
+
+    <Fact>
     Public Sub ThreadConversionTIFF2PDFWritesEachFrame()
         Dim strFolder As String = NewFolder("PdfNetThreadTiff2Pdf")
         MakeTiff(Path.Combine(strFolder, "y.masked.tif"))
@@ -92,9 +106,10 @@ Public Class PdfNetTests
 #Region "Helpers"
     ''' <summary>
     ''' Writes folder/x.pdf: three Letter pages, page n with a black square 144 * (n - 1) points
-    ''' from the left, nested bookmarks with target pages, one without, and keywords.
+    ''' from the left, nested bookmarks with target pages, one without (unless blnBookmarks is
+    ''' False), and keywords.
     ''' </summary>
-    Private Function MakeSourcePdf(ByVal strFolder As String) As String
+    Private Function MakeSourcePdf(ByVal strFolder As String, Optional ByVal blnBookmarks As Boolean = True) As String
         Dim doc As New PdfDocument()
         For n As Integer = 1 To 3
             Dim page As PdfPage = doc.AddPage()
@@ -103,11 +118,13 @@ Public Class PdfNetTests
                 gfx.DrawRectangle(XBrushes.Black, 72 + 144 * (n - 1), 72, 100, 100)
             End Using
         Next
-        Dim ch1 As PdfOutline = doc.Outlines.Add("Chapter 1", doc.Pages(0), True)
-        ch1.Outlines.Add("Section 1.1", doc.Pages(1), True).Outlines.Add("Part 1.1.a", doc.Pages(2), False)
-        ch1.Outlines.Add("Section 1.2", doc.Pages(2), False)
-        doc.Outlines.Add("Chapitre 2 – Résumé", doc.Pages(1), False)
-        doc.Outlines.Add("Notes", Nothing, False)
+        If blnBookmarks Then
+            Dim ch1 As PdfOutline = doc.Outlines.Add("Chapter 1", doc.Pages(0), True)
+            ch1.Outlines.Add("Section 1.1", doc.Pages(1), True).Outlines.Add("Part 1.1.a", doc.Pages(2), False)
+            ch1.Outlines.Add("Section 1.2", doc.Pages(2), False)
+            doc.Outlines.Add("Chapitre 2 – Résumé", doc.Pages(1), False)
+            doc.Outlines.Add("Notes", Nothing, False)
+        End If
         doc.Info.Keywords = "ssn, batch 7"
         Dim strPdf As String = Path.Combine(strFolder, "x.pdf")
         doc.Save(strPdf)

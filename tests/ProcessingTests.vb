@@ -19,6 +19,8 @@ Public Class ProcessingTests
         Directory.CreateDirectory(strRoot & "/B2")
         MakeDocument(strRoot & "/B1/a.tif", "Social Security 123-45-6789")
         MakeDocument(strRoot & "/B1/b.pdf", "Page one", "SSN 234-56-7890")
+        ' A smaller PDF named after b goes first, and b's page cleanup must keep its TIFF.
+        MakeDocument(strRoot & "/B1/b_notes.pdf", "Note 321-54-9876")
         MakeDocument(strRoot & "/B2/c.tif", "Employee 345-67-8901")
         MakeDocument(strRoot & "/B2/d.tif", "Done 456-78-9012")
         File.Copy(strRoot & "/B2/d.tif", strRoot & "/B2/d.masked.tif")
@@ -31,15 +33,15 @@ Public Class ProcessingTests
             Assert.Equal(2, frm.chkSubDirListBox.CheckedItems.Count)
             Click(frm.btnOK)
             Assert.True(WaitUntil(Function() bAllThreadCompleted AndAlso Viewer(frm).Image IsNot Nothing, 600))
-            For Each strDoc As String In {"B1/temp/a", "B1/temp/b", "B2/temp/c"}
+            For Each strDoc As String In {"B1/temp/a", "B1/temp/b", "B1/temp/b_notes", "B2/temp/c"}
                 For Each strExt As String In {".tif", ".pro", ".xml"}
                     Assert.True(File.Exists(strRoot & "/" & strDoc & strExt), strDoc & strExt)
                 Next
             Next
             Assert.False(File.Exists(strRoot & "/B2/temp/d.xml"))
-            Assert.Equal("3", frm.LblDiplayOutputFiles.Text)
+            Assert.Equal("4", frm.LblDiplayOutputFiles.Text)
             Dim rows() As String = SSNLogRows()
-            Assert.Equal(3, rows.Length)
+            Assert.Equal(4, rows.Length)
             For Each strRow As String In rows
                 Assert.Equal("1", strRow.Substring(60, 20).Trim)
                 Assert.Matches("\d+:\d\d", strRow.Substring(80, 20))
@@ -71,6 +73,22 @@ Public Class ProcessingTests
             Assert.Equal("e.tif", frm.tsslTIFFNameD.Text)
             Assert.Empty(mb.Texts)
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub TIFF2PROStoresTheSuspectsOfTheTiffsProInItsXml()
+        Dim strRoot As String = NewFolder("tiff2pro")
+        Directory.CreateDirectory(strRoot & "/B4/temp")
+        MakeDocument(strRoot & "/B4/temp/m.tif", "Form 890-12-3456")
+        Call New IQOCRT32.clsTro().TResult(strRoot & "/B4/temp/m.tif", strRoot & "/B4/temp", False, False, 0, 0)
+        objProHash.ProHashClear()
+        strFileType = ".tif"
+        CreateSSNLog()
+        Using mb As New MessageBoxAnswerer, frm As frmIMask_Head = NewMainWindow()
+            frm.TIFF2PRO(strRoot & "/B4/temp/m.tif")
+            Assert.Contains("<Key>0*1*B4*m.tif</Key>", File.ReadAllText(strRoot & "/B4/temp/m.xml"))
+        End Using
+        objProHash.ProHashClear()
     End Sub
 
     <Fact>

@@ -157,6 +157,22 @@ Public Class VerificationTests
     End Sub
 
     <Fact>
+    Public Sub SavingTheNinthOfTenDocumentsOpensTheEighth()
+        For n As Integer = 1 To 8
+            File.Copy(strRoot & "/B1/temp/b.tif", strRoot & "/B1/temp/c" & n & ".tif")
+            File.Copy(strRoot & "/B1/temp/b.xml", strRoot & "/B1/temp/c" & n & ".xml")
+        Next
+        Click(Field(frm, "pcPending"))
+        Dim strNames() As String = arryAllF.Select(Function(f) Path.GetFileName(f)).ToArray
+        Do While AllFIndex < 8
+            Click(Field(frm, "pcNextDoc"))
+        Loop
+        Assert.Equal("9/10", frm.tsslTIFFNoD.Text)
+        Click(Field(frm, "pcTiffSave"))
+        Assert.Equal(strNames(7), frm.tsslTIFFNameD.Text)
+    End Sub
+
+    <Fact>
     Public Sub SavingHidesTheSuspectsInPdfAndTiffAndOpensTheNextDocument()
         Click(Field(frm, "pcSave"))
         Assert.Equal("b.tif", frm.tsslTIFFNameD.Text)
