@@ -169,9 +169,11 @@ Partial Public Class frmIMask_Reflesh
                 Dim tiffiles As System.IO.FileInfo
                 ' Intermediate files are found by name: any file in the workspace named the source
                 ' stem followed by "_" and a page number is deleted.
+                Dim strPagePrefix As String = Path.GetFileNameWithoutExtension(arryMDir(arryMI)) & "_"
                 For Each tiffiles In dirinfo.GetFiles()
                     'Checks if the file name is the tiff (multi page) name followed by "_ and a page number"
-                    If (Path.GetFileNameWithoutExtension(tiffiles.Name)).StartsWith(Path.GetFileNameWithoutExtension(arryMDir(arryMI)) & "_") AndAlso IsNumeric(Path.GetFileNameWithoutExtension(tiffiles.Name).Substring(Path.GetFileNameWithoutExtension(arryMDir(arryMI)).Length + 1)) Then
+                    Dim strTiffName As String = Path.GetFileNameWithoutExtension(tiffiles.Name)
+                    If strTiffName.StartsWith(strPagePrefix) AndAlso IsNumeric(strTiffName.Substring(strPagePrefix.Length)) Then
                         File.Delete(tiffiles.FullName)
                     End If
                 Next
