@@ -78,7 +78,7 @@ Public Class clsConversion
             objDespeck = New DocumentDespeckleCommand
             objImageColl = New ImageCollection
 
-            objTiffEnc = New TiffEncoder(Codec.TiffCompression.FAX4, False)
+            objTiffEnc = New TiffEncoder(Codec.TiffCompression.Group4FaxEncoding, False)
             TiffImg = New AnnotateViewer
 
             While (itr.HasNext())
@@ -251,7 +251,7 @@ Public Class clsConversion
             objRotate = New AutoDeskewCommand
             objDespeck = New DocumentDespeckleCommand
             objImageColl = New ImageCollection
-            objTiffEnc = New TiffEncoder(Codec.TiffCompression.FAX4, False)
+            objTiffEnc = New TiffEncoder(Codec.TiffCompression.Group4FaxEncoding, False)
             strWFLDR = TIF2DESKEW.Substring(0, TIF2DESKEW.LastIndexOf("\"))
             imgTiff = New AnnotateViewer
             imgTiff.Open(TIF2DESKEW)

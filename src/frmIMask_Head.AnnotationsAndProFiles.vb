@@ -379,7 +379,7 @@ Partial Public Class frmIMask_Head
             Dim objDeskew As New Atalasoft.Imaging.ImageProcessing.Document.AutoDeskewCommand
             Dim objDespkle As New Atalasoft.Imaging.ImageProcessing.Document.DocumentDespeckleCommand
             Dim imgCol As New Atalasoft.Imaging.ImageCollection
-            Dim awre As New Atalasoft.Imaging.Codec.TiffEncoder(CType(2, Atalasoft.Imaging.Codec.TiffCompression), False)
+            Dim awre As New Atalasoft.Imaging.Codec.TiffEncoder(Atalasoft.Imaging.Codec.TiffCompression.Group4FaxEncoding, False)
 
             Dim awe As New Atalasoft.Annotate.UI.AnnotateViewer
             Dim Page As pdftron.PDF.Page

@@ -125,14 +125,14 @@ Partial Public Class frmIMask_Head
     Private Sub RotateRight()
         If AnnoteView.Image IsNot Nothing Then
             AnnoteView.Annotations.RotateDocument(CType(-2, DocumentRotation), AnnoteView.Annotations.CurrentLayer)
-            AnnoteView.RotateDocument(CType(0, DocumentRotation))
+            AnnoteView.RotateDocument(DocumentRotation.Rotate90)
         End If
     End Sub
     Private Sub RotateLeft()
         Try
             If AnnoteView.Image IsNot Nothing Then
                 AnnoteView.Annotations.RotateDocument(CType(-2, DocumentRotation), AnnoteView.Annotations.CurrentLayer)
-                AnnoteView.RotateDocument(CType(2, DocumentRotation))
+                AnnoteView.RotateDocument(DocumentRotation.Rotate270)
             End If
         Catch ex As Exception
             MessageBox.Show(ex.Message)
@@ -143,7 +143,7 @@ Partial Public Class frmIMask_Head
         Try
             If AnnoteView.Image IsNot Nothing Then
                 AnnoteView.Annotations.RotateDocument(CType(-1, DocumentRotation), AnnoteView.Annotations.CurrentLayer)
-                AnnoteView.RotateDocument(CType(1, DocumentRotation))
+                AnnoteView.RotateDocument(DocumentRotation.Rotate180)
             End If
         Catch ex As Exception
             MessageBox.Show(ex.Message)

@@ -120,7 +120,7 @@ Partial Public Class frmIMask_Reflesh
             tslProgress.Value = 0
             tslProgress.Visible = True
             If AnnoteView.Images.Count > 0 Then
-                Dim tifenc As New TiffEncoder(CType(2, TiffCompression), False)
+                Dim tifenc As New TiffEncoder(TiffCompression.Group4FaxEncoding, False)
                 'The following image collection will hold the "burned" tiffs before putting them together into a multipage tiff
                 Dim imCollTiff As New ImageCollection
                 Dim BrowseWorkspace As String

@@ -150,7 +150,6 @@ Namespace Atalasoft.Imaging.Codec
         [Default] = 0
         NoCompression = 1
         Group4FaxEncoding = 2
-        FAX4 = 2
     End Enum
 
     ''' <summary>Writes bilevel TIFF pages: uncompressed for NoCompression, Group 4 fax otherwise.</summary>
