@@ -118,20 +118,20 @@ Public Class clsThreadConversion
 
         Dim objStrRead As New StreamReader(strSSNLog)
         Dim strFileLine As String = ""
-        Dim arrybatch As New ArrayList
+        Dim arlValue As New ArrayList
         Dim arrfilevalue() As String = BatchFile.Split("*")
-        Dim strBatch As String
+        Dim strSearchString As String
         ' The batch and file names are each padded or cut to 20 characters, as BulidSSNLog writes
         ' them, so this key matches the first 40 characters of that document's log line.
         ' "Batch1*doc.tif" gives "Batch1" and "doc.tif", each padded to 20.
-        strBatch = arrfilevalue(0).ToString.PadRight(20, " ").Substring(0, 20) & arrfilevalue(1).ToString.PadRight(20, " ").Substring(0, 20)
+        strSearchString = arrfilevalue(0).ToString.PadRight(20, " ").Substring(0, 20) & arrfilevalue(1).ToString.PadRight(20, " ").Substring(0, 20)
         Dim objStreamWriter As StreamWriter
         Try
             Do While objStrRead.Peek <> -1
                 If bCanncelled = True Then Exit Sub
                 strFileLine = objStrRead.ReadLine
 
-                If strFileLine.StartsWith(strBatch) Then
+                If strFileLine.StartsWith(strSearchString) Then
                     ' Each log line is seven 20-character columns. AtPosition n from 3 to 7
                     ' replaces the column starting at (n - 1) * 20 and keeps the others, so 5
                     ' rewrites characters 80 to 99. Any other AtPosition drops the matching line
@@ -139,18 +139,18 @@ Public Class clsThreadConversion
                     ' pushes later columns right.
                     Select Case AtPosition
                         Case 3
-                            arrybatch.Add(strFileLine.Substring(0, 20) & strFileLine.Substring(20, 20) & LogText.ToString.PadRight(20, " ") & strFileLine.Substring(60, 20) & strFileLine.Substring(80, 20) & strFileLine.Substring(100, 20) & strFileLine.Substring(120, 20))
+                            arlValue.Add(strFileLine.Substring(0, 20) & strFileLine.Substring(20, 20) & LogText.ToString.PadRight(20, " ") & strFileLine.Substring(60, 20) & strFileLine.Substring(80, 20) & strFileLine.Substring(100, 20) & strFileLine.Substring(120, 20))
                         Case 4
-                            arrybatch.Add(strFileLine.Substring(0, 20) & strFileLine.Substring(20, 20) & strFileLine.Substring(40, 20) & LogText.ToString.PadRight(20, " ") & strFileLine.Substring(80, 20) & strFileLine.Substring(100, 20) & strFileLine.Substring(120, 20))
+                            arlValue.Add(strFileLine.Substring(0, 20) & strFileLine.Substring(20, 20) & strFileLine.Substring(40, 20) & LogText.ToString.PadRight(20, " ") & strFileLine.Substring(80, 20) & strFileLine.Substring(100, 20) & strFileLine.Substring(120, 20))
                         Case 5
-                            arrybatch.Add(strFileLine.Substring(0, 20) & strFileLine.Substring(20, 20) & strFileLine.Substring(40, 20) & strFileLine.Substring(60, 20) & LogText.ToString.PadRight(20, " ") & strFileLine.Substring(100, 20) & strFileLine.Substring(120, 20))
+                            arlValue.Add(strFileLine.Substring(0, 20) & strFileLine.Substring(20, 20) & strFileLine.Substring(40, 20) & strFileLine.Substring(60, 20) & LogText.ToString.PadRight(20, " ") & strFileLine.Substring(100, 20) & strFileLine.Substring(120, 20))
                         Case 6
-                            arrybatch.Add(strFileLine.Substring(0, 20) & strFileLine.Substring(20, 20) & strFileLine.Substring(40, 20) & strFileLine.Substring(60, 20) & strFileLine.Substring(80, 20) & LogText.ToString.PadRight(20, " ") & strFileLine.Substring(120, 20))
+                            arlValue.Add(strFileLine.Substring(0, 20) & strFileLine.Substring(20, 20) & strFileLine.Substring(40, 20) & strFileLine.Substring(60, 20) & strFileLine.Substring(80, 20) & LogText.ToString.PadRight(20, " ") & strFileLine.Substring(120, 20))
                         Case 7
-                            arrybatch.Add(strFileLine.Substring(0, 20) & strFileLine.Substring(20, 20) & strFileLine.Substring(40, 20) & strFileLine.Substring(60, 20) & strFileLine.Substring(80, 20) & strFileLine.Substring(100, 20) & LogText.ToString.PadRight(20, " "))
+                            arlValue.Add(strFileLine.Substring(0, 20) & strFileLine.Substring(20, 20) & strFileLine.Substring(40, 20) & strFileLine.Substring(60, 20) & strFileLine.Substring(80, 20) & strFileLine.Substring(100, 20) & LogText.ToString.PadRight(20, " "))
                     End Select
                 Else
-                    arrybatch.Add(strFileLine)
+                    arlValue.Add(strFileLine)
                 End If
             Loop
             ' The reader must be closed before the same file is reopened for writing. The whole
@@ -159,7 +159,7 @@ Public Class clsThreadConversion
             ' reader.
             objStrRead.Close()
             objStreamWriter = New StreamWriter(strSSNLog)
-            For Each strFileLine In arrybatch
+            For Each strFileLine In arlValue
                 objStreamWriter.WriteLine(strFileLine)
             Next
             objStreamWriter.Close()
@@ -205,8 +205,8 @@ Public Class clsThreadConversion
                 Dim iter As PageIterator = doc.GetPageIterator()
 
                 Dim objDespeckleResults As ImageResults = Nothing
-                Dim objDespeck As New AutoDeskewCommand
-                Dim objDespeck2 As New DocumentDespeckleCommand
+                Dim objDeskew As New AutoDeskewCommand
+                Dim objDespeckle As New DocumentDespeckleCommand
                 Dim collection As New ImageCollection
                 Dim objencode As New TiffEncoder(TiffCompression.Group4FaxEncoding, False)
                 Dim objAnView As New AnnotateViewer
@@ -240,8 +240,8 @@ Public Class clsThreadConversion
                     pg = Nothing
                     objAnView.Open(Tempdirectory & "\" & strFstPgNo)
 
-                    objDespeck2.ApplyToAnyPixelFormat = True
-                    objDespeckleResults = objDespeck2.Apply(objAnView.Image)
+                    objDespeckle.ApplyToAnyPixelFormat = True
+                    objDespeckleResults = objDespeckle.Apply(objAnView.Image)
 
                     collection.Add(objDespeckleResults.Image)
 
@@ -265,9 +265,9 @@ Public Class clsThreadConversion
                     ' This removes the per-page files "<name>_<n>.tif" left by the export and
                     ' keeps the combined "<name>.tif" and other documents' "<name>_<text>.tif".
                     If ff.Extension.ToUpper.Contains("TIF") Then
-                        Dim strmcheck As String = Tempdirectory + "\" + System.IO.Path.GetFileNameWithoutExtension(Filepath) & "_"
-                        Dim strmfname As String = Tempdirectory + "\" + System.IO.Path.GetFileNameWithoutExtension(ff.FullName)
-                        If strmfname.Contains(strmcheck) AndAlso IsNumeric(strmfname.Substring(strmcheck.Length)) Then
+                        Dim strPagePrefix As String = Tempdirectory + "\" + System.IO.Path.GetFileNameWithoutExtension(Filepath) & "_"
+                        Dim strTiffName As String = Tempdirectory + "\" + System.IO.Path.GetFileNameWithoutExtension(ff.FullName)
+                        If strTiffName.Contains(strPagePrefix) AndAlso IsNumeric(strTiffName.Substring(strPagePrefix.Length)) Then
                             File.Delete(ff.FullName)
                         End If
                     End If
@@ -305,23 +305,23 @@ Public Class clsThreadConversion
     Public Sub GetPdfPageNo(ByVal Filepath As String, ByVal FilePageCount As Integer, CurrentPageCount As Integer)
         If bCanncelled = True Then Exit Sub
         Try
-            Dim strUpFinlStage As Integer = 0
+            Dim intPageNo As Integer = 0
 
             ' The zero padding is lost when the text goes back through CInt, so page 7 of 12 gives
             ' "<name>_7.tif", not "<name>_07.tif". With 10,000 pages or more no case matches, and
             ' every page is named "<name>_0.tif".
             Select Case FilePageCount.ToString.Length
                 Case 1
-                    strUpFinlStage = CInt(CurrentPageCount.ToString("0"))
+                    intPageNo = CInt(CurrentPageCount.ToString("0"))
                 Case 2
-                    strUpFinlStage = CInt(CurrentPageCount.ToString("00"))
+                    intPageNo = CInt(CurrentPageCount.ToString("00"))
                 Case 3
-                    strUpFinlStage = CInt(CurrentPageCount.ToString("000"))
+                    intPageNo = CInt(CurrentPageCount.ToString("000"))
                 Case 4
-                    strUpFinlStage = CInt(CurrentPageCount.ToString("0000"))
+                    intPageNo = CInt(CurrentPageCount.ToString("0000"))
             End Select
             If bCanncelled = True Then Exit Sub
-            strFstPgNo = Path.GetFileNameWithoutExtension(Filepath) & "_" & strUpFinlStage.ToString & ".tif"
+            strFstPgNo = Path.GetFileNameWithoutExtension(Filepath) & "_" & intPageNo.ToString & ".tif"
         Catch ex As Exception
             modCommon.ErrorLog(ex, "GetPdfPageNo")
         End Try
@@ -332,7 +332,7 @@ Public Class clsThreadConversion
             If bCanncelled = True Then Exit Function
             Try
                 Dim objIQOCRt As New IQOCRT32.clsTro
-                Dim objSWPrtPro As StreamWriter
+                Dim swSourceFolder As StreamWriter
                 ' A Deskew.tif found in the folder is OCRed in place of the file. Its Deskew.pro
                 ' result is then renamed to the document's .pro.
                 If File.Exists(Path.GetDirectoryName(filepath) + "\Deskew.tif") Then
@@ -347,12 +347,12 @@ Public Class clsThreadConversion
                         objIQOCRt.TResult(filepath, Path.GetDirectoryName(filepath), False, False, 0, 0)
                         objIQOCRt.StopTOCR()
                     End If
-                    objSWPrtPro = New StreamWriter(Path.GetDirectoryName(filepath) + "\" + Path.GetFileNameWithoutExtension(filepath) + ".txt")
+                    swSourceFolder = New StreamWriter(Path.GetDirectoryName(filepath) + "\" + Path.GetFileNameWithoutExtension(filepath) + ".txt")
                     ' The .txt file holds the source folder with "\temp" removed, so
                     ' "D:\Scans\temp\a.tif" writes "D:\Scans".
-                    objSWPrtPro.WriteLine(Path.GetDirectoryName(filepath).Replace("\temp", ""))
-                    objSWPrtPro.Flush()
-                    objSWPrtPro.Close()
+                    swSourceFolder.WriteLine(Path.GetDirectoryName(filepath).Replace("\temp", ""))
+                    swSourceFolder.Flush()
+                    swSourceFolder.Close()
                 End If
                 If bCanncelled = True Then Exit Function
 
@@ -455,8 +455,8 @@ Public Class clsThreadConversion
         SyncLock objTIFDeskew
             isDeskew = True
             Dim objDespeckleResults As ImageResults = Nothing
-            Dim objDespeck As New AutoDeskewCommand
-            Dim objDespeck2 As New DocumentDespeckleCommand
+            Dim objDeskew As New AutoDeskewCommand
+            Dim objDespeckle As New DocumentDespeckleCommand
             Dim collection As New ImageCollection
             Dim objDespeckleResultsp As AutoDeskewResults = Nothing
             Dim objDespeckleResults1 As ImageResults = Nothing
@@ -469,8 +469,8 @@ Public Class clsThreadConversion
 
             For iCountm As Integer = 0 To objAnView.Images.Count - 1
 
-                objDespeck2.ApplyToAnyPixelFormat = True
-                objDespeckleResults = objDespeck2.Apply(objAnView.Images(iCountm))
+                objDespeckle.ApplyToAnyPixelFormat = True
+                objDespeckleResults = objDespeckle.Apply(objAnView.Images(iCountm))
 
                 collection.Add(objDespeckleResults.Image)
 
@@ -481,8 +481,8 @@ Public Class clsThreadConversion
             collection.Dispose()
             objAnView.Dispose()
 
-            objDespeck2 = Nothing
-            objDespeck = Nothing
+            objDespeckle = Nothing
+            objDeskew = Nothing
             collection = Nothing
             ' The original must be deleted first because File.Move fails when the target exists.
             ' The cleaned image then takes its name, so the later steps read the cleaned file.
@@ -512,7 +512,7 @@ Public Class clsThreadConversion
         SyncLock objLoadBatchPro
             If bCanncelled = True Then Exit Sub
             Dim objAnView As New AnnotateViewer
-            Dim objAutoProFinalSucc As New IMaskAutozone.Autozone
+            Dim objAutozone As New IMaskAutozone.Autozone
 
             Try
                 ' An existing XML means the document was already processed, so it is not analysed
@@ -558,7 +558,7 @@ Public Class clsThreadConversion
                         swPageInfo.Close()
 
                         objGetMeta = objPro.GetMetaData(2)
-                        objAutoProFinalSucc.CNC = objPro
+                        objAutozone.CNC = objPro
 
                         ' Holds the codes of the selected data kinds, packed from index 0. Slots
                         ' past iCntFields stay Nothing, and all nine flags fit in the ten slots.
@@ -607,7 +607,7 @@ Public Class clsThreadConversion
                             strThreshold = "044"
                         End If
 
-                        objGetSSN = objAutoProFinalSucc.GetSuspectFormats(strFields, strThreshold)
+                        objGetSSN = objAutozone.GetSuspectFormats(strFields, strThreshold)
                         ' A Nothing Flag means no result. Otherwise each page's suspects are
                         ' stored, with pages counted from 1.
                         If objGetSSN.Flag Is Nothing = False Then
@@ -628,15 +628,15 @@ Public Class clsThreadConversion
                 modCommon.ErrorLog(ex, "LoadBatchPro")
             Finally
                 If objAnView IsNot Nothing Then objAnView.Dispose()
-                objAutoProFinalSucc = Nothing
+                objAutozone = Nothing
             End Try
         End SyncLock
     End Sub
 
-    Public Sub FillHashTable(ByVal objGetSSN As clsStruct.RetStructF3, ByVal intCurrentPage As Integer, ByVal strrProFile As String)
+    Public Sub FillHashTable(ByVal objGetSSN As clsStruct.RetStructF3, ByVal intCurrentPage As Integer, ByVal strTifFile As String)
         SyncLock objFillHash
-            Dim strProFile As String = Nothing
-            Dim strSSNCount As String = Nothing
+            Dim strHashKey As String = Nothing
+            Dim strHashValue As String = Nothing
             Dim HashIndex As Integer = 0
             Try
 
@@ -650,13 +650,13 @@ Public Class clsThreadConversion
                             ' The key is "index*page*batch file". The index restarts at 0 for each
                             ' page, so keys are unique per page and file. The value is
                             ' "Left*Top*Right*Bottom*confidence*word".
-                            strProFile = HashIndex.ToString & "*" & intCurrentPage.ToString & "*" & BatchFile(strrProFile)
-                            strSSNCount = objGetSSN.Words(iCount).Left.ToString & "*" & objGetSSN.Words(iCount).Top.ToString _
+                            strHashKey = HashIndex.ToString & "*" & intCurrentPage.ToString & "*" & BatchFile(strTifFile)
+                            strHashValue = objGetSSN.Words(iCount).Left.ToString & "*" & objGetSSN.Words(iCount).Top.ToString _
                             & "*" & objGetSSN.Words(iCount).Right.ToString & "*" _
                             & objGetSSN.Words(iCount).Bottom.ToString _
                              & "*" & objGetSSN.ConfidenceLevelofSuspect(iCount).ToString _
                              & "*" & objGetSSN.Words(iCount).strWord.ToString
-                            objProHash.SetProHashTable(strProFile.ToString, strSSNCount.ToString)
+                            objProHash.SetProHashTable(strHashKey.ToString, strHashValue.ToString)
                             HashIndex = HashIndex + 1
                             If bCanncelled Then Exit Sub
                         End If

@@ -67,7 +67,7 @@ Public Class clsConversion
             Dim reader As New ElementReader
             Dim itr As PageIterator = objDocument.GetPageIterator()
 
-            Dim objObject As ImageResults = Nothing
+            Dim objResults As ImageResults = Nothing
             Dim objRotate As AutoDeskewCommand
             Dim objDespeck As DocumentDespeckleCommand
             Dim objImageColl As ImageCollection
@@ -98,16 +98,16 @@ Public Class clsConversion
                 TiffImg.Open(strTiffPath + "\" & strFstPgNo)
                 objDespeck.ApplyToAnyPixelFormat = True
                 ' The despeckled image, not the raw render, is what gets deskewed.
-                objObject = objDespeck.Apply(TiffImg.Image)
-                objObject = objRotate.Apply(objObject.Image)
-                objImageColl.Add(objObject.Image)
+                objResults = objDespeck.Apply(TiffImg.Image)
+                objResults = objRotate.Apply(objResults.Image)
+                objImageColl.Add(objResults.Image)
 
                 itr.Next() ' Move to the next page
             End While
             ' All cleaned pages go into one multipage Group 4 fax TIFF named after the source.
             objImageColl.Save(strTiffPath + "\" & Path.GetFileNameWithoutExtension(Filepath) & ".tif", objTiffEnc, Nothing)
 
-            objObject.Image.Dispose()
+            objResults.Image.Dispose()
             TiffImg.Image.Dispose()
             TiffImg.Dispose()
 
@@ -239,7 +239,7 @@ Public Class clsConversion
     Public Sub TIFDeskew(ByVal TIF2DESKEW As String)
         Try
             isDeskew = True
-            Dim objObject As ImageResults = Nothing
+            Dim objResults As ImageResults = Nothing
             Dim objRotate As AutoDeskewCommand
             Dim objDespeck As DocumentDespeckleCommand
             Dim objImageColl As ImageCollection
@@ -247,7 +247,7 @@ Public Class clsConversion
             Dim strWFLDR As String
             Dim imgTiff As AnnotateViewer
 
-            objObject = Nothing
+            objResults = Nothing
             objRotate = New AutoDeskewCommand
             objDespeck = New DocumentDespeckleCommand
             objImageColl = New ImageCollection
@@ -258,9 +258,9 @@ Public Class clsConversion
 
             For Page As Integer = 0 To imgTiff.Images.Count - 1
                 objDespeck.ApplyToAnyPixelFormat = True
-                objObject = objDespeck.Apply(imgTiff.Images(Page))
-                objObject = objRotate.Apply(objObject.Image)
-                objImageColl.Add(objObject.Image)
+                objResults = objDespeck.Apply(imgTiff.Images(Page))
+                objResults = objRotate.Apply(objResults.Image)
+                objImageColl.Add(objResults.Image)
             Next
 
             objImageColl.Save(strWFLDR & "\Deskew.tif", objTiffEnc, Nothing)

@@ -120,8 +120,8 @@ Public Class clsProHash
             ' throws and leaves SortedArry partly filled.
             For k As Integer = 0 To 100
                 For Each itm As String In MyArr
-                    Dim Tmp() As String = itm.ToString.Split("*", 2, StringSplitOptions.RemoveEmptyEntries)
-                    If k = CInt(Tmp(0)) Then
+                    Dim strKeyParts() As String = itm.ToString.Split("*", 2, StringSplitOptions.RemoveEmptyEntries)
+                    If k = CInt(strKeyParts(0)) Then
                         SortedArry(CntInd) = itm
                         CntInd = CntInd + 1
                     End If
@@ -217,17 +217,17 @@ Public Class clsProHash
             If ProHT.Contains(ModifyKey) = True Then
                 For Each hashElem As DictionaryEntry In ProHT
                     If hashElem.Key.ToString = ModifyKey.ToString Then ' instead of contains used = operator 
-                        Dim Tmp As String() = ProHT.Item(ModifyKey).ToString.Split(CChar("*"))
-                        Dim Tmp1 As String() = ModifyValue.Split(CChar("*"))
-                        If (Tmp.Length > 4 And Tmp1.Length = 6) Then    ' condition for "Target" adjustment
+                        Dim strOldFields As String() = ProHT.Item(ModifyKey).ToString.Split(CChar("*"))
+                        Dim strNewFields As String() = ModifyValue.Split(CChar("*"))
+                        If (strOldFields.Length > 4 And strNewFields.Length = 6) Then    ' condition for "Target" adjustment
                             Dim TmpModifyValue As String = ""
                             If (AnnotationSelected = False) Then    ' case where annotation is there and save and move to next arrow key actuation is done
                                 ' Keeps the stored first four fields and takes only fields 4 and 5
                                 ' from the new value: stored "1*2*3*4*5*6" and new
                                 ' "7*8*9*10*11*12" give "1*2*3*4*11*12".
-                                TmpModifyValue = Tmp(0) & "*" & Tmp(1) & "*" & Tmp(2) & "*" & Tmp(3) & "*" & Tmp1(4) & "*" & Tmp1(5) 
+                                TmpModifyValue = strOldFields(0) & "*" & strOldFields(1) & "*" & strOldFields(2) & "*" & strOldFields(3) & "*" & strNewFields(4) & "*" & strNewFields(5) 
                             Else
-                                TmpModifyValue = Tmp1(0) & "*" & Tmp1(1) & "*" & Tmp1(2) & "*" & Tmp1(3) & "*" & Tmp1(4) & "*" & Tmp1(5)
+                                TmpModifyValue = strNewFields(0) & "*" & strNewFields(1) & "*" & strNewFields(2) & "*" & strNewFields(3) & "*" & strNewFields(4) & "*" & strNewFields(5)
                             End If
                             ProHT.Item(ModifyKey) = TmpModifyValue.ToString()
                             Exit For

@@ -124,20 +124,20 @@ Public Class clsRevHash
             If RevHT.Contains(ModifyKey) = True Then
                 For Each hashElem As DictionaryEntry In RevHT
                     If hashElem.Key.ToString = ModifyKey.ToString Then
-                        Dim Tmp As String() = RevHT.Item(ModifyKey).ToString.Split(CChar("*"))
-                        Dim Tmp1 As String() = ModifyValue.Split(CChar("*"))
-                        Dim widthTmpRevConfig As Integer = Math.Round(Double.Parse(Tmp(2)) - Double.Parse(Tmp(0)), 0)
-                        Dim widthTmpRev As Integer = Math.Round(Double.Parse(Tmp1(2)) - Double.Parse(Tmp1(0)), 0)
+                        Dim strOldFields As String() = RevHT.Item(ModifyKey).ToString.Split(CChar("*"))
+                        Dim strNewFields As String() = ModifyValue.Split(CChar("*"))
+                        Dim intOldWidth As Integer = Math.Round(Double.Parse(strOldFields(2)) - Double.Parse(strOldFields(0)), 0)
+                        Dim intNewWidth As Integer = Math.Round(Double.Parse(strNewFields(2)) - Double.Parse(strNewFields(0)), 0)
                         ' The implicit conversion to Integer rounds half to even, as Math.Round
                         ' does. Double.Parse uses the current culture.
-                        Dim HeightTmpRevConfig As Integer = Double.Parse(Tmp(3)) - Double.Parse(Tmp(1))
-                        Dim HeightTmpRev As Integer = Double.Parse(Tmp1(3)) - Double.Parse(Tmp1(1))
+                        Dim intOldHeight As Integer = Double.Parse(strOldFields(3)) - Double.Parse(strOldFields(1))
+                        Dim intNewHeight As Integer = Double.Parse(strNewFields(3)) - Double.Parse(strNewFields(1))
                         Dim TmpModifyValue As String = ""
 
-                        If (HeightTmpRev - HeightTmpRevConfig = 28 And widthTmpRev - widthTmpRevConfig = 8) Then
-                            TmpModifyValue = Tmp(0) & "*" & Tmp(1) & "*" & Tmp(2) & "*" & Tmp(3) & "*" & Tmp1(4) & "*" & Tmp1(5)
+                        If (intNewHeight - intOldHeight = 28 And intNewWidth - intOldWidth = 8) Then
+                            TmpModifyValue = strOldFields(0) & "*" & strOldFields(1) & "*" & strOldFields(2) & "*" & strOldFields(3) & "*" & strNewFields(4) & "*" & strNewFields(5)
                         Else
-                            TmpModifyValue = Tmp1(0) & "*" & Tmp1(1) & "*" & Tmp1(2) & "*" & Tmp1(3) & "*" & Tmp1(4) & "*" & Tmp1(5)
+                            TmpModifyValue = strNewFields(0) & "*" & strNewFields(1) & "*" & strNewFields(2) & "*" & strNewFields(3) & "*" & strNewFields(4) & "*" & strNewFields(5)
                         End If
                         RevHT.Item(ModifyKey) = TmpModifyValue.ToString()
                         Exit For

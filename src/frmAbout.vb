@@ -26,8 +26,8 @@ Public Class frmAbout
             Dim nodeChat As XmlNode = objSettings.SelectSingleNode("//ChatAddr")
             lblContact.Text = nodeChat.Attributes("Value").Value
 
-            Dim TollFreeNo As XmlNode = objSettings.SelectSingleNode("//TollFreeNo")
-            lblPhone.Text = TollFreeNo.Attributes("Value").Value
+            Dim nodeTollFree As XmlNode = objSettings.SelectSingleNode("//TollFreeNo")
+            lblPhone.Text = nodeTollFree.Attributes("Value").Value
             lblIQVersion.Text = lblIQVersion.Text & My.Application.Info.Version.Major.ToString & "." & My.Application.Info.Version.Minor.ToString.PadLeft(2, "0") & "." & My.Application.Info.Version.Revision.ToString.PadLeft(2, "0")
             lblCopy.Text = "Copyright © " & CR_CompanyName & " " & Now.Year.ToString
             lblCompanyName.Text = modCommon.CompanyName

@@ -9,23 +9,23 @@ Partial Public Class frmIMask_Head
 
     Private Sub udfGetFileNo(ByVal intFlIndex As Integer)
         If arryAllF(intFlIndex) Is Nothing Then Exit Sub
-        Dim intDocFBPC As Integer = 0
+        Dim intDocPosition As Integer = 0
         ' This counts the non-"*" entries that come before the first entry equal to the current
         ' one, so a duplicate name resolves to its first position. For example, {"a","*","b"} at
         ' index 2, with udfGethtStarCount() returning 1, shows "2/2".
         For iArr As Integer = 0 To arryAllF.Length - 1
             If arryAllF(iArr).ToString = arryAllF(intFlIndex).ToString Then Exit For
-            If Not arryAllF(iArr) = "*" Then intDocFBPC += 1
+            If Not arryAllF(iArr) = "*" Then intDocPosition += 1
         Next
         ' When arryAllF.Length equals udfGethtStarCount(), there is no position to show.
         If arryAllF.Length <> udfGethtStarCount() Then
-            tsslTIFFNoD.Text = (intDocFBPC + 1).ToString + "/" + (arryAllF.Length - udfGethtStarCount()).ToString
-            If intDocFBPC = 0 Then
+            tsslTIFFNoD.Text = (intDocPosition + 1).ToString + "/" + (arryAllF.Length - udfGethtStarCount()).ToString
+            If intDocPosition = 0 Then
                 pcPrevDoc.Enabled = False
             Else
                 pcPrevDoc.Enabled = True
             End If
-            If intDocFBPC + 1 = (arryAllF.Length - udfGethtStarCount()) Then
+            If intDocPosition + 1 = (arryAllF.Length - udfGethtStarCount()) Then
                 pcNextDoc.Enabled = False
             Else
                 pcNextDoc.Enabled = True
@@ -41,8 +41,8 @@ Partial Public Class frmIMask_Head
             ' Only subfolders that have no subfolders of their own are deleted, together with
             ' their files. The first error is logged and stops the loop.
             For Each objDrctory As DirectoryInfo In objDir.GetDirectories
-                Dim strFles As String() = System.IO.Directory.GetDirectories(objDrctory.FullName)
-                If strFles.Length = 0 Then
+                Dim strSubDirs As String() = System.IO.Directory.GetDirectories(objDrctory.FullName)
+                If strSubDirs.Length = 0 Then
                     System.IO.Directory.Delete(objDrctory.FullName, True)
                 End If
             Next
@@ -63,14 +63,14 @@ Partial Public Class frmIMask_Head
                     If e.Annotation.GetType().Name = "RectangleAnnotation" And e.Annotation.UserName = "" Then
                         Dim strAnnotString As String
                         Dim intHashCount As Integer
-                        Dim strPageNo As String
+                        Dim strKeySuffix As String
                         ' The user name is built as count + "*" + 1-based page + "*" + batch file
                         ' name with "\" turned into "*". For example, "3*2*batch*doc.tif" is the
                         ' fourth box on page 2. RemoveAnnotation relies on the leading count being
                         ' free of "*".
-                        strPageNo = "*" + (AnnoteView.Images.IndexOf(AnnoteView.Images.Current) + 1).ToString + "*" + modCommon.BatchFileName(modCommon.arryAllF(modCommon.AllFIndex)).Replace("\", "*")
-                        intHashCount = modCommon.objProHash.GetHashCount(strPageNo, False)
-                        strAnnotUserName = (intHashCount.ToString + strPageNo).ToString
+                        strKeySuffix = "*" + (AnnoteView.Images.IndexOf(AnnoteView.Images.Current) + 1).ToString + "*" + modCommon.BatchFileName(modCommon.arryAllF(modCommon.AllFIndex)).Replace("\", "*")
+                        intHashCount = modCommon.objProHash.GetHashCount(strKeySuffix, False)
+                        strAnnotUserName = (intHashCount.ToString + strKeySuffix).ToString
                         ' Manually drawn boxes are stored as
                         ' Left*Top*Right*Bottom*90*ManuallySelected, always with a confidence of
                         ' 90.
@@ -203,13 +203,13 @@ Partial Public Class frmIMask_Head
             Dim strAnnotString As String
             strAnnotString = ""
             Dim objAnnotUI As Atalasoft.Annotate.UI.AnnotationUI
-            Dim intConfidence As Integer
+            Dim intBoxIndex As Integer
             For Each objAnnotUI In AnnoteView.Annotations.SelectedAnnotations
                 strAnnotString = objAnnotUI.UserName
                 ' The text before the first "*" in the user name must parse as an integer. A name
                 ' without "*" makes Substring throw, and that exception is logged and ends the
                 ' deletion for the rest of the selection.
-                intConfidence = Convert.ToInt32(strAnnotString.Substring(0, strAnnotString.IndexOf("*")))
+                intBoxIndex = Convert.ToInt32(strAnnotString.Substring(0, strAnnotString.IndexOf("*")))
                 modCommon.objProHash.DeleteFromHash(strAnnotString)
                 AnnoteView.Annotations.CurrentLayer.Items.Remove(objAnnotUI)
                 ' Each removed box takes its "<key>Confid" label with it.
@@ -362,9 +362,9 @@ Partial Public Class frmIMask_Head
         If bCanncelled Then Exit Sub
         Try
             pdftron.PDFNet.Initialize("YOUR_PDFNET_LICENSE_KEY")
-            Dim strFolderName, strOutputFilePath, strTifFilePath As String
+            Dim strFolderName, strOutputFilePath, strTempFolder As String
             strFolderName = Filepath.Substring(0, Filepath.LastIndexOfAny("\/".ToCharArray))
-            strTifFilePath = Path.GetDirectoryName(Filepath) & "\temp"
+            strTempFolder = Path.GetDirectoryName(Filepath) & "\temp"
             Dim objPDFDraw As pdftron.PDF.PDFDraw
             objPDFDraw = New pdftron.PDF.PDFDraw
             Dim intPDFpgCount As Integer = 0
@@ -379,11 +379,11 @@ Partial Public Class frmIMask_Head
             Dim objDeskew As New Atalasoft.Imaging.ImageProcessing.Document.AutoDeskewCommand
             Dim objDespkle As New Atalasoft.Imaging.ImageProcessing.Document.DocumentDespeckleCommand
             Dim imgCol As New Atalasoft.Imaging.ImageCollection
-            Dim awre As New Atalasoft.Imaging.Codec.TiffEncoder(Atalasoft.Imaging.Codec.TiffCompression.Group4FaxEncoding, False)
+            Dim objTiffEncoder As New Atalasoft.Imaging.Codec.TiffEncoder(Atalasoft.Imaging.Codec.TiffCompression.Group4FaxEncoding, False)
 
-            Dim awe As New Atalasoft.Annotate.UI.AnnotateViewer
+            Dim objPageViewer As New Atalasoft.Annotate.UI.AnnotateViewer
             Dim Page As pdftron.PDF.Page
-            strOutputFilePath = strTifFilePath.TrimEnd("\"c) + "\" + System.IO.Path.GetFileNameWithoutExtension(Filepath) + ".tif"
+            strOutputFilePath = strTempFolder.TrimEnd("\"c) + "\" + System.IO.Path.GetFileNameWithoutExtension(Filepath) + ".tif"
             While i.HasNext() ' Read every page
                 ' Returning on cancel here also skips the deletion of per-page files and the
                 ' Terminate call below.
@@ -397,32 +397,32 @@ Partial Public Class frmIMask_Head
                 ' into one multipage TIFF.
                 objPDFDraw.SetDPI(300)
                 If bCanncelled Then Exit Sub
-                objPDFDraw.Export(Page, strTifFilePath + "\" + strFstPgNo, "TIFF")
+                objPDFDraw.Export(Page, strTempFolder + "\" + strFstPgNo, "TIFF")
                 Page = Nothing
-                awe.Open(strTifFilePath + "\" + strFstPgNo)
+                objPageViewer.Open(strTempFolder + "\" + strFstPgNo)
                 objDespkle.ApplyToAnyPixelFormat = True
-                objResult = objDespkle.Apply(awe.Image)
+                objResult = objDespkle.Apply(objPageViewer.Image)
                 objResult = objDeskew.Apply(objResult.Image)
                 imgCol.Add(objResult.Image)
                 i.Next() ' Move to the next page
                 If bCanncelled Then Exit Sub
             End While
-            imgCol.Save(strTifFilePath + "\" + Path.GetFileNameWithoutExtension(Filepath) + ".tif", awre, Nothing)
+            imgCol.Save(strTempFolder + "\" + Path.GetFileNameWithoutExtension(Filepath) + ".tif", objTiffEncoder, Nothing)
 
             objResult.Image.Dispose()
-            awe.Image.Dispose()
-            awe.Dispose()
+            objPageViewer.Image.Dispose()
+            objPageViewer.Dispose()
             imgCol.Clear()
             imgCol.Dispose()
             doc.Close()
 
-            Dim directory1 As New DirectoryInfo(strTifFilePath)
+            Dim directory1 As New DirectoryInfo(strTempFolder)
             For Each objFile As FileInfo In directory1.GetFiles
                 If objFile.Extension.ToUpper.Contains("TIF") Then
                     ' Every TIF named "<name>_" and a page number is deleted, which matches the
                     ' per-page files written above and keeps other documents' "<name>_<text>.tif".
-                    Dim sourcePage As String = strTifFilePath + "\" & Path.GetFileNameWithoutExtension(Filepath) + "_"
-                    Dim compStr As String = strTifFilePath + "\" & Path.GetFileNameWithoutExtension(objFile.FullName)
+                    Dim sourcePage As String = strTempFolder + "\" & Path.GetFileNameWithoutExtension(Filepath) + "_"
+                    Dim compStr As String = strTempFolder + "\" & Path.GetFileNameWithoutExtension(objFile.FullName)
                     If compStr.Contains(sourcePage) AndAlso IsNumeric(compStr.Substring(sourcePage.Length)) Then
                         File.Delete(objFile.FullName)
                     End If
@@ -443,23 +443,23 @@ Partial Public Class frmIMask_Head
     Public Sub GetPdfPageNo(ByVal Filepath As String, ByVal FilePageCount As Integer, ByVal CurrentPageCount As Integer)
         If bCanncelled Then Exit Sub
         Try
-            Dim intFNamesLength As Integer = 0
+            Dim intPageNumber As Integer = 0
             Select Case FilePageCount.ToString.Length
                 Case 1
-                    intFNamesLength = CInt(CurrentPageCount.ToString("0"))
+                    intPageNumber = CInt(CurrentPageCount.ToString("0"))
                 Case 2
-                    intFNamesLength = CInt(CurrentPageCount.ToString("00"))
+                    intPageNumber = CInt(CurrentPageCount.ToString("00"))
                 Case 3
-                    intFNamesLength = CInt(CurrentPageCount.ToString("000"))
+                    intPageNumber = CInt(CurrentPageCount.ToString("000"))
                 Case 4
-                    intFNamesLength = CInt(CurrentPageCount.ToString("0000"))
+                    intPageNumber = CInt(CurrentPageCount.ToString("0000"))
             End Select
             If bCanncelled Then Exit Sub
             ' CInt drops the zero padding, so page 7 of a 120-page file becomes "<name>_7.tif",
             ' not "<name>_007.tif". A page count of five or more digits matches no case and every
             ' page is named "<name>_0.tif". The result goes into the shared strFstPgNo, which
             ' ConvertPDFtoTiff reads right after this call.
-            strFstPgNo = System.IO.Path.GetFileNameWithoutExtension(Filepath) + "_" + intFNamesLength.ToString + ".tif"
+            strFstPgNo = System.IO.Path.GetFileNameWithoutExtension(Filepath) + "_" + intPageNumber.ToString + ".tif"
         Catch ex As Exception
             ErrorLog(ex, "GetPdfPageNo")
         End Try

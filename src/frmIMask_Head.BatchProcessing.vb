@@ -105,29 +105,29 @@ Partial Public Class frmIMask_Head
                 Else
                     'Delete the Extra files and keep the Processing files ,ignore the xml and pro files - START
 
-                    Dim alllist() As String = Directory.GetFiles(strTempPath)
-                    Dim dxml() As String = IO.Directory.GetFiles(strTempPath, "*.xml")
-                    Dim xre As System.IO.FileInfo
-                    Dim str As String
-                    Dim sqq As Integer
+                    Dim arrTempFiles() As String = Directory.GetFiles(strTempPath)
+                    Dim arrXmlFiles() As String = IO.Directory.GetFiles(strTempPath, "*.xml")
+                    Dim objXmlInfo As System.IO.FileInfo
+                    Dim strXmlBaseName As String
+                    Dim intFile As Integer
 
                     ' Any file whose full path contains, ignoring case, the base name of an xml
                     ' file in temp is kept. Every other file in temp is deleted. For example,
                     ' "A1.xml" keeps "A1.tif" and "A1.pro", and also "A12.tif", because the match
                     ' is a substring match.
-                    For i As Integer = 0 To dxml.Length - 1
-                        xre = New System.IO.FileInfo(dxml(i))
-                        str = xre.Name.Replace(xre.Extension, "").ToUpper
-                        For j As Integer = 0 To alllist.Length - 1
-                            If alllist(j).ToUpper.Contains(str) Then
-                                alllist(j) = ""
+                    For i As Integer = 0 To arrXmlFiles.Length - 1
+                        objXmlInfo = New System.IO.FileInfo(arrXmlFiles(i))
+                        strXmlBaseName = objXmlInfo.Name.Replace(objXmlInfo.Extension, "").ToUpper
+                        For j As Integer = 0 To arrTempFiles.Length - 1
+                            If arrTempFiles(j).ToUpper.Contains(strXmlBaseName) Then
+                                arrTempFiles(j) = ""
                             End If
                         Next
                     Next
 
-                    For sqq = 0 To alllist.Length - 1
-                        If alllist(sqq) <> "" Then
-                            File.Delete(alllist(sqq))
+                    For intFile = 0 To arrTempFiles.Length - 1
+                        If arrTempFiles(intFile) <> "" Then
+                            File.Delete(arrTempFiles(intFile))
                         End If
                     Next
 
@@ -297,7 +297,7 @@ Partial Public Class frmIMask_Head
         'this function have been replaced by LOADTIFNOTPRO  ID5609
     End Sub
 
-    Public Sub FillHashTable(ByVal objGetSSN As clsStruct.RetStructF3, ByVal intCurrentPage As Integer, ByVal strrProFile As String)
+    Public Sub FillHashTable(ByVal objGetSSN As clsStruct.RetStructF3, ByVal intCurrentPage As Integer, ByVal strTifFile As String)
         Dim Ctr As Integer
         Dim strHashKey, strHashValue As String
 
@@ -307,19 +307,19 @@ Partial Public Class frmIMask_Head
             Try
                 strHashKey = Nothing
                 strHashValue = Nothing
-                Dim intRet As Integer = 0
+                Dim intPageWordIndex As Integer = 0
                 If objGetSSN.Status = "S" Then
                     For Ctr = 0 To objGetSSN.Words.Count - 1
                         If intCurrentPage = objGetSSN.Words(Ctr).PageNo() Then
                             ' The key format is "n*page*" followed by the BatchFile result. n
                             ' restarts at 0 on each call and counts only the words on this page,
                             ' so the first suspect on page 3 gets "0*3*...".
-                            strHashKey = intRet.ToString & "*" & intCurrentPage.ToString & "*" & BatchFile(strrProFile)
+                            strHashKey = intPageWordIndex.ToString & "*" & intCurrentPage.ToString & "*" & BatchFile(strTifFile)
                             ' The value is "left*top*right*bottom*confidence*word". The fields are
                             ' split on '*', so the word text must not contain '*'.
                             strHashValue = objGetSSN.Words(Ctr).Left.ToString & "*" & objGetSSN.Words(Ctr).Top.ToString & "*" & objGetSSN.Words(Ctr).Right.ToString & "*" & objGetSSN.Words(Ctr).Bottom.ToString & "*" & objGetSSN.ConfidenceLevelofSuspect(Ctr).ToString & "*" & objGetSSN.Words(Ctr).strWord.ToString
                             objProHash.SetProHashTable(strHashKey.ToString, strHashValue.ToString)
-                            intRet = intRet + 1
+                            intPageWordIndex = intPageWordIndex + 1
                         End If
                     Next
                 End If
@@ -334,21 +334,21 @@ Partial Public Class frmIMask_Head
     Private Function ValidateSSN(ByVal strSSN2Check As String) As Boolean
         Try
             Dim strSSN As String = strSSN2Check.Trim
-            Dim intFirst As Integer
-            Dim intLast As Integer
+            Dim intArea As Integer
+            Dim intGroup As Integer
             Dim chrFirstDash As Char
             Dim chrLastDash As Char
             ' Only 11-character strings are checked. Positions 0-2 are the area, 4-5 the group,
             ' and 3 and 6 the separators. The last four digits are not checked.
             If strSSN.Length = 11 Then
                 Dim CharSSN() As Char = strSSN.ToCharArray
-                If IsNumeric(CharSSN(0)) And IsNumeric(CharSSN(1)) And IsNumeric(CharSSN(2)) Then intFirst = CStr(CharSSN(0)) & CStr(CharSSN(1)) & CStr(CharSSN(2))
-                If IsNumeric(CharSSN(4)) And IsNumeric(CharSSN(5)) Then intLast = CStr(CharSSN(4)) & CStr(CharSSN(5))
+                If IsNumeric(CharSSN(0)) And IsNumeric(CharSSN(1)) And IsNumeric(CharSSN(2)) Then intArea = CStr(CharSSN(0)) & CStr(CharSSN(1)) & CStr(CharSSN(2))
+                If IsNumeric(CharSSN(4)) And IsNumeric(CharSSN(5)) Then intGroup = CStr(CharSSN(4)) & CStr(CharSSN(5))
                 chrFirstDash = CharSSN(3)
                 chrLastDash = CharSSN(6)
                 'Account for all SSN numbers. -8/28/08
-                If Not (intFirst > 0 And intFirst < 729 Or (intFirst > 749 And intFirst < 773)) Then Return False
-                If Not (intLast > 0 And intLast < 100) Then Return False
+                If Not (intArea > 0 And intArea < 729 Or (intArea > 749 And intArea < 773)) Then Return False
+                If Not (intGroup > 0 And intGroup < 100) Then Return False
                 ' Both separators must be the same character: "-", " " or ".". "123-45.6789"
                 ' fails.
                 If (((chrFirstDash = "-") And (chrLastDash = "-")) Or ((chrFirstDash = " ") And (chrLastDash = " ")) Or ((chrFirstDash = ".") And (chrLastDash = "."))) Then
@@ -418,39 +418,39 @@ Partial Public Class frmIMask_Head
                 End If
                 If objUISelcted Is Nothing = False Then
                     If objUISelcted.UserName.Length = 0 Then Exit Sub
-                    Dim strHashSearch(), strKey, strHashkeys() As String
-                    Dim strMiddle, StrOut As String
+                    Dim strHashSearch(), strKey, strNameParts() As String
+                    Dim strCurrentKey, strNextKey As String
                     Dim intCtr As Integer
                     ' UserName has the form "n*page*file". The loop drops n and keeps the rest,
                     ' and the leading "*" is added back. For example, "2*1*a.tif" becomes
                     ' "*1*a.tif", which HashArray uses to gather the keys for this page.
-                    strHashkeys = objUISelcted.UserName.ToString().Split("*"c)
+                    strNameParts = objUISelcted.UserName.ToString().Split("*"c)
                     strKey = Nothing
-                    StrOut = Nothing
-                    For intCtr = 0 To strHashkeys.Length - 1
+                    strNextKey = Nothing
+                    For intCtr = 0 To strNameParts.Length - 1
                         If intCtr <> 0 Then
-                            strKey &= strHashkeys(intCtr).ToString
-                            If intCtr < strHashkeys.Length - 1 Then strKey &= "*"
+                            strKey &= strNameParts(intCtr).ToString
+                            If intCtr < strNameParts.Length - 1 Then strKey &= "*"
                         End If
                     Next
                     If strKey.IndexOf("*") <> 0 Then strKey = "*" & strKey
                     objProHash.HashArray(strKey)
                     strHashSearch = objProHash.SortedArry
-                    strMiddle = objUISelcted.UserName.ToString
+                    strCurrentKey = objUISelcted.UserName.ToString
 
                     ' Only the key directly after the current one is tried. If its confidence is
-                    ' above intConfidLevel, StrOut becomes empty, and that is handled like the end
+                    ' above intConfidLevel, strNextKey becomes empty, and that is handled like the end
                     ' of the page.
                     For intCtr = 0 To strHashSearch.Length - 1
-                        If strHashSearch(intCtr).ToString = strMiddle = True Then
+                        If strHashSearch(intCtr).ToString = strCurrentKey = True Then
                             If intCtr + 1 <= strHashSearch.Length - 1 Then
-                                strMiddle = strHashSearch(intCtr + 1).ToString
-                                intNewConfid = objProHash.GetConfid(strMiddle)
+                                strCurrentKey = strHashSearch(intCtr + 1).ToString
+                                intNewConfid = objProHash.GetConfid(strCurrentKey)
                                 If intConfidLevel >= intNewConfid Then ' to check the confidence level
-                                    StrOut = strHashSearch(intCtr + 1).ToString
+                                    strNextKey = strHashSearch(intCtr + 1).ToString
                                     Exit For
                                 Else
-                                    StrOut = ""
+                                    strNextKey = ""
                                 End If
                             End If
 
@@ -461,7 +461,7 @@ Partial Public Class frmIMask_Head
                         ' When there is no next suspect, the current one is marked reviewed
                         ' (Khaki) and the view moves to the next page. On the last page nothing
                         ' more happens.
-                        If StrOut Is Nothing Or StrOut = "" = True Then ' in the last element in the hash sorted array
+                        If strNextKey Is Nothing Or strNextKey = "" = True Then ' in the last element in the hash sorted array
                             objUISelcted.Selected = False
                             Dim objNewSelect As New Atalasoft.Annotate.UI.RectangleAnnotation
                             objNewSelect = objUISelcted
@@ -485,8 +485,8 @@ Partial Public Class frmIMask_Head
                             End If
 
                         Else
-                            ' This reads as (UserName = StrOut) = True.
-                            If AnnoteView.Annotations.CurrentLayer.Items(intCtr).UserName = StrOut.ToString = True Then 'select the next exception and color it
+                            ' This reads as (UserName = strNextKey) = True.
+                            If AnnoteView.Annotations.CurrentLayer.Items(intCtr).UserName = strNextKey.ToString = True Then 'select the next exception and color it
                                 Dim objNewSelect As New Atalasoft.Annotate.UI.RectangleAnnotation
                                 objNewSelect = objUISelcted
                                 objNewSelect.Translucent = True

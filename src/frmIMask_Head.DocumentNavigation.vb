@@ -22,9 +22,9 @@ Partial Public Class frmIMask_Head
         End If
     End Sub
     Private Sub ShowHelp()
-        ShowCHMFle()
+        ShowHelpFile()
     End Sub
-    Private Sub ShowCHMFle()
+    Private Sub ShowHelpFile()
         Dim p As New System.Diagnostics.Process
         With p.StartInfo
             ' The help file is expected beside the executable; Process.Start throws if it is
@@ -41,22 +41,22 @@ Partial Public Class frmIMask_Head
         p.Start()
     End Sub
     Private Sub Move2NextDoc()
-        Dim intTemp As Integer
+        Dim intScanIndex As Integer
         objUISelcted = Nothing
         If AllFIndex + 1 < arryAllF.Length Then
             If AllFIndex + 1 < arryAllF.Length And arryAllF(AllFIndex + 1) <> VB.Constants.vbNullString Then
                 BurnOrShow = False
                 AnnoteView.Images.Clear()
-                intTemp = 0
-                intTemp = AllFIndex
+                intScanIndex = 0
+                intScanIndex = AllFIndex
                 ' Skips entries already marked "*" by AfterSave1. Example: entries {a, *, *, d}
-                ' starting at index 0 walk intTemp to 2, load d and leave AllFIndex at 3. When
+                ' starting at index 0 walk intScanIndex to 2, load d and leave AllFIndex at 3. When
                 ' every later entry is "*", nothing loads and the viewer stays cleared.
-                While (intTemp + 1) < arryAllF.Length
-                    If arryAllF(intTemp + 1) = "*" Then
-                        intTemp = intTemp + 1
+                While (intScanIndex + 1) < arryAllF.Length
+                    If arryAllF(intScanIndex + 1) = "*" Then
+                        intScanIndex = intScanIndex + 1
                     Else
-                        AllFIndex = intTemp
+                        AllFIndex = intScanIndex
                         ' And evaluates both sides, so the bounds check alone would not guard the
                         ' index; the loop condition already keeps AllFIndex + 1 in range.
                         If AllFIndex + 1 < arryAllF.Length And arryAllF(AllFIndex + 1) <> VB.Constants.vbNullString Then
@@ -75,22 +75,22 @@ Partial Public Class frmIMask_Head
         End If
     End Sub
     Private Sub Move2PrevDoc()
-        Dim intTemp As Integer
+        Dim intScanIndex As Integer
         objUISelcted = Nothing
         If AllFIndex > 0 Then
             If AllFIndex - 1 < arryAllF.Length And arryAllF(AllFIndex - 1) <> VB.Constants.vbNullString Then
                 BurnOrShow = False
                 AnnoteView.Images.Clear()
-                intTemp = 0
-                intTemp = AllFIndex
+                intScanIndex = 0
+                intScanIndex = AllFIndex
                 ' Walks back over "*" entries, loads the nearest earlier entry and moves AllFIndex
                 ' onto it.
-                While intTemp > 0
-                    If arryAllF(intTemp - 1) = "*" Then
-                        intTemp = intTemp - 1
+                While intScanIndex > 0
+                    If arryAllF(intScanIndex - 1) = "*" Then
+                        intScanIndex = intScanIndex - 1
                     Else
-                        AllFIndex = intTemp
-                        ' The loop condition keeps intTemp above zero, so AllFIndex - 1 is a valid
+                        AllFIndex = intScanIndex
+                        ' The loop condition keeps intScanIndex above zero, so AllFIndex - 1 is a valid
                         ' index even though And evaluates both sides.
                         If AllFIndex > 0 And arryAllF(AllFIndex - 1) <> VB.Constants.vbNullString Then
                             LoadTiffNotPro(arryAllF(AllFIndex - 1), 0, "")
@@ -100,9 +100,9 @@ Partial Public Class frmIMask_Head
                         Exit While
                     End If
                 End While
-                ' intTemp reaches 0 only when every earlier entry is "*"; the viewer has already
+                ' intScanIndex reaches 0 only when every earlier entry is "*"; the viewer has already
                 ' been cleared by then.
-                If intTemp = 0 Then
+                If intScanIndex = 0 Then
                     If arryAllF(0).Equals("*") Then
                         MessageBox.Show("You are on the first document.", ProductTitle, MessageBoxButtons.OK, MessageBoxIcon.Information)
                         Return
@@ -187,16 +187,16 @@ Partial Public Class frmIMask_Head
             'Replace Masked File to list box 
             arryAllF.SetValue("*", AllFIndex)
             lstStarCount.Items.Add("*")
-            Dim intTempIndex As Integer = 0
+            Dim intStarCount As Integer = 0
             Dim intTempFile As Integer = 0
             For intTempFile = 0 To arryAllF.Length - 1
                 If arryAllF(intTempFile) = "*" Then
-                    intTempIndex = intTempIndex + 1
+                    intStarCount = intStarCount + 1
                 End If
             Next
 
             ' Open and select controls come back only once every entry in arryAllF is "*".
-            If intTempIndex = arryAllF.Length Then
+            If intStarCount = arryAllF.Length Then
                 pcOpen.Enabled = True
                 pcSelectFile.Enabled = True
                 pcSelect.Enabled = True
@@ -270,7 +270,7 @@ Partial Public Class frmIMask_Head
     End Sub
     Private Function GetSortedList(ByVal strPath As String) As ArrayList
         GetSortedList = New ArrayList
-        Dim TempCount As Integer = 0
+        Dim intMaskedCount As Integer = 0
         Try
             Dim DI As DirectoryInfo = New DirectoryInfo(strPath)
             Dim objTiffFileList As New List(Of System.IO.FileInfo)
@@ -285,7 +285,7 @@ Partial Public Class frmIMask_Head
                     ' "<name>.masked.pdf" exists; scan1.tif is skipped when scan1.masked.pdf is
                     ' present.
                     If System.IO.File.Exists(strPathNameTemp & ".masked.tif") Or System.IO.File.Exists(strPathNameTemp & ".masked.pdf") Then
-                        TempCount = TempCount + 1
+                        intMaskedCount = intMaskedCount + 1
                     Else
                         If FIL.Extension.ToLower.Equals(".tif") Or FIL.Extension.ToLower.Equals(".tiff") Then
                             objTiffFileList.Add(FIL)
@@ -295,7 +295,7 @@ Partial Public Class frmIMask_Head
                     End If
                 End If
             Next
-            If TempCount <> 0 Then
+            If intMaskedCount <> 0 Then
                 MessageBox.Show("There are some files which are alread Masked. They will not be processed", ProductTitle, MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
             ' The result lists all TIFFs first, then all PDFs, each group smallest file first;
@@ -325,7 +325,7 @@ Partial Public Class frmIMask_Head
     End Function
     Private Function GetSortedList(ByVal lstFiles As List(Of System.IO.FileInfo)) As ArrayList
         GetSortedList = New ArrayList
-        Dim TempCount As Integer = 0
+        Dim intMaskedCount As Integer = 0
         Try
             Dim objTiffFileList As New List(Of System.IO.FileInfo)
             Dim objPDFFileList As New List(Of System.IO.FileInfo)
@@ -336,7 +336,7 @@ Partial Public Class frmIMask_Head
                 If Not IO.Path.GetFileName(FIL.Name).ToLower.Contains("masked") Then
                     Dim strPathNameTemp As String = IO.Path.GetDirectoryName(FIL.FullName) & "\" & IO.Path.GetFileNameWithoutExtension(FIL.Name)
                     If System.IO.File.Exists(strPathNameTemp & ".masked.tif") Or System.IO.File.Exists(strPathNameTemp & ".masked.pdf") Then
-                        TempCount = TempCount + 1
+                        intMaskedCount = intMaskedCount + 1
                     Else
                         If FIL.Extension.ToLower.Equals(".tif") Or FIL.Extension.ToLower.Equals(".tiff") Then
                             objTiffFileList.Add(FIL)
@@ -346,7 +346,7 @@ Partial Public Class frmIMask_Head
                     End If
                 End If
             Next
-            If TempCount <> 0 Then
+            If intMaskedCount <> 0 Then
                 MessageBox.Show("There are some files which are alread Masked. They will not be processed", ProductTitle, MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
             Dim arryFilTif() As System.IO.FileInfo = SortFiles(objTiffFileList.ToArray)
@@ -457,8 +457,8 @@ Partial Public Class frmIMask_Head
     Private Function GetFirstPageWithSuspect(ByVal intCurPgNo As Integer) As Integer
         Dim blnGetFromCurrent As Boolean
         Dim intkey As Integer
-        Dim intNextCount As Integer = AnnoteView.Images.Count - 1
-        Dim intBasicCount As Integer
+        Dim intTargetPage As Integer = AnnoteView.Images.Count - 1
+        Dim intHashCount As Integer
         blnGetFromCurrent = False
         Dim strSearchKey As String
         Try
@@ -467,27 +467,27 @@ Partial Public Class frmIMask_Head
                 Dim FileNameFirst As String = Path.GetFileName(arryAllF(AllFIndex))
 
                 strSearchKey = "*" & (intkey + 1).ToString & "*" & tsslBatchNameD.Text & "*" & tsslTIFFNameD.Text
-                intBasicCount = objProHash.GetHashCount(strSearchKey, False)
-                If intBasicCount > 0 Then
-                    intNextCount = intkey
+                intHashCount = objProHash.GetHashCount(strSearchKey, False)
+                If intHashCount > 0 Then
+                    intTargetPage = intkey
                     Exit For
                 End If
             Next
             ' After a loop that finds nothing, intkey ends at Images.Count, so this test tells "no
-            ' suspect ahead" apart from a hit on the last page, which also leaves intNextCount at
+            ' suspect ahead" apart from a hit on the last page, which also leaves intTargetPage at
             ' Count - 1.
-            If intNextCount = AnnoteView.Images.Count - 1 And AnnoteView.Images.Count > 1 And intCurPgNo > 0 And intkey <> AnnoteView.Images.Count - 1 Then
+            If intTargetPage = AnnoteView.Images.Count - 1 And AnnoteView.Images.Count > 1 And intCurPgNo > 0 And intkey <> AnnoteView.Images.Count - 1 Then
                 MessageBox.Show("There are no more suspects on the document.You'll be directly taken to the last page.", ProductTitle, MessageBoxButtons.OK, MessageBoxIcon.Information)
-            ElseIf intCurPgNo = 0 And intNextCount = AnnoteView.Images.Count - 1 And intkey <> AnnoteView.Images.Count - 1 Then
+            ElseIf intCurPgNo = 0 And intTargetPage = AnnoteView.Images.Count - 1 And intkey <> AnnoteView.Images.Count - 1 Then
                 ' Starting from the first page with no entries at all stays on page 0 instead of
                 ' jumping to the last page; a hit on the last page is kept.
-                intNextCount = 0
+                intTargetPage = 0
             End If
         Catch ex As Exception
             ErrorLog(ex, "")
 
         End Try
-        Return intNextCount
+        Return intTargetPage
     End Function
     ''' <summary>
     ''' Appends to the caller's list without clearing it; a missing or unreadable folder leaves the
@@ -570,7 +570,7 @@ Partial Public Class frmIMask_Head
         Return objFiInfo
     End Function
     Private Sub GetPath()
-        Dim blnGetOrNot As Boolean
+        Dim blnInPathsSection As Boolean
         Try
             Dim objParentKey As Microsoft.Win32.RegistryKey
             objParentKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software", False)
@@ -585,18 +585,18 @@ Partial Public Class frmIMask_Head
                 Dim objFileStream As IO.StreamReader
                 objFileStream = New IO.StreamReader(strfilePath)
                 Do While Not objFileStream.EndOfStream
-                    Dim tempstr As String = objFileStream.ReadLine()
+                    Dim strLine As String = objFileStream.ReadLine()
                     ' The section header must match exactly after lowercasing, so spaces around it
                     ' prevent a match. The flag is never reset, so a wfxwork line in any later
                     ' section also matches.
-                    If tempstr.ToLower.Equals("[paths]") Then
-                        blnGetOrNot = True
-                    ElseIf blnGetOrNot Then
-                        If tempstr.Contains("wfxwork") Then
+                    If strLine.ToLower.Equals("[paths]") Then
+                        blnInPathsSection = True
+                    ElseIf blnInPathsSection Then
+                        If strLine.Contains("wfxwork") Then
                             ' Contains is case-sensitive, but the value is lowercased before the
                             ' key is stripped: "wfxwork=X:\Work" becomes "x:\work", and the step
                             ' below turns that into "x:\work\outsourc\images\" plus strYear.
-                            strTempPath = tempstr.ToLower.Replace("wfxwork=", "")
+                            strTempPath = strLine.ToLower.Replace("wfxwork=", "")
                             Exit Do
                         End If
                     End If

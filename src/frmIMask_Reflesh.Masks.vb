@@ -14,11 +14,11 @@ Partial Public Class frmIMask_Reflesh
     ''' Page 0 opens the file and fills AnnoteView.Images; later pages are taken from that open
     ''' collection, so callers must load page 0 of a file before asking for any other page.
     ''' </summary>
-    Private Sub LoadTiffNotPro(ByVal strstdfn As String, ByVal intCurrentPage As Integer)
+    Private Sub LoadTiffNotPro(ByVal strFilePath As String, ByVal intCurrentPage As Integer)
 
         Try
             If intCurrentPage = 0 Then
-                AnnoteView.Open(strstdfn)
+                AnnoteView.Open(strFilePath)
                 If AnnoteView.Images.Count > 1 Then
                     tsslMultiOrNot.Text = "Multipage"
                 Else
@@ -33,7 +33,7 @@ Partial Public Class frmIMask_Reflesh
             ' The path must have at least a folder and a file name: the second-to-last segment is
             ' shown as the batch and the last as the TIFF name. A bare file name makes the index
             ' -1, and the error is only logged.
-            Dim arryBatchTIFF() As String = strstdfn.ToString.Split("\"c, "/"c)
+            Dim arryBatchTIFF() As String = strFilePath.ToString.Split("\"c, "/"c)
             tsslBatchNameD.Text = arryBatchTIFF(arryBatchTIFF.Length - 2).ToString
             ' The page counter reads the index of Images.Current, so it is 1-based, for example
             ' "2/5" for the second of five pages.
@@ -42,7 +42,7 @@ Partial Public Class frmIMask_Reflesh
             tsslTIFFNameD.Text = arryBatchTIFF(arryBatchTIFF.Length - 1).ToString
             udfGetFileNo(arryMI)
             ' Runs last so the masks are drawn on the page set just above.
-            MaskAreas(strstdfn, intCurrentPage)
+            MaskAreas(strFilePath, intCurrentPage)
 
         Catch ex As Exception
             ErrorLog(ex, "IMask_Reflesh_LoadTiffNotPro")
@@ -55,8 +55,8 @@ Partial Public Class frmIMask_Reflesh
     ''' the layer is left as the caller cleared it, and each stored area becomes burn text instead
     ''' of a rectangle.
     ''' </summary>
-    Private Sub MaskAreas(ByVal strstdfn As String, ByVal intCurrentPage As Integer)
-        Dim intConf As Integer
+    Private Sub MaskAreas(ByVal strFilePath As String, ByVal intCurrentPage As Integer)
+        Dim intAreaCount As Integer
         Dim intLoop As Integer
         If BurnOrShow = False Then
             AnnoteView.Annotations.CurrentLayer.Items.Clear()
@@ -67,20 +67,20 @@ Partial Public Class frmIMask_Reflesh
         End If
         ' The page key is the 1-based page plus batch and file, so page index 0 of
         ' C:\scan\Batch01\doc.tif gives "1*Batch01*doc.tif".
-        Dim strConf As String = CStr(intCurrentPage + 1) & "*" & BatchFlName(strstdfn).Replace("\", "*")
-        intConf = objRevHash.GetHashCount(strConf, False)
-        For intLoop = 0 To intConf - 1
+        Dim strPageKey As String = CStr(intCurrentPage + 1) & "*" & BatchFlName(strFilePath).Replace("\", "*")
+        intAreaCount = objRevHash.GetHashCount(strPageKey, False)
+        For intLoop = 0 To intAreaCount - 1
             ' Each area is stored under its ordinal in front of the page key, such as
             ' "0*1*Batch01*doc.tif", so ordinals 0 to count-1 are read. An empty result is
             ' skipped.
-            Dim strOCRAreas As String = objRevHash.GetCoordies((intLoop.ToString() & "*") & strConf)
+            Dim strOCRAreas As String = objRevHash.GetCoordies((intLoop.ToString() & "*") & strPageKey)
             If strOCRAreas <> "" Then
                 ' A stored value reads x1*y1*x2*y2*confidence*source. Show mode needs all five
                 ' numeric fields; burn mode uses only the four corners.
                 splittedArray = strOCRAreas.Split("*"c)
                 If BurnOrShow = False Then
                     If splittedArray.Length >= 5 Then
-                        ShowAnnotForHash(CInt(splittedArray(0)), CInt(splittedArray(1)), CInt(splittedArray(2)), CInt(splittedArray(3)), (intLoop.ToString() & "*" & strConf).ToString(), CInt(splittedArray(4)))
+                        ShowAnnotForHash(CInt(splittedArray(0)), CInt(splittedArray(1)), CInt(splittedArray(2)), CInt(splittedArray(3)), (intLoop.ToString() & "*" & strPageKey).ToString(), CInt(splittedArray(4)))
                     End If
                 ElseIf BurnOrShow = True Then
                     Burn2TIFF(CInt(splittedArray(0)), CInt(splittedArray(1)), CInt(splittedArray(2)), CInt(splittedArray(3)), intCurrentPage)
@@ -330,13 +330,13 @@ Partial Public Class frmIMask_Reflesh
     Private Sub Move2NextDoc()
         If arryMI + 1 < arryMDir.Length AndAlso (arryMI + 1 < arryMDir.Length And arryMDir(arryMI + 1) <> Nothing) Then
             BurnOrShow = False
-            Dim itmp As Integer = 0
-            itmp = arryMI
-            Do While (itmp + 1 < arryMDir.Length)
-                If arryMDir(itmp + 1) = "*" Then
-                    itmp = itmp + 1
+            Dim intScanIndex As Integer = 0
+            intScanIndex = arryMI
+            Do While (intScanIndex + 1 < arryMDir.Length)
+                If arryMDir(intScanIndex + 1) = "*" Then
+                    intScanIndex = intScanIndex + 1
                 Else
-                    arryMI = itmp
+                    arryMI = intScanIndex
                     If (arryMI + 1 < arryMDir.Length) And Not arryMDir(arryMI + 1) = Nothing Then
                         LoadTiffNotPro(arryMDir(arryMI + 1), 0)
                         arryMI = arryMI + 1
@@ -359,13 +359,13 @@ Partial Public Class frmIMask_Reflesh
     Private Sub Move2PrevDoc()
         If arryMI > 0 AndAlso (arryMI - 1 < arryMDir.Length And arryMDir(arryMI - 1) <> Nothing) Then
             BurnOrShow = False
-            Dim itmp As Integer = 0
-            itmp = arryMI
-            Do While (itmp > 0)
-                If arryMDir(itmp - 1) = "*" Then
-                    itmp = itmp - 1
+            Dim intScanIndex As Integer = 0
+            intScanIndex = arryMI
+            Do While (intScanIndex > 0)
+                If arryMDir(intScanIndex - 1) = "*" Then
+                    intScanIndex = intScanIndex - 1
                 Else
-                    arryMI = itmp
+                    arryMI = intScanIndex
                     If (arryMI > 0) And Not arryMDir(arryMI - 1) = Nothing Then
                         LoadTiffNotPro(arryMDir(arryMI - 1), 0)
                         arryMI = arryMI - 1
@@ -413,19 +413,19 @@ Partial Public Class frmIMask_Reflesh
                 ' freshly drawn ones are stored here.
                 If e.Annotation.GetType().Name = "RectangleAnnotation" And e.Annotation.UserName = "" Then
                     Dim objRectAnnotation As RectangleAnnotation = CType(objAnntion, RectangleAnnotation)
-                    Dim strcofidstr As String
-                    Dim strJoinCofid As String
-                    Dim intConf As Integer
-                    strcofidstr = (AnnoteView.Images.IndexOf(AnnoteView.Images.Current) + 1).ToString & "*" & BatchFileName(arryMDir(arryMI)).Replace("\", "*")
+                    Dim strPageKey As String
+                    Dim strAreaKey As String
+                    Dim intAreaCount As Integer
+                    strPageKey = (AnnoteView.Images.IndexOf(AnnoteView.Images.Current) + 1).ToString & "*" & BatchFileName(arryMDir(arryMI)).Replace("\", "*")
                     ' The current entry count becomes the new ordinal. With three areas on page 1
                     ' the key is "3*1*Batch01*doc.tif", matching what MaskAreas reads back.
-                    intConf = objRevHash.GetHashCount(strcofidstr, False)
-                    strJoinCofid = (intConf & "*" & strcofidstr).ToString()
+                    intAreaCount = objRevHash.GetHashCount(strPageKey, False)
+                    strAreaKey = (intAreaCount & "*" & strPageKey).ToString()
                     Dim strJoinCoodies As String = e.Annotation.Bounds.Left & "*" & e.Annotation.Bounds.Top & "*" & e.Annotation.Bounds.Right & "*" & e.Annotation.Bounds.Bottom & "*" & 90 & "*" & "ManuallySelected"
-                    objRectAnnotation.UserName = strJoinCofid.ToString
+                    objRectAnnotation.UserName = strAreaKey.ToString
                     objRectAnnotation.Translucent = True
                     objRectAnnotation.Fill.Color = Color.Khaki
-                    objRevHash.SetProHashTable(strJoinCofid.ToString, strJoinCoodies.ToString)
+                    objRevHash.SetProHashTable(strAreaKey.ToString, strJoinCoodies.ToString)
                 End If
                 If AnnoteView.Annotations.CurrentLayer.Items.Count > 2 Then
                     btnNextAnnot.Visible = True
@@ -463,10 +463,10 @@ Partial Public Class frmIMask_Reflesh
         Try
             Dim strAnnotUser As String = ""
             Dim objUIItem As Atalasoft.Annotate.UI.AnnotationUI
-            For Each objUISelcted As Atalasoft.Annotate.UI.AnnotationUI In AnnoteView.Annotations.SelectedAnnotations
-                strAnnotUser = objUISelcted.UserName
+            For Each objSelected As Atalasoft.Annotate.UI.AnnotationUI In AnnoteView.Annotations.SelectedAnnotations
+                strAnnotUser = objSelected.UserName
                 objRevHash.DeleteFromHash(strAnnotUser)
-                AnnoteView.Annotations.CurrentLayer.Items.Remove(objUISelcted)
+                AnnoteView.Annotations.CurrentLayer.Items.Remove(objSelected)
             Next
             ' The companion "<key>Confid" item is looked up only for the last selected key. Exit
             ' For is required because the layer changes on Remove and the loop cannot continue

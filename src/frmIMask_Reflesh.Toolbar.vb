@@ -177,24 +177,24 @@ Partial Public Class frmIMask_Reflesh
             BURN2TIF()
             ' A failed burn clears blnBurnTiffPDF, and the files are then left as they are.
             If blnBurnTiffPDF = False Then Exit Sub
-            Dim fileList() As String
+            Dim arryTIFFName() As String
             ' Element 1 of the "*"-split value is used as the TIFF file name, and every delete,
             ' move and bookmark path below is built from it.
-            fileList = BatchFlName(arryMDir(arryMI)).Split("*")
+            arryTIFFName = BatchFlName(arryMDir(arryMI)).Split("*")
 
-            Dim filePath As String
+            Dim strFolder As String
 
             If strSelectedFile.EndsWith(".tif", StringComparison.InvariantCultureIgnoreCase) = True Or strSelectedFile.EndsWith(".tiff", StringComparison.InvariantCultureIgnoreCase) = True Then
                 ' This keeps only the folder of the chosen TIFF. A
                 ' path without ".tif" or ".tiff" is taken as the folder itself, as
                 ' picOpenBatch_Click stores it.
-                filePath = strSelectedFile.Substring(0, strSelectedFile.LastIndexOfAny("\/".ToCharArray))
+                strFolder = strSelectedFile.Substring(0, strSelectedFile.LastIndexOfAny("\/".ToCharArray))
 
             Else
-                filePath = strSelectedFile.ToString
+                strFolder = strSelectedFile.ToString
             End If
 
-            objConvPdf.TIFF2PDF2(filePath & "\" & IO.Path.GetFileNameWithoutExtension(fileList(1).ToString) _
+            objConvPdf.TIFF2PDF2(strFolder & "\" & IO.Path.GetFileNameWithoutExtension(arryTIFFName(1).ToString) _
                                 & "-r.tif", PageCount)
 
             objRevHash.RemoveFromHash(BatchFlName(arryMDir(arryMI)))
@@ -210,28 +210,28 @@ Partial Public Class frmIMask_Reflesh
             AnnoteView.Images.Clear()
 
             ''deleting converted.tif and existing pdf
-            IO.File.Delete(filePath & "\" & fileList(1).ToString)
-            IO.File.Delete(filePath & "\" & IO.Path.GetFileNameWithoutExtension(fileList(1).ToString) & ".pdf")
+            IO.File.Delete(strFolder & "\" & arryTIFFName(1).ToString)
+            IO.File.Delete(strFolder & "\" & IO.Path.GetFileNameWithoutExtension(arryTIFFName(1).ToString) & ".pdf")
 
             'moving -r.tif to .tif
-            IO.File.Move(filePath & "\" & IO.Path.GetFileNameWithoutExtension(fileList(1).ToString) _
-                         & "-r.tif", filePath & "\" & fileList(1).ToString)
+            IO.File.Move(strFolder & "\" & IO.Path.GetFileNameWithoutExtension(arryTIFFName(1).ToString) _
+                         & "-r.tif", strFolder & "\" & arryTIFFName(1).ToString)
             'moving -r.pdf to .pdf
-            IO.File.Move(filePath & "\" & IO.Path.GetFileNameWithoutExtension(fileList(1).ToString) _
-                         & "-r.pdf", filePath & "\" & IO.Path.GetFileNameWithoutExtension(fileList(1).ToString) & ".pdf")
+            IO.File.Move(strFolder & "\" & IO.Path.GetFileNameWithoutExtension(arryTIFFName(1).ToString) _
+                         & "-r.pdf", strFolder & "\" & IO.Path.GetFileNameWithoutExtension(arryTIFFName(1).ToString) & ".pdf")
 
             ' CreateBookMark reads the bookmarks and keywords from the source PDF and writes them
             ' into the new one. For "doc.masked.tif" or "doc.masked.tiff" it reads "doc.pdf" and
             ' writes into "doc.masked.pdf", the file just moved into place.
-            CreateBookMark(filePath & "\" & IO.Path.ChangeExtension(fileList(1).ToString, ".pdf").Replace(".masked.pdf", ".pdf") _
-                           , filePath & "\" & IO.Path.ChangeExtension(fileList(1).ToString, ".pdf"))
+            CreateBookMark(strFolder & "\" & IO.Path.ChangeExtension(arryTIFFName(1).ToString, ".pdf").Replace(".masked.pdf", ".pdf") _
+                           , strFolder & "\" & IO.Path.ChangeExtension(arryTIFFName(1).ToString, ".pdf"))
 
             AnnoteView.Visible = True
             btnTIFF2PDF.Visible = False
             blnBurnTiffPDF = False
             EnableVerifyControls()
 
-            MsgBox("File " & IO.Path.ChangeExtension(fileList(1).ToString, ".pdf") & " has been Saved with Data redaction")
+            MsgBox("File " & IO.Path.ChangeExtension(arryTIFFName(1).ToString, ".pdf") & " has been Saved with Data redaction")
 
             BurnOrShow = False
 
@@ -239,8 +239,8 @@ Partial Public Class frmIMask_Reflesh
                 ' The status text has the form "current/total". For "3/3" the saved document was
                 ' the last one, so the viewer steps back unless every document is starred. In that
                 ' case the status bar and star list are reset.
-                Dim indtfn() As String = Split(tsslTIFFNoD.Text.ToString, "/")
-                If indtfn(0).ToString = indtfn(1).ToString Then
+                Dim arrNoIntegers() As String = Split(tsslTIFFNoD.Text.ToString, "/")
+                If arrNoIntegers(0).ToString = arrNoIntegers(1).ToString Then
 
                     If arryMDir.Length <> udfGethtStarCountR() Then
 

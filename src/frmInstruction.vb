@@ -141,103 +141,103 @@ Public Class frmInstruction
     ''' Function.
     ''' </summary>
     Private Sub ShowShortcutKeys()
-        Dim i As New DataGridViewRow
-        i.Cells.Add(New DataGridViewTextBoxCell)
-        i.Cells.Add(New DataGridViewTextBoxCell)
-        i.Cells(0).Value = "F1"
-        i.Cells(1).Value = "Help"
-        DGSK.Rows.Add(i)
+        Dim row As New DataGridViewRow
+        row.Cells.Add(New DataGridViewTextBoxCell)
+        row.Cells.Add(New DataGridViewTextBoxCell)
+        row.Cells(0).Value = "F1"
+        row.Cells(1).Value = "Help"
+        DGSK.Rows.Add(row)
 
-        i = New DataGridViewRow
-        i.Cells.Add(New DataGridViewTextBoxCell)
-        i.Cells.Add(New DataGridViewTextBoxCell)
-        i.Cells(0).Value = "Ctrl + O"
-        i.Cells(1).Value = "Select Files"
-        DGSK.Rows.Add(i)
+        row = New DataGridViewRow
+        row.Cells.Add(New DataGridViewTextBoxCell)
+        row.Cells.Add(New DataGridViewTextBoxCell)
+        row.Cells(0).Value = "Ctrl + O"
+        row.Cells(1).Value = "Select Files"
+        DGSK.Rows.Add(row)
 
-        i = New DataGridViewRow
-        i.Cells.Add(New DataGridViewTextBoxCell)
-        i.Cells.Add(New DataGridViewTextBoxCell)
-        i.Cells(0).Value = "Ctrl + B"
-        i.Cells(1).Value = "Select Batches"
-        DGSK.Rows.Add(i)
+        row = New DataGridViewRow
+        row.Cells.Add(New DataGridViewTextBoxCell)
+        row.Cells.Add(New DataGridViewTextBoxCell)
+        row.Cells(0).Value = "Ctrl + B"
+        row.Cells(1).Value = "Select Batches"
+        DGSK.Rows.Add(row)
 
-        i = New DataGridViewRow
-        i.Cells.Add(New DataGridViewTextBoxCell)
-        i.Cells.Add(New DataGridViewTextBoxCell)
-        i.Cells(0).Value = "F3"
-        i.Cells(1).Value = "Previous Document"
-        DGSK.Rows.Add(i)
+        row = New DataGridViewRow
+        row.Cells.Add(New DataGridViewTextBoxCell)
+        row.Cells.Add(New DataGridViewTextBoxCell)
+        row.Cells(0).Value = "F3"
+        row.Cells(1).Value = "Previous Document"
+        DGSK.Rows.Add(row)
 
-        i = New DataGridViewRow
-        i.Cells.Add(New DataGridViewTextBoxCell)
-        i.Cells.Add(New DataGridViewTextBoxCell)
-        i.Cells(0).Value = "F4"
-        i.Cells(1).Value = "Next Document"
-        DGSK.Rows.Add(i)
+        row = New DataGridViewRow
+        row.Cells.Add(New DataGridViewTextBoxCell)
+        row.Cells.Add(New DataGridViewTextBoxCell)
+        row.Cells(0).Value = "F4"
+        row.Cells(1).Value = "Next Document"
+        DGSK.Rows.Add(row)
 
-        i = New DataGridViewRow
-        i.Cells.Add(New DataGridViewTextBoxCell)
-        i.Cells.Add(New DataGridViewTextBoxCell)
-        i.Cells(0).Value = "F5"
-        i.Cells(1).Value = "Previous Page"
-        DGSK.Rows.Add(i)
+        row = New DataGridViewRow
+        row.Cells.Add(New DataGridViewTextBoxCell)
+        row.Cells.Add(New DataGridViewTextBoxCell)
+        row.Cells(0).Value = "F5"
+        row.Cells(1).Value = "Previous Page"
+        DGSK.Rows.Add(row)
 
-        i = New DataGridViewRow
-        i.Cells.Add(New DataGridViewTextBoxCell)
-        i.Cells.Add(New DataGridViewTextBoxCell)
-        i.Cells(0).Value = "F6"
-        i.Cells(1).Value = "Next Page"
-        DGSK.Rows.Add(i)
+        row = New DataGridViewRow
+        row.Cells.Add(New DataGridViewTextBoxCell)
+        row.Cells.Add(New DataGridViewTextBoxCell)
+        row.Cells(0).Value = "F6"
+        row.Cells(1).Value = "Next Page"
+        DGSK.Rows.Add(row)
 
-        i = New DataGridViewRow
-        i.Cells.Add(New DataGridViewTextBoxCell)
-        i.Cells.Add(New DataGridViewTextBoxCell)
-        i.Cells(0).Value = "F7"
-        i.Cells(1).Value = "Exit"
-        DGSK.Rows.Add(i)
+        row = New DataGridViewRow
+        row.Cells.Add(New DataGridViewTextBoxCell)
+        row.Cells.Add(New DataGridViewTextBoxCell)
+        row.Cells(0).Value = "F7"
+        row.Cells(1).Value = "Exit"
+        DGSK.Rows.Add(row)
 
-        i = New DataGridViewRow
-        i.Cells.Add(New DataGridViewTextBoxCell)
-        i.Cells.Add(New DataGridViewTextBoxCell)
-        i.Cells(0).Value = "F8"
-        i.Cells(1).Value = "Review"
-        DGSK.Rows.Add(i)
+        row = New DataGridViewRow
+        row.Cells.Add(New DataGridViewTextBoxCell)
+        row.Cells.Add(New DataGridViewTextBoxCell)
+        row.Cells(0).Value = "F8"
+        row.Cells(1).Value = "Review"
+        DGSK.Rows.Add(row)
 
-        i = New DataGridViewRow
-        i.Cells.Add(New DataGridViewTextBoxCell)
-        i.Cells.Add(New DataGridViewTextBoxCell)
-        i.Cells(0).Value = "F9"
-        i.Cells(1).Value = "Goto Next Eception"
-        DGSK.Rows.Add(i)
+        row = New DataGridViewRow
+        row.Cells.Add(New DataGridViewTextBoxCell)
+        row.Cells.Add(New DataGridViewTextBoxCell)
+        row.Cells(0).Value = "F9"
+        row.Cells(1).Value = "Goto Next Eception"
+        DGSK.Rows.Add(row)
 
-        i = New DataGridViewRow
-        i.Cells.Add(New DataGridViewTextBoxCell)
-        i.Cells.Add(New DataGridViewTextBoxCell)
-        i.Cells(0).Value = "F10"
-        i.Cells(1).Value = "Rotate Right"
-        DGSK.Rows.Add(i)
+        row = New DataGridViewRow
+        row.Cells.Add(New DataGridViewTextBoxCell)
+        row.Cells.Add(New DataGridViewTextBoxCell)
+        row.Cells(0).Value = "F10"
+        row.Cells(1).Value = "Rotate Right"
+        DGSK.Rows.Add(row)
 
-        i = New DataGridViewRow
-        i.Cells.Add(New DataGridViewTextBoxCell)
-        i.Cells.Add(New DataGridViewTextBoxCell)
-        i.Cells(0).Value = "F11"
-        i.Cells(1).Value = "Zoom In"
-        DGSK.Rows.Add(i)
+        row = New DataGridViewRow
+        row.Cells.Add(New DataGridViewTextBoxCell)
+        row.Cells.Add(New DataGridViewTextBoxCell)
+        row.Cells(0).Value = "F11"
+        row.Cells(1).Value = "Zoom In"
+        DGSK.Rows.Add(row)
 
-        i = New DataGridViewRow
-        i.Cells.Add(New DataGridViewTextBoxCell)
-        i.Cells.Add(New DataGridViewTextBoxCell)
-        i.Cells(0).Value = "F12"
-        i.Cells(1).Value = "Zoom Out"
-        DGSK.Rows.Add(i)
+        row = New DataGridViewRow
+        row.Cells.Add(New DataGridViewTextBoxCell)
+        row.Cells.Add(New DataGridViewTextBoxCell)
+        row.Cells(0).Value = "F12"
+        row.Cells(1).Value = "Zoom Out"
+        DGSK.Rows.Add(row)
 
-        i = New DataGridViewRow
-        i.Cells.Add(New DataGridViewTextBoxCell)
-        i.Cells.Add(New DataGridViewTextBoxCell)
-        i.Cells(0).Value = "Del"
-        i.Cells(1).Value = "Delete Marked SSN."
-        DGSK.Rows.Add(i)
+        row = New DataGridViewRow
+        row.Cells.Add(New DataGridViewTextBoxCell)
+        row.Cells.Add(New DataGridViewTextBoxCell)
+        row.Cells(0).Value = "Del"
+        row.Cells(1).Value = "Delete Marked SSN."
+        DGSK.Rows.Add(row)
     End Sub
 
 

@@ -124,7 +124,7 @@ Partial Public Class frmIMask_Head
 End Class
 Public Class Counter
     Public countTo As Integer
-    Public Event FinishedCounting(ByVal Numberofmarches As Int32)
+    Public Event FinishedCounting(ByVal Count As Int32)
     Public Sub count()
         RaiseEvent FinishedCounting(1)
     End Sub
