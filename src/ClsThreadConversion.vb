@@ -85,15 +85,15 @@ Public Class clsThreadConversion
             Call GetTiffPDFTron(strFileName)
         ElseIf Path.GetExtension(strFileName).ToLower.Equals(".tiff") Or Path.GetExtension(strFileName).ToLower.Equals(".tif") Then
             If bCanncelled = True Then Exit Function
-            Dim strProFile As String = Path.GetDirectoryName(strFileName) & "\" & Path.GetFileNameWithoutExtension(strFileName).ToString & ".pro"
+            Dim strProFile As String = Path.GetDirectoryName(strFileName) & "\" & Path.GetFileNameWithoutExtension(strFileName) & ".pro"
             ' A .pro file next to the TIFF is copied along so that TIFF2PRO finds it and skips
             ' OCR.
             If File.Exists(strProFile) Then
-                File.Copy(strProFile, strTmpSubDir & "\" & Path.GetFileName(strProFile).ToString, True)
+                File.Copy(strProFile, strTmpSubDir & "\" & Path.GetFileName(strProFile), True)
             End If
-            File.Copy(strFileName, strTmpSubDir & "\" & Path.GetFileNameWithoutExtension(strFileName).ToString & ".tif", True)
+            File.Copy(strFileName, strTmpSubDir & "\" & Path.GetFileNameWithoutExtension(strFileName) & ".tif", True)
             ' TIFDeskew itself runs OCR, zone detection and XML generation for the copied image.
-            Call TIFDeskew(strTmpSubDir.TrimEnd("\"c) & "\" & Path.GetFileNameWithoutExtension(strFileName).ToString & ".tif")
+            Call TIFDeskew(strTmpSubDir.TrimEnd("\"c) & "\" & Path.GetFileNameWithoutExtension(strFileName) & ".tif")
             If bCanncelled = True Then Exit Function
         End If
         Return True
@@ -106,7 +106,7 @@ Public Class clsThreadConversion
                 ' Returns "parent folder*file name", so "C:\Batch1\doc.tif" gives
                 ' "Batch1*doc.tif". A path with no folder part throws, is logged and returns
                 ' Nothing, and so does an empty input.
-                BatchFile2 = strarray(strarray.Length - 2).ToString & "*" & strarray(strarray.Length - 1).ToString
+                BatchFile2 = strarray(strarray.Length - 2) & "*" & strarray(strarray.Length - 1)
             End If
         Catch ex As Exception
             modCommon.ErrorLog(ex, "BatchFile2")
@@ -124,7 +124,7 @@ Public Class clsThreadConversion
         ' The batch and file names are each padded or cut to 20 characters, as BulidSSNLog writes
         ' them, so this key matches the first 40 characters of that document's log line.
         ' "Batch1*doc.tif" gives "Batch1" and "doc.tif", each padded to 20.
-        strSearchString = arrfilevalue(0).ToString.PadRight(20, " ").Substring(0, 20) & arrfilevalue(1).ToString.PadRight(20, " ").Substring(0, 20)
+        strSearchString = arrfilevalue(0).PadRight(20, " ").Substring(0, 20) & arrfilevalue(1).PadRight(20, " ").Substring(0, 20)
         Dim objStreamWriter As StreamWriter
         Try
             Do While objStrRead.Peek <> -1
@@ -139,15 +139,15 @@ Public Class clsThreadConversion
                     ' pushes later columns right.
                     Select Case AtPosition
                         Case 3
-                            arlValue.Add(strFileLine.Substring(0, 20) & strFileLine.Substring(20, 20) & LogText.ToString.PadRight(20, " ") & strFileLine.Substring(60, 20) & strFileLine.Substring(80, 20) & strFileLine.Substring(100, 20) & strFileLine.Substring(120, 20))
+                            arlValue.Add(strFileLine.Substring(0, 20) & strFileLine.Substring(20, 20) & LogText.PadRight(20, " ") & strFileLine.Substring(60, 20) & strFileLine.Substring(80, 20) & strFileLine.Substring(100, 20) & strFileLine.Substring(120, 20))
                         Case 4
-                            arlValue.Add(strFileLine.Substring(0, 20) & strFileLine.Substring(20, 20) & strFileLine.Substring(40, 20) & LogText.ToString.PadRight(20, " ") & strFileLine.Substring(80, 20) & strFileLine.Substring(100, 20) & strFileLine.Substring(120, 20))
+                            arlValue.Add(strFileLine.Substring(0, 20) & strFileLine.Substring(20, 20) & strFileLine.Substring(40, 20) & LogText.PadRight(20, " ") & strFileLine.Substring(80, 20) & strFileLine.Substring(100, 20) & strFileLine.Substring(120, 20))
                         Case 5
-                            arlValue.Add(strFileLine.Substring(0, 20) & strFileLine.Substring(20, 20) & strFileLine.Substring(40, 20) & strFileLine.Substring(60, 20) & LogText.ToString.PadRight(20, " ") & strFileLine.Substring(100, 20) & strFileLine.Substring(120, 20))
+                            arlValue.Add(strFileLine.Substring(0, 20) & strFileLine.Substring(20, 20) & strFileLine.Substring(40, 20) & strFileLine.Substring(60, 20) & LogText.PadRight(20, " ") & strFileLine.Substring(100, 20) & strFileLine.Substring(120, 20))
                         Case 6
-                            arlValue.Add(strFileLine.Substring(0, 20) & strFileLine.Substring(20, 20) & strFileLine.Substring(40, 20) & strFileLine.Substring(60, 20) & strFileLine.Substring(80, 20) & LogText.ToString.PadRight(20, " ") & strFileLine.Substring(120, 20))
+                            arlValue.Add(strFileLine.Substring(0, 20) & strFileLine.Substring(20, 20) & strFileLine.Substring(40, 20) & strFileLine.Substring(60, 20) & strFileLine.Substring(80, 20) & LogText.PadRight(20, " ") & strFileLine.Substring(120, 20))
                         Case 7
-                            arlValue.Add(strFileLine.Substring(0, 20) & strFileLine.Substring(20, 20) & strFileLine.Substring(40, 20) & strFileLine.Substring(60, 20) & strFileLine.Substring(80, 20) & strFileLine.Substring(100, 20) & LogText.ToString.PadRight(20, " "))
+                            arlValue.Add(strFileLine.Substring(0, 20) & strFileLine.Substring(20, 20) & strFileLine.Substring(40, 20) & strFileLine.Substring(60, 20) & strFileLine.Substring(80, 20) & strFileLine.Substring(100, 20) & LogText.PadRight(20, " "))
                     End Select
                 Else
                     arlValue.Add(strFileLine)
@@ -372,7 +372,7 @@ Public Class clsThreadConversion
 
             ' There is one log file per day. "/" in the short date is replaced because it cannot
             ' appear in a file name, and the date format follows the current culture.
-            objTxtWriter = File.AppendText(My.Application.Info.DirectoryPath & "\ErrorLog" & DateTime.Now.ToShortDateString.Replace("/", ".").ToString & ".txt")
+            objTxtWriter = File.AppendText(My.Application.Info.DirectoryPath & "\ErrorLog" & DateTime.Now.ToShortDateString.Replace("/", ".") & ".txt")
             objTxtWriter.WriteLine()
             objTxtWriter.Write(Now & " : Error ::   : " & ex.StackTrace)
             objTxtWriter.WriteLine()
@@ -517,11 +517,9 @@ Public Class clsThreadConversion
             Try
                 ' An existing XML means the document was already processed, so it is not analysed
                 ' again.
-                If File.Exists(strProFile.Replace(Path.GetExtension(strProFile), ".xml")) Then
-                Else
+                If Not File.Exists(strProFile.Replace(Path.GetExtension(strProFile), ".xml")) Then
                     objAnView.Open(strProFile.Replace(Path.GetExtension(strProFile), ".tif"))
 
-                    objPro = Nothing
                     objPro = New ClsCNC
 
                     If File.Exists(strProFile.Replace(Path.GetExtension(strProFile), ".pro")) Then
@@ -540,7 +538,6 @@ Public Class clsThreadConversion
                         End If
 
 
-                        Dim objGetMeta As New clsCncMetaData
                         Dim objGetSSN As New clsStruct.RetStructF3
 
                         Dim iPageCount As Integer = objAnView.Images.Count
@@ -557,7 +554,7 @@ Public Class clsThreadConversion
                         Next
                         swPageInfo.Close()
 
-                        objGetMeta = objPro.GetMetaData(2)
+                        objPro.GetMetaData(2)
                         objAutozone.CNC = objPro
 
                         ' Holds the codes of the selected data kinds, packed from index 0. Slots
@@ -610,7 +607,7 @@ Public Class clsThreadConversion
                         objGetSSN = objAutozone.GetSuspectFormats(strFields, strThreshold)
                         ' A Nothing Flag means no result. Otherwise each page's suspects are
                         ' stored, with pages counted from 1.
-                        If objGetSSN.Flag Is Nothing = False Then
+                        If objGetSSN.Flag IsNot Nothing Then
 
                             Do While iCount <= iPageCount
                                 If bCanncelled = True Then Exit Sub
@@ -656,7 +653,7 @@ Public Class clsThreadConversion
                             & objGetSSN.Words(iCount).Bottom.ToString _
                              & "*" & objGetSSN.ConfidenceLevelofSuspect(iCount).ToString _
                              & "*" & objGetSSN.Words(iCount).strWord.ToString
-                            objProHash.SetProHashTable(strHashKey.ToString, strHashValue.ToString)
+                            objProHash.SetProHashTable(strHashKey, strHashValue)
                             HashIndex = HashIndex + 1
                             If bCanncelled Then Exit Sub
                         End If
@@ -674,8 +671,7 @@ Public Class clsThreadConversion
                 If bCanncelled Then Exit Sub
                 ' An existing XML is never overwritten, so the first run's result is kept.
                 If Not File.Exists(strXmlFile.Replace(".tif", ".xml")) Then
-                    Dim objds As New DataSet
-                    objds = objProHash.FillDataSet(BatchFile(strXmlFile))
+                    Dim objds As DataSet = objProHash.FillDataSet(BatchFile(strXmlFile))
                     objds.WriteXml(strXmlFile.Replace(".tif", ".xml"))
                 End If
             Catch ex As Exception

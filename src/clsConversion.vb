@@ -38,8 +38,7 @@ Public Class clsConversion
         ' PDFNet must be initialised before any PDFDoc or PDFDraw is used. GetTiffPDFTron and
         ' TIFF2PDF initialise it again when they start, as they call Terminate at their end.
         pdftron.PDFNet.Initialize("YOUR_PDFNET_LICENSE_KEY")
-        Dim bStatus As Boolean
-        bStatus = pdftron.PDFNet.SetResourcesPath(Application.StartupPath + "\pdfnet.res")
+        pdftron.PDFNet.SetResourcesPath(Application.StartupPath + "\pdfnet.res")
 
     End Sub
 #End Region
@@ -56,7 +55,7 @@ Public Class clsConversion
         ' Example: "C:\Work\Case1\doc.pdf" gives "<temp>IRedactTemp\Case1\doc". The last four
         ' characters are dropped as the extension, so a four-character extension such as ".pdf" is
         ' assumed.
-        strTiffPath = Path.GetTempPath().ToString & "IRedactTemp" & strSubFLDR & "\" & Filepath.Substring(Filepath.LastIndexOfAny("\/".ToCharArray) + 1, Filepath.Length - (Filepath.LastIndexOfAny("\/".ToCharArray) + 5)).ToString
+        strTiffPath = Path.GetTempPath() & "IRedactTemp" & strSubFLDR & "\" & Filepath.Substring(Filepath.LastIndexOfAny("\/".ToCharArray) + 1, Filepath.Length - (Filepath.LastIndexOfAny("\/".ToCharArray) + 5))
 
         Try
             pdftron.PDFNet.Initialize("YOUR_PDFNET_LICENSE_KEY")
@@ -151,7 +150,7 @@ Public Class clsConversion
                     strPgNo = CurrentPageCount.ToString("0000")
             End Select
 
-            strFstPgNo = Path.GetFileNameWithoutExtension(Filepath) & "_" & strPgNo.ToString & ".tif"
+            strFstPgNo = Path.GetFileNameWithoutExtension(Filepath) & "_" & strPgNo & ".tif"
         Catch ex As Exception
             ErrorLog(ex, "")
         End Try
@@ -247,7 +246,6 @@ Public Class clsConversion
             Dim strWFLDR As String
             Dim imgTiff As AnnotateViewer
 
-            objResults = Nothing
             objRotate = New AutoDeskewCommand
             objDespeck = New DocumentDespeckleCommand
             objImageColl = New ImageCollection

@@ -20,9 +20,7 @@ Public Class clsProHash
         Try
             If ProHT.Contains(Key) = False Then
                 If CheckData(Key, Data) = False Then
-                    ProHT.Add(Key.ToString, Data.ToString)
-                Else
-                    Exit Sub
+                    ProHT.Add(Key, Data.ToString)
                 End If
             End If
         Catch ex As Exception
@@ -59,7 +57,7 @@ Public Class clsProHash
         Try
             If ProHT.Contains(SearchKey) = True Then
                 For Each hashElem As DictionaryEntry In ProHT
-                    If hashElem.Key.ToString = SearchKey.ToString Then
+                    If hashElem.Key.ToString = SearchKey Then
                         Return hashElem.Value.ToString
                     End If
                 Next
@@ -120,7 +118,7 @@ Public Class clsProHash
             ' throws and leaves SortedArry partly filled.
             For k As Integer = 0 To 100
                 For Each itm As String In MyArr
-                    Dim strKeyParts() As String = itm.ToString.Split("*", 2, StringSplitOptions.RemoveEmptyEntries)
+                    Dim strKeyParts() As String = itm.Split("*", 2, StringSplitOptions.RemoveEmptyEntries)
                     If k = CInt(strKeyParts(0)) Then
                         SortedArry(CntInd) = itm
                         CntInd = CntInd + 1
@@ -142,7 +140,7 @@ Public Class clsProHash
         Try
             If ProHT.Contains(ArrayKey) = True Then
                 For Each hashElem As DictionaryEntry In ProHT
-                    If hashElem.Key.ToString = ArrayKey.ToString Then   ' 15 Sep 10 for HA or HB
+                    If hashElem.Key.ToString = ArrayKey Then   ' 15 Sep 10 for HA or HB
                         Dim ConfArr() As String = hashElem.Value.ToString.Split(CChar("*"))
                         Return CInt(ConfArr(4))
                     End If
@@ -182,7 +180,7 @@ Public Class clsProHash
         Try
             If ProHT.Contains(DelKey) = True Then
                 For Each hashElem As DictionaryEntry In ProHT
-                    If hashElem.Key.ToString = DelKey.ToString Then ' instead of contains used = operator 
+                    If hashElem.Key.ToString = DelKey Then ' instead of contains used = operator 
                         ProHT(DelKey) = ""
                         Exit For
                     End If
@@ -216,7 +214,7 @@ Public Class clsProHash
         Try
             If ProHT.Contains(ModifyKey) = True Then
                 For Each hashElem As DictionaryEntry In ProHT
-                    If hashElem.Key.ToString = ModifyKey.ToString Then ' instead of contains used = operator 
+                    If hashElem.Key.ToString = ModifyKey Then ' instead of contains used = operator 
                         Dim strOldFields As String() = ProHT.Item(ModifyKey).ToString.Split(CChar("*"))
                         Dim strNewFields As String() = ModifyValue.Split(CChar("*"))
                         If (strOldFields.Length > 4 And strNewFields.Length = 6) Then    ' condition for "Target" adjustment
@@ -229,7 +227,7 @@ Public Class clsProHash
                             Else
                                 TmpModifyValue = strNewFields(0) & "*" & strNewFields(1) & "*" & strNewFields(2) & "*" & strNewFields(3) & "*" & strNewFields(4) & "*" & strNewFields(5)
                             End If
-                            ProHT.Item(ModifyKey) = TmpModifyValue.ToString()
+                            ProHT.Item(ModifyKey) = TmpModifyValue
                             Exit For
                         End If
                     End If
@@ -252,7 +250,6 @@ Public Class clsProHash
     Public Function FillDataSet(ByVal strFileXml As String) As DataSet
         Dim XmlDataTable As DataTable
         Try
-            XmlDataTable = Nothing
             Dim dr As DataRow
             XmlDataTable = New DataTable("HashTable")
             XmlDataTable.Columns.Add("Key")
@@ -268,7 +265,7 @@ Public Class clsProHash
                         If TmpStr.LastIndexOf("*") > 0 Then
                             TmpStr = TmpStr.Substring(0, TmpStr.LastIndexOf("*"))
                         End If
-                        dr("Value") = TmpStr.ToString
+                        dr("Value") = TmpStr
                         XmlDataTable.Rows.Add(dr)
                     End If
                 Next

@@ -24,7 +24,7 @@ Public Class clsRevConvPdf
     Public Sub New()
         pdftron.PDFNet.Initialize("YOUR-PDFNET-LICENSE-KEY")
         '' must have this dll in Release folder
-        Dim Bool As Boolean = pdftron.PDFNet.SetResourcesPath(System.Windows.Forms.Application.StartupPath & "\pdfnet.res")
+        pdftron.PDFNet.SetResourcesPath(System.Windows.Forms.Application.StartupPath & "\pdfnet.res")
         '' Must have this file pdfnet.res in Release folder 
 
     End Sub

@@ -15,7 +15,7 @@ Public Class clsRevHash
     Public Sub SetProHashTable(ByVal Key As String, ByVal Data As String)
         Try
             If RevHT.Contains(Key) = False Then
-                RevHT.Add(Key.ToString, Data.ToString)
+                RevHT.Add(Key, Data.ToString)
             End If
         Catch ex As Exception
             ErrorLog(ex, "SetProHashTable")
@@ -29,7 +29,7 @@ Public Class clsRevHash
         Try
             If RevHT.Contains(SearchKey) = True Then
                 For Each hashElem As DictionaryEntry In RevHT
-                    If hashElem.Key.ToString = SearchKey.ToString Then
+                    If hashElem.Key.ToString = SearchKey Then
                         Return hashElem.Value.ToString
                     End If
                 Next
@@ -101,7 +101,7 @@ Public Class clsRevHash
         Try
             If RevHT.Contains(DelKey) = True Then
                 For Each hashElem As DictionaryEntry In RevHT
-                    If hashElem.Key.ToString = DelKey.ToString Then ' instead of contains used = operator 
+                    If hashElem.Key.ToString = DelKey Then ' instead of contains used = operator 
                         RevHT(DelKey) = ""
                         Exit For
                     End If
@@ -123,7 +123,7 @@ Public Class clsRevHash
         Try
             If RevHT.Contains(ModifyKey) = True Then
                 For Each hashElem As DictionaryEntry In RevHT
-                    If hashElem.Key.ToString = ModifyKey.ToString Then
+                    If hashElem.Key.ToString = ModifyKey Then
                         Dim strOldFields As String() = RevHT.Item(ModifyKey).ToString.Split(CChar("*"))
                         Dim strNewFields As String() = ModifyValue.Split(CChar("*"))
                         Dim intOldWidth As Integer = Math.Round(Double.Parse(strOldFields(2)) - Double.Parse(strOldFields(0)), 0)
@@ -139,7 +139,7 @@ Public Class clsRevHash
                         Else
                             TmpModifyValue = strNewFields(0) & "*" & strNewFields(1) & "*" & strNewFields(2) & "*" & strNewFields(3) & "*" & strNewFields(4) & "*" & strNewFields(5)
                         End If
-                        RevHT.Item(ModifyKey) = TmpModifyValue.ToString()
+                        RevHT.Item(ModifyKey) = TmpModifyValue
                         Exit For
                     End If
                 Next

@@ -56,7 +56,6 @@ Partial Public Class frmIMask_Head
             If Not AnnoteView.Image Is Nothing Then
                 ' Drags of 5 pixels or less in either direction are not registered.
                 If e.Annotation.GetType().Name = "RectangleAnnotation" And e.Annotation.Bounds.Height > 5 And e.Annotation.Bounds.Width > 5 Then
-                    Dim objNewRectangle As Atalasoft.Annotate.UI.AnnotationUI = e.Annotation
                     Dim strAnnotUserName As String = ""
                     ' Rectangles that already have a user name were loaded from the hash table and
                     ' are not registered a second time.
@@ -70,13 +69,13 @@ Partial Public Class frmIMask_Head
                         ' free of "*".
                         strKeySuffix = "*" + (AnnoteView.Images.IndexOf(AnnoteView.Images.Current) + 1).ToString + "*" + modCommon.BatchFileName(modCommon.arryAllF(modCommon.AllFIndex)).Replace("\", "*")
                         intHashCount = modCommon.objProHash.GetHashCount(strKeySuffix, False)
-                        strAnnotUserName = (intHashCount.ToString + strKeySuffix).ToString
+                        strAnnotUserName = intHashCount.ToString + strKeySuffix
                         ' Manually drawn boxes are stored as
                         ' Left*Top*Right*Bottom*90*ManuallySelected, always with a confidence of
                         ' 90.
                         strAnnotString = e.Annotation.Bounds.Left & "*" & e.Annotation.Bounds.Top & "*" & e.Annotation.Bounds.Right & "*" & e.Annotation.Bounds.Bottom & "*" & 90 & "*" & "ManuallySelected"
-                        objNewRectangle.UserName = strAnnotUserName.ToString
-                        modCommon.objProHash.SetProHashTable(strAnnotUserName.ToString, strAnnotString.ToString)
+                        e.Annotation.UserName = strAnnotUserName
+                        modCommon.objProHash.SetProHashTable(strAnnotUserName, strAnnotString)
                         Dim objText As Atalasoft.Annotate.UI.TextAnnotation
                         objText = New Atalasoft.Annotate.UI.TextAnnotation()
                         objText.Text = "90"
@@ -87,7 +86,7 @@ Partial Public Class frmIMask_Head
                         ' The label is tied to its box only through the "Confid" suffix on the
                         ' box's user name. Move, resize and delete all look the label up by that
                         ' name.
-                        objText.UserName = strAnnotUserName.ToString & "Confid"
+                        objText.UserName = strAnnotUserName & "Confid"
                         objText.Fill = New Atalasoft.Annotate.AnnotationBrush(Color.White)
                         objText.Size = New SizeF(50, 40)
                         objText.EditMode = False
@@ -106,8 +105,7 @@ Partial Public Class frmIMask_Head
                     objRectAnnote = New Atalasoft.Annotate.UI.RectangleAnnotation(New Atalasoft.Annotate.AnnotationBrush(Color.Yellow), New Atalasoft.Annotate.AnnotationPen(Color.Black))
                     objRectAnnote.Translucent = True
                     objRectAnnote.Fill.Color = Color.Khaki
-                    objNewRectangle = objRectAnnote
-                    AnnoteView.Annotations.CreateAnnotation(objNewRectangle)
+                    AnnoteView.Annotations.CreateAnnotation(objRectAnnote)
                 End If
             Else
                 ' When no image is loaded, anything drawn is discarded.
@@ -129,29 +127,26 @@ Partial Public Class frmIMask_Head
 
     Private Sub AnnoteView_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles AnnoteView.MouseDoubleClick
         If AnnoteView.Image Is Nothing Then Exit Sub
-        Dim objNewRectangle As Atalasoft.Annotate.UI.AnnotationUI = objRectAnnote
         objRectAnnote = New Atalasoft.Annotate.UI.RectangleAnnotation(New Atalasoft.Annotate.AnnotationBrush(Color.Yellow), New Atalasoft.Annotate.AnnotationPen(Color.Black))
         objRectAnnote.Translucent = True
         objRectAnnote.Fill.Color = Color.Khaki
-        objNewRectangle = objRectAnnote
-        AnnoteView.Annotations.CreateAnnotation(objNewRectangle)
+        AnnoteView.Annotations.CreateAnnotation(objRectAnnote)
     End Sub
 
     Private Sub AnnoteView_AnnotationMoved(ByVal sender As Object, ByVal e As Atalasoft.Annotate.AnnotationEventArgs) Handles AnnoteView.AnnotationMoved
         Try
             If e.Annotation.GetType().Name = "RectangleAnnotation" And e.Annotation.UserName.Length > 0 Then
                 Dim strAnnotString, strUserName As String
-                strAnnotString = ""
-                strUserName = e.Annotation.UserName.ToString
+                strUserName = e.Annotation.UserName
                 ' Any moved box, including one found by OCR, is stored again with confidence 90
                 ' and marked ManuallySelected.
                 strAnnotString = e.Annotation.Location.X.ToString + "*" + e.Annotation.Location.Y.ToString + "*" + (e.Annotation.Location.X + e.Annotation.Size.Width).ToString + "*" + (e.Annotation.Location.Y + e.Annotation.Size.Height).ToString + "*" & 90 & "*" + "ManuallySelected"
                 modCommon.AnnotationSelected = True
-                modCommon.objProHash.ModifyHash(strUserName.ToString, strAnnotString.ToString)
+                modCommon.objProHash.ModifyHash(strUserName, strAnnotString)
                 Dim objColAnnot As Atalasoft.Annotate.UI.AnnotationUICollection = AnnoteView.Annotations.CurrentLayer.Items
                 Dim objText As Atalasoft.Annotate.UI.AnnotationUI
                 For Each objText In objColAnnot
-                    If objText.UserName = strUserName.ToString & "Confid" Then
+                    If objText.UserName = strUserName & "Confid" Then
                         objText.Location = New PointF(e.Annotation.Bounds.Right - 5, e.Annotation.Bounds.Y + 48)
                     End If
                 Next
@@ -166,18 +161,17 @@ Partial Public Class frmIMask_Head
         Try
             If e.Annotation.GetType().Name = "RectangleAnnotation" And e.Annotation.UserName.Length > 0 Then
                 Dim strAnnotString, strUserName As String
-                strAnnotString = ""
-                strUserName = e.Annotation.UserName.ToString
+                strUserName = e.Annotation.UserName
 
                 strAnnotString = e.Annotation.Location.X.ToString + "*" + e.Annotation.Location.Y.ToString + "*" + (e.Annotation.Location.X + e.Annotation.Size.Width).ToString + "*" + (e.Annotation.Location.Y + e.Annotation.Size.Height).ToString + "*" & 90 & "*" + "ManuallySelected"
                 modCommon.AnnotationSelected = True
 
-                modCommon.objProHash.ModifyHash(strUserName.ToString, strAnnotString.ToString)
+                modCommon.objProHash.ModifyHash(strUserName, strAnnotString)
 
                 Dim objColAnnot As Atalasoft.Annotate.UI.AnnotationUICollection = AnnoteView.Annotations.CurrentLayer.Items
                 Dim objText As Atalasoft.Annotate.UI.AnnotationUI
                 For Each objText In objColAnnot
-                    If objText.UserName = strUserName.ToString & "Confid" Then
+                    If objText.UserName = strUserName & "Confid" Then
                         objText.Location = New PointF(e.Annotation.Bounds.Right - 5, e.Annotation.Bounds.Top + 48)
                     End If
                 Next
@@ -219,7 +213,7 @@ Partial Public Class frmIMask_Head
             Dim objText As Atalasoft.Annotate.UI.AnnotationUI
             For Each objText In AnnoteView.Annotations.CurrentLayer.Items
                 ' This uses the user name of the last box removed in the loop above.
-                If objText.UserName = strAnnotString.ToString & "Confid" Then
+                If objText.UserName = strAnnotString & "Confid" Then
                     AnnoteView.Annotations.CurrentLayer.Items.Remove(objText)
                     ' The item collection is being enumerated, so the loop must stop right after
                     ' removing from it.
@@ -243,12 +237,12 @@ Partial Public Class frmIMask_Head
             objNewRectangle = New Atalasoft.Annotate.UI.RectangleAnnotation(rect, New Atalasoft.Annotate.AnnotationBrush(Color.Yellow), New Atalasoft.Annotate.AnnotationPen(Color.Black))
             objNewRectangle.Translucent = True
             ' Scores at or below intConfidLevel are shown in pink, and higher scores in khaki.
-            If CInt(Confid.ToString()) <= intConfidLevel Then
+            If Confid <= intConfidLevel Then
                 objNewRectangle.Fill.Color = Color.LightPink
             Else
                 objNewRectangle.Fill.Color = Color.Khaki
             End If
-            objNewRectangle.UserName = AnnotUserString.ToString
+            objNewRectangle.UserName = AnnotUserString
             AnnoteView.Annotations.CurrentLayer.Items.Add(objNewRectangle)
 
             txtUI = New Atalasoft.Annotate.UI.TextAnnotation
@@ -259,7 +253,7 @@ Partial Public Class frmIMask_Head
             txtUI.Alignment = StringAlignment.Center
             txtUI.FontBrush = New Atalasoft.Annotate.AnnotationBrush(Color.Black)
             txtUI.Location = New PointF(X2 + 20, Y1 - 10)
-            txtUI.UserName = AnnotUserString.ToString + "Confid"
+            txtUI.UserName = AnnotUserString + "Confid"
             txtUI.Fill = New Atalasoft.Annotate.AnnotationBrush(Color.White)
             Dim lblPoint As New Windows.Forms.Label
             ' If Y2 is not greater than Y1, this Font constructor throws. The rectangle has
@@ -407,7 +401,7 @@ Partial Public Class frmIMask_Head
                 i.Next() ' Move to the next page
                 If bCanncelled Then Exit Sub
             End While
-            imgCol.Save(strTempFolder + "\" + Path.GetFileNameWithoutExtension(Filepath) + ".tif", objTiffEncoder, Nothing)
+            imgCol.Save(strOutputFilePath, objTiffEncoder, Nothing)
 
             objResult.Image.Dispose()
             objPageViewer.Image.Dispose()

@@ -259,7 +259,6 @@ Partial Public Class frmIMask_Head
         Try
             ' The tif is opened only to count its pages.
             AnnoteViewerBatch.Open(strProFile.Replace(IO.Path.GetExtension(strProFile), ".tif"))
-            objPro = Nothing
             objPro = New ClsCNC
             If File.Exists(strProFile.Replace(IO.Path.GetExtension(strProFile), ".pro")) Then
                 objPro.LoadPROFile(strProFile.Replace(IO.Path.GetExtension(strProFile), ".pro"), False, "OCR") ' load pro file on page 0
@@ -268,7 +267,6 @@ Partial Public Class frmIMask_Head
 
                 Dim objGetSSN As New clsStruct.RetStructF3 ' Holds IMask function "Getcurrentpagewordcoords Return values
                 intPagecount = AnnoteViewerBatch.Images.Count
-                ctr = 1
                 UpdateSSNLog(BatchFile(strProFile.Replace(IO.Path.GetExtension(strProFile), strFileType)), intPagecount, 3)
                 objMetaData = objPro.GetMetaData(2) 'To read the metadata on call function
                 objFilLHash.CNC = objPro 'Copy the object of pro file to object filhash
@@ -279,7 +277,7 @@ Partial Public Class frmIMask_Head
                 objGetSSN = objFilLHash.GetSuspectFormats(strFields, If(blnCountry, "001", "044"))
 
                 ' Pages are walked from 1 to the image count, so page numbers in keys are 1-based.
-                For ctr = ctr To intPagecount   'refer each page in pro and reads ssn masked info and save in hash table
+                For ctr = 1 To intPagecount   'refer each page in pro and reads ssn masked info and save in hash table
                     FillHashTable(objGetSSN, ctr, Path.ChangeExtension(strProFile, ".tif"))
                     'save hash table Key and objGetSSnginoformartion
 
@@ -318,7 +316,7 @@ Partial Public Class frmIMask_Head
                             ' The value is "left*top*right*bottom*confidence*word". The fields are
                             ' split on '*', so the word text must not contain '*'.
                             strHashValue = objGetSSN.Words(Ctr).Left.ToString & "*" & objGetSSN.Words(Ctr).Top.ToString & "*" & objGetSSN.Words(Ctr).Right.ToString & "*" & objGetSSN.Words(Ctr).Bottom.ToString & "*" & objGetSSN.ConfidenceLevelofSuspect(Ctr).ToString & "*" & objGetSSN.Words(Ctr).strWord.ToString
-                            objProHash.SetProHashTable(strHashKey.ToString, strHashValue.ToString)
+                            objProHash.SetProHashTable(strHashKey, strHashValue)
                             intPageWordIndex = intPageWordIndex + 1
                         End If
                     Next
@@ -366,8 +364,7 @@ Partial Public Class frmIMask_Head
 
     Public Sub GenerateXml(ByVal strXmlFile As String)
         Try
-            Dim objProHashXml As New DataSet
-            objProHashXml = objProHash.FillDataSet(BatchFile(strXmlFile))
+            Dim objProHashXml As DataSet = objProHash.FillDataSet(BatchFile(strXmlFile))
             ' Every ".tif" in the path is replaced to build the xml name.
             objProHashXml.WriteXml(strXmlFile.Replace(".tif", ".xml"))
 
@@ -404,19 +401,18 @@ Partial Public Class frmIMask_Head
 #Region "Navigation in viewer"
     Private Sub GoToNextException()
         Try
-            Dim ptrlist As System.Drawing.Point
             Dim intNewConfid As Integer
             If AnnoteView.Annotations.CurrentLayer.Items.Count > 0 Then
                 If objUISelcted Is Nothing Then
                     Select1stElement()
-                    If objUISelcted Is Nothing = False Then ' to check if still null
+                    If objUISelcted IsNot Nothing Then ' to check if still null
                         intNewConfid = objProHash.GetConfid(objUISelcted.UserName.ToString)
                         ' If the first element already meets the confidence level, selecting it
                         ' counts as this step.
                         If intConfidLevel >= intNewConfid Then Exit Sub
                     End If
                 End If
-                If objUISelcted Is Nothing = False Then
+                If objUISelcted IsNot Nothing Then
                     If objUISelcted.UserName.Length = 0 Then Exit Sub
                     Dim strHashSearch(), strKey, strNameParts() As String
                     Dim strCurrentKey, strNextKey As String
@@ -429,20 +425,20 @@ Partial Public Class frmIMask_Head
                     strNextKey = Nothing
                     For intCtr = 0 To strNameParts.Length - 1
                         If intCtr <> 0 Then
-                            strKey &= strNameParts(intCtr).ToString
+                            strKey &= strNameParts(intCtr)
                             If intCtr < strNameParts.Length - 1 Then strKey &= "*"
                         End If
                     Next
                     If strKey.IndexOf("*") <> 0 Then strKey = "*" & strKey
                     objProHash.HashArray(strKey)
                     strHashSearch = objProHash.SortedArry
-                    strCurrentKey = objUISelcted.UserName.ToString
+                    strCurrentKey = objUISelcted.UserName
 
                     ' Only the key directly after the current one is tried. If its confidence is
                     ' above intConfidLevel, strNextKey becomes empty, and that is handled like the end
                     ' of the page.
                     For intCtr = 0 To strHashSearch.Length - 1
-                        If strHashSearch(intCtr).ToString = strCurrentKey = True Then
+                        If strHashSearch(intCtr).ToString = strCurrentKey Then
                             If intCtr + 1 <= strHashSearch.Length - 1 Then
                                 strCurrentKey = strHashSearch(intCtr + 1).ToString
                                 intNewConfid = objProHash.GetConfid(strCurrentKey)
@@ -461,15 +457,14 @@ Partial Public Class frmIMask_Head
                         ' When there is no next suspect, the current one is marked reviewed
                         ' (Khaki) and the view moves to the next page. On the last page nothing
                         ' more happens.
-                        If strNextKey Is Nothing Or strNextKey = "" = True Then ' in the last element in the hash sorted array
+                        If strNextKey Is Nothing Or strNextKey = "" Then ' in the last element in the hash sorted array
                             objUISelcted.Selected = False
-                            Dim objNewSelect As New Atalasoft.Annotate.UI.RectangleAnnotation
-                            objNewSelect = objUISelcted
+                            Dim objNewSelect As Atalasoft.Annotate.UI.RectangleAnnotation = objUISelcted
                             objNewSelect.Translucent = True
                             objNewSelect.Fill.Color = Color.Khaki
-                            SetHighConfVal_New(objNewSelect.UserName.ToString)
+                            SetHighConfVal_New(objNewSelect.UserName)
                             ' Set metaproperty
-                            UpdateHashVal(objNewSelect.UserName.ToString)
+                            UpdateHashVal(objNewSelect.UserName)
                             If AnnoteView.Images.IndexOf(AnnoteView.Images.Current) < AnnoteView.Images.Count - 1 Then
                                 ' blnException is set only around this call, so that in cruise
                                 ' mode NextPage jumps to the first later page with a suspect
@@ -485,26 +480,22 @@ Partial Public Class frmIMask_Head
                             End If
 
                         Else
-                            ' This reads as (UserName = strNextKey) = True.
-                            If AnnoteView.Annotations.CurrentLayer.Items(intCtr).UserName = strNextKey.ToString = True Then 'select the next exception and color it
-                                Dim objNewSelect As New Atalasoft.Annotate.UI.RectangleAnnotation
-                                objNewSelect = objUISelcted
+                            If AnnoteView.Annotations.CurrentLayer.Items(intCtr).UserName = strNextKey Then 'select the next exception and color it
+                                Dim objNewSelect As Atalasoft.Annotate.UI.RectangleAnnotation = objUISelcted
                                 objNewSelect.Translucent = True
                                 objNewSelect.Fill.Color = Color.Khaki
-                                SetHighConfVal_New(objNewSelect.UserName.ToString)
-                                UpdateHashVal(objNewSelect.UserName.ToString)
+                                SetHighConfVal_New(objNewSelect.UserName)
+                                UpdateHashVal(objNewSelect.UserName)
                                 objUISelcted.Selected = False
                                 AnnoteView.Annotations.CurrentLayer.Items(intCtr).Selected = True
                                 objUISelcted = AnnoteView.Annotations.CurrentLayer.Items(intCtr)
-                                Dim objselect As New Atalasoft.Annotate.UI.RectangleAnnotation
-                                objselect = objUISelcted
+                                Dim objselect As Atalasoft.Annotate.UI.RectangleAnnotation = objUISelcted
                                 objselect.Translucent = True
                                 objselect.Fill.Color = Color.LightSkyBlue  'set color for selected
                                 ' Scrolling to the negated, zoomed top-left corner plus half the
                                 ' viewer size puts that corner in the middle. For example, Left
                                 ' 400, zoom 0.5 and width 800 give x = -200 + 400 = 200.
-                                ptrlist = New System.Drawing.Point(((-objUISelcted.Bounds.Left) * AnnoteView.Zoom + (AnnoteView.Width / 2)), ((-objUISelcted.Bounds.Top) * AnnoteView.Zoom + (AnnoteView.Height / 2)))
-                                AnnoteView.ScrollPosition = ptrlist
+                                AnnoteView.ScrollPosition = New System.Drawing.Point(((-objUISelcted.Bounds.Left) * AnnoteView.Zoom + (AnnoteView.Width / 2)), ((-objUISelcted.Bounds.Top) * AnnoteView.Zoom + (AnnoteView.Height / 2)))
                                 objselect = Nothing
                                 AnnoteView.Refresh()
                             End If

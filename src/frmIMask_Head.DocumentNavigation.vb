@@ -44,10 +44,9 @@ Partial Public Class frmIMask_Head
         Dim intScanIndex As Integer
         objUISelcted = Nothing
         If AllFIndex + 1 < arryAllF.Length Then
-            If AllFIndex + 1 < arryAllF.Length And arryAllF(AllFIndex + 1) <> VB.Constants.vbNullString Then
+            If arryAllF(AllFIndex + 1) <> VB.Constants.vbNullString Then
                 BurnOrShow = False
                 AnnoteView.Images.Clear()
-                intScanIndex = 0
                 intScanIndex = AllFIndex
                 ' Skips entries already marked "*" by AfterSave1. Example: entries {a, *, *, d}
                 ' starting at index 0 walk intScanIndex to 2, load d and leave AllFIndex at 3. When
@@ -57,9 +56,7 @@ Partial Public Class frmIMask_Head
                         intScanIndex = intScanIndex + 1
                     Else
                         AllFIndex = intScanIndex
-                        ' And evaluates both sides, so the bounds check alone would not guard the
-                        ' index; the loop condition already keeps AllFIndex + 1 in range.
-                        If AllFIndex + 1 < arryAllF.Length And arryAllF(AllFIndex + 1) <> VB.Constants.vbNullString Then
+                        If arryAllF(AllFIndex + 1) <> VB.Constants.vbNullString Then
                             LoadTiffNotPro(arryAllF(AllFIndex + 1), 0, "")
                             AllFIndex = AllFIndex + 1
                         End If
@@ -81,7 +78,6 @@ Partial Public Class frmIMask_Head
             If AllFIndex - 1 < arryAllF.Length And arryAllF(AllFIndex - 1) <> VB.Constants.vbNullString Then
                 BurnOrShow = False
                 AnnoteView.Images.Clear()
-                intScanIndex = 0
                 intScanIndex = AllFIndex
                 ' Walks back over "*" entries, loads the nearest earlier entry and moves AllFIndex
                 ' onto it.
@@ -227,7 +223,7 @@ Partial Public Class frmIMask_Head
             ' tsslTIFFNoD holds "current/total"; a non-numeric part makes Int32.Parse throw, and
             ' the silent catch ends the method.
             If tsslTIFFNoD.Text <> "" Then
-                Dim strTemp() As String = tsslTIFFNoD.Text.ToString.Split("/")
+                Dim strTemp() As String = tsslTIFFNoD.Text.Split("/")
                 If Int32.Parse(strTemp(0)) = 1 Then
                     Move2NextDoc()
                 Else
@@ -455,16 +451,12 @@ Partial Public Class frmIMask_Head
     ''' arryAllF.
     ''' </summary>
     Private Function GetFirstPageWithSuspect(ByVal intCurPgNo As Integer) As Integer
-        Dim blnGetFromCurrent As Boolean
         Dim intkey As Integer
         Dim intTargetPage As Integer = AnnoteView.Images.Count - 1
         Dim intHashCount As Integer
-        blnGetFromCurrent = False
         Dim strSearchKey As String
         Try
             For intkey = intCurPgNo To AnnoteView.Images.Count - 1
-
-                Dim FileNameFirst As String = Path.GetFileName(arryAllF(AllFIndex))
 
                 strSearchKey = "*" & (intkey + 1).ToString & "*" & tsslBatchNameD.Text & "*" & tsslTIFFNameD.Text
                 intHashCount = objProHash.GetHashCount(strSearchKey, False)
@@ -494,9 +486,7 @@ Partial Public Class frmIMask_Head
     ''' list as gathered so far.
     ''' </summary>
     Private Sub GetFiles(ByRef objFileList As List(Of System.IO.FileInfo), ByVal strPath As String)
-        Dim tempi As Integer
         Try
-            tempi = 0
             Dim DI As DirectoryInfo = New DirectoryInfo(strPath)
             Dim FIL As FileInfo
             For Each FIL In DI.GetFiles("*.*")

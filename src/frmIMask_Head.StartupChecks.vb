@@ -127,7 +127,6 @@ Partial Public Class frmIMask_Head
     Public Sub checkSettings()
         Dim checkRes As Boolean = False
         Dim strErrorMessage As String = ""
-        checkRes = False
         ' Only the primary screen's full bounds are compared, and only exact width and height
         ' pairs raise the note. Any size not listed raises nothing.
         If (System.Windows.Forms.Screen.PrimaryScreen.Bounds.Width = 800 And _

@@ -33,13 +33,13 @@ Partial Public Class frmIMask_Reflesh
             ' The path must have at least a folder and a file name: the second-to-last segment is
             ' shown as the batch and the last as the TIFF name. A bare file name makes the index
             ' -1, and the error is only logged.
-            Dim arryBatchTIFF() As String = strFilePath.ToString.Split("\"c, "/"c)
-            tsslBatchNameD.Text = arryBatchTIFF(arryBatchTIFF.Length - 2).ToString
+            Dim arryBatchTIFF() As String = strFilePath.Split("\"c, "/"c)
+            tsslBatchNameD.Text = arryBatchTIFF(arryBatchTIFF.Length - 2)
             ' The page counter reads the index of Images.Current, so it is 1-based, for example
             ' "2/5" for the second of five pages.
             tsslPageNoD.Text = (AnnoteView.Images.IndexOf(AnnoteView.Images.Current) + 1).ToString _
                                & "/" & AnnoteView.Images.Count.ToString
-            tsslTIFFNameD.Text = arryBatchTIFF(arryBatchTIFF.Length - 1).ToString
+            tsslTIFFNameD.Text = arryBatchTIFF(arryBatchTIFF.Length - 1)
             udfGetFileNo(arryMI)
             ' Runs last so the masks are drawn on the page set just above.
             MaskAreas(strFilePath, intCurrentPage)
@@ -80,7 +80,7 @@ Partial Public Class frmIMask_Reflesh
                 splittedArray = strOCRAreas.Split("*"c)
                 If BurnOrShow = False Then
                     If splittedArray.Length >= 5 Then
-                        ShowAnnotForHash(CInt(splittedArray(0)), CInt(splittedArray(1)), CInt(splittedArray(2)), CInt(splittedArray(3)), (intLoop.ToString() & "*" & strPageKey).ToString(), CInt(splittedArray(4)))
+                        ShowAnnotForHash(CInt(splittedArray(0)), CInt(splittedArray(1)), CInt(splittedArray(2)), CInt(splittedArray(3)), intLoop.ToString() & "*" & strPageKey, CInt(splittedArray(4)))
                     End If
                 ElseIf BurnOrShow = True Then
                     Burn2TIFF(CInt(splittedArray(0)), CInt(splittedArray(1)), CInt(splittedArray(2)), CInt(splittedArray(3)), intCurrentPage)
@@ -129,7 +129,7 @@ Partial Public Class frmIMask_Reflesh
                     BrowseWorkspace = strSelectedFile.Substring(0, strSelectedFile.LastIndexOfAny("\/".ToCharArray))
                     'Else statement is needed if whole directory is selected for redaction
                 Else
-                    BrowseWorkspace = strSelectedFile.ToString()
+                    BrowseWorkspace = strSelectedFile
                 End If
                 'the follwoign two steps could be skipped here if array value is stored in the list box
                 'Technique for getting the tiff file name so as to return back
@@ -156,10 +156,10 @@ Partial Public Class frmIMask_Reflesh
                 Next
                 ' arryTIFFName comes from BatchFlName, which returns "batch*file", so element 1 is
                 ' the file name.
-                AnnoteFileName = arryTIFFName(1).ToString
+                AnnoteFileName = arryTIFFName(1)
                 tslProgress.Value = 0
                 tslProgress.Visible = False
-                imCollTiff.Save(BrowseWorkspace & "\" & Path.GetFileNameWithoutExtension(arryTIFFName(1).ToString) & "-r.tif", tifenc, Nothing)
+                imCollTiff.Save(BrowseWorkspace & "\" & Path.GetFileNameWithoutExtension(arryTIFFName(1)) & "-r.tif", tifenc, Nothing)
                 imCollTiff.Clear()
                 imCollTiff.Dispose()
                 AnnoteView.Annotations.CurrentLayer.Items.Clear()
@@ -186,23 +186,23 @@ Partial Public Class frmIMask_Reflesh
                     lstStarCountR.Items.Add("*")
                     AnnoteView.Images.Clear()
                     'following four lines will over-write the file with the masked file
-                    File.Delete(BrowseWorkspace & "\" & arryTIFFName(1).ToString)
-                    File.Move(BrowseWorkspace & "\" & Path.GetFileNameWithoutExtension(arryTIFFName(1).ToString) & "-r.tif", _
-                              BrowseWorkspace & "\" & arryTIFFName(1).ToString)
+                    File.Delete(BrowseWorkspace & "\" & arryTIFFName(1))
+                    File.Move(BrowseWorkspace & "\" & Path.GetFileNameWithoutExtension(arryTIFFName(1)) & "-r.tif", _
+                              BrowseWorkspace & "\" & arryTIFFName(1))
                     'Following code makes the image viwecontrol visibile and also ends the code adopted for burning (combining multiple SPT to MPT) functions.
                     AnnoteView.Visible = True
                     AnnoteFileName = Nothing
                     btnTIFF.Visible = False
                     EnableVerifyControls()
-                    MessageBox.Show("File " & arryTIFFName(1).ToString & " has been saved with data redaction", ProductTitle, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    MessageBox.Show("File " & arryTIFFName(1) & " has been saved with data redaction", ProductTitle, MessageBoxButtons.OK, MessageBoxIcon.Information)
 
                     BurnOrShow = False
                     ' tsslTIFFNoD reads "current/remaining". On the last remaining document the
                     ' view moves back if any unfinished ones remain, otherwise the status bar is
                     ' reset. Elsewhere it moves forward.
                     If tsslTIFFNoD.Text <> "" Then
-                        Dim arrNoIntegers() As String = tsslTIFFNoD.Text.ToString.Split("/"c)
-                        If arrNoIntegers(0).ToString = arrNoIntegers(1).ToString Then
+                        Dim arrNoIntegers() As String = tsslTIFFNoD.Text.Split("/"c)
+                        If arrNoIntegers(0) = arrNoIntegers(1) Then
                             If arryMDir.Length <> udfGethtStarCountR() Then
                                 Move2PrevDoc()
                             Else
@@ -328,10 +328,9 @@ Partial Public Class frmIMask_Reflesh
     ''' and just the counter is refreshed.
     ''' </summary>
     Private Sub Move2NextDoc()
-        If arryMI + 1 < arryMDir.Length AndAlso (arryMI + 1 < arryMDir.Length And arryMDir(arryMI + 1) <> Nothing) Then
+        If arryMI + 1 < arryMDir.Length AndAlso arryMDir(arryMI + 1) <> Nothing Then
             BurnOrShow = False
-            Dim intScanIndex As Integer = 0
-            intScanIndex = arryMI
+            Dim intScanIndex As Integer = arryMI
             Do While (intScanIndex + 1 < arryMDir.Length)
                 If arryMDir(intScanIndex + 1) = "*" Then
                     intScanIndex = intScanIndex + 1
@@ -359,8 +358,7 @@ Partial Public Class frmIMask_Reflesh
     Private Sub Move2PrevDoc()
         If arryMI > 0 AndAlso (arryMI - 1 < arryMDir.Length And arryMDir(arryMI - 1) <> Nothing) Then
             BurnOrShow = False
-            Dim intScanIndex As Integer = 0
-            intScanIndex = arryMI
+            Dim intScanIndex As Integer = arryMI
             Do While (intScanIndex > 0)
                 If arryMDir(intScanIndex - 1) = "*" Then
                     intScanIndex = intScanIndex - 1
@@ -387,7 +385,7 @@ Partial Public Class frmIMask_Reflesh
         Try
 
             If FlFilePath <> "" And FlFilePath <> Nothing And FlFilePath <> "*" Then
-                Dim arryNm() As String = FlFilePath.ToString.Split("\"c, "/"c)
+                Dim arryNm() As String = FlFilePath.Split("\"c, "/"c)
                 strBatchFlNm = arryNm(arryNm.Length - 2) & "*" & arryNm(arryNm.Length - 1)
             End If
         Catch ex As Exception
@@ -408,7 +406,6 @@ Partial Public Class frmIMask_Reflesh
             ' area.
             If e.Annotation.GetType().Name = "RectangleAnnotation" And e.Annotation.Bounds.Height > 5 And e.Annotation.Bounds.Width > 5 Then
                 Dim objAnntion As AnnotationUI = e.Annotation
-                Dim strConfdNo As String = ""
                 ' Rectangles loaded from the hash already carry their key in UserName, so only
                 ' freshly drawn ones are stored here.
                 If e.Annotation.GetType().Name = "RectangleAnnotation" And e.Annotation.UserName = "" Then
@@ -420,12 +417,12 @@ Partial Public Class frmIMask_Reflesh
                     ' The current entry count becomes the new ordinal. With three areas on page 1
                     ' the key is "3*1*Batch01*doc.tif", matching what MaskAreas reads back.
                     intAreaCount = objRevHash.GetHashCount(strPageKey, False)
-                    strAreaKey = (intAreaCount & "*" & strPageKey).ToString()
+                    strAreaKey = intAreaCount & "*" & strPageKey
                     Dim strJoinCoodies As String = e.Annotation.Bounds.Left & "*" & e.Annotation.Bounds.Top & "*" & e.Annotation.Bounds.Right & "*" & e.Annotation.Bounds.Bottom & "*" & 90 & "*" & "ManuallySelected"
-                    objRectAnnotation.UserName = strAreaKey.ToString
+                    objRectAnnotation.UserName = strAreaKey
                     objRectAnnotation.Translucent = True
                     objRectAnnotation.Fill.Color = Color.Khaki
-                    objRevHash.SetProHashTable(strAreaKey.ToString, strJoinCoodies.ToString)
+                    objRevHash.SetProHashTable(strAreaKey, strJoinCoodies)
                 End If
                 If AnnoteView.Annotations.CurrentLayer.Items.Count > 2 Then
                     btnNextAnnot.Visible = True
@@ -437,8 +434,7 @@ Partial Public Class frmIMask_Reflesh
                 objRectAnnote = New RectangleAnnotation(New AnnotationBrush(Color.Yellow), New AnnotationPen(Color.Black))
                 objRectAnnote.Translucent = True
                 objRectAnnote.Fill.Color = Color.Khaki
-                objAnntion = objRectAnnote
-                AnnoteView.Annotations.CreateAnnotation(objAnntion)
+                AnnoteView.Annotations.CreateAnnotation(objRectAnnote)
             End If
         Catch ex As Exception
             ErrorLog(ex, "IMask_Reflesh_AnnotationCreated")
@@ -491,7 +487,7 @@ Partial Public Class frmIMask_Reflesh
             Dim objRectAnnotation As New RectangleAnnotation(rectaglAnnot, New AnnotationBrush(Color.Khaki), New AnnotationPen(Color.Black))
             objRectAnnotation.Translucent = True
             objRectAnnotation.Fill.Color = Color.Khaki
-            objRectAnnotation.UserName = AnnotUserString.ToString
+            objRectAnnotation.UserName = AnnotUserString
             AnnoteView.Annotations.CurrentLayer.Items.Add(objRectAnnotation)
         Catch ex As Exception
             ErrorLog(ex, "IMask_Reflesh_ShowAnnotForHash")
@@ -522,11 +518,10 @@ Partial Public Class frmIMask_Reflesh
             ' A moved or resized rectangle overwrites its entry under the same key, and its confidence is
             ' reset to 90 with source "ManuallySelected".
             If e.Annotation.GetType().Name = "RectangleAnnotation" And e.Annotation.UserName.Length > 0 Then
-                Dim strData As String = ""
-                Dim strAnnotUser As String = e.Annotation.UserName.ToString
+                Dim strAnnotUser As String = e.Annotation.UserName
                 Dim strCoordies As String = e.Annotation.Bounds.Left & "*" & e.Annotation.Bounds.Top & "*" & e.Annotation.Bounds.Right & "*" _
                                       & e.Annotation.Bounds.Bottom & "*" & 90 & "*" & "ManuallySelected"
-                objRevHash.ModifyHash(strAnnotUser.ToString, strCoordies.ToString)
+                objRevHash.ModifyHash(strAnnotUser, strCoordies)
             End If
             AnnoteView.Refresh()
 
@@ -539,12 +534,10 @@ Partial Public Class frmIMask_Reflesh
 
     Private Sub AnnoteView_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles AnnoteView.MouseDoubleClick
         If AnnoteView.Image Is Nothing Then Exit Sub
-        Dim objAnntion As AnnotationUI = objRectAnnote
         objRectAnnote = New RectangleAnnotation(New AnnotationBrush(Color.Yellow), New AnnotationPen(Color.Black))
         objRectAnnote.Translucent = True
         objRectAnnote.Fill.Color = Color.Khaki
-        objAnntion = objRectAnnote
-        AnnoteView.Annotations.CreateAnnotation(objAnntion)
+        AnnoteView.Annotations.CreateAnnotation(objRectAnnote)
     End Sub
 
     Private Sub pcExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pcExit.Click

@@ -72,13 +72,10 @@ Partial Public Class frmIMask_Reflesh
 
     Private Sub pcSelect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pcSelect.Click
         If AnnoteView.Image Is Nothing Then Exit Sub
-        Dim objTemp As AnnotationUI
-        objTemp = objRectAnnote
         objRectAnnote = New RectangleAnnotation(New AnnotationBrush(Color.Yellow), New AnnotationPen(Color.Black))
         objRectAnnote.Translucent = True
         objRectAnnote.Fill.Color = Color.Khaki
-        objTemp = objRectAnnote
-        AnnoteView.Annotations.CreateAnnotation(objTemp)
+        AnnoteView.Annotations.CreateAnnotation(objRectAnnote)
     End Sub
 
     Private Sub pcUNmask_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pcUNmask.Click
@@ -191,10 +188,10 @@ Partial Public Class frmIMask_Reflesh
                 strFolder = strSelectedFile.Substring(0, strSelectedFile.LastIndexOfAny("\/".ToCharArray))
 
             Else
-                strFolder = strSelectedFile.ToString
+                strFolder = strSelectedFile
             End If
 
-            objConvPdf.TIFF2PDF2(strFolder & "\" & IO.Path.GetFileNameWithoutExtension(arryTIFFName(1).ToString) _
+            objConvPdf.TIFF2PDF2(strFolder & "\" & IO.Path.GetFileNameWithoutExtension(arryTIFFName(1)) _
                                 & "-r.tif", PageCount)
 
             objRevHash.RemoveFromHash(BatchFlName(arryMDir(arryMI)))
@@ -210,28 +207,28 @@ Partial Public Class frmIMask_Reflesh
             AnnoteView.Images.Clear()
 
             ''deleting converted.tif and existing pdf
-            IO.File.Delete(strFolder & "\" & arryTIFFName(1).ToString)
-            IO.File.Delete(strFolder & "\" & IO.Path.GetFileNameWithoutExtension(arryTIFFName(1).ToString) & ".pdf")
+            IO.File.Delete(strFolder & "\" & arryTIFFName(1))
+            IO.File.Delete(strFolder & "\" & IO.Path.GetFileNameWithoutExtension(arryTIFFName(1)) & ".pdf")
 
             'moving -r.tif to .tif
-            IO.File.Move(strFolder & "\" & IO.Path.GetFileNameWithoutExtension(arryTIFFName(1).ToString) _
-                         & "-r.tif", strFolder & "\" & arryTIFFName(1).ToString)
+            IO.File.Move(strFolder & "\" & IO.Path.GetFileNameWithoutExtension(arryTIFFName(1)) _
+                         & "-r.tif", strFolder & "\" & arryTIFFName(1))
             'moving -r.pdf to .pdf
-            IO.File.Move(strFolder & "\" & IO.Path.GetFileNameWithoutExtension(arryTIFFName(1).ToString) _
-                         & "-r.pdf", strFolder & "\" & IO.Path.GetFileNameWithoutExtension(arryTIFFName(1).ToString) & ".pdf")
+            IO.File.Move(strFolder & "\" & IO.Path.GetFileNameWithoutExtension(arryTIFFName(1)) _
+                         & "-r.pdf", strFolder & "\" & IO.Path.GetFileNameWithoutExtension(arryTIFFName(1)) & ".pdf")
 
             ' CreateBookMark reads the bookmarks and keywords from the source PDF and writes them
             ' into the new one. For "doc.masked.tif" or "doc.masked.tiff" it reads "doc.pdf" and
             ' writes into "doc.masked.pdf", the file just moved into place.
-            CreateBookMark(strFolder & "\" & IO.Path.ChangeExtension(arryTIFFName(1).ToString, ".pdf").Replace(".masked.pdf", ".pdf") _
-                           , strFolder & "\" & IO.Path.ChangeExtension(arryTIFFName(1).ToString, ".pdf"))
+            CreateBookMark(strFolder & "\" & IO.Path.ChangeExtension(arryTIFFName(1), ".pdf").Replace(".masked.pdf", ".pdf") _
+                           , strFolder & "\" & IO.Path.ChangeExtension(arryTIFFName(1), ".pdf"))
 
             AnnoteView.Visible = True
             btnTIFF2PDF.Visible = False
             blnBurnTiffPDF = False
             EnableVerifyControls()
 
-            MsgBox("File " & IO.Path.ChangeExtension(arryTIFFName(1).ToString, ".pdf") & " has been Saved with Data redaction")
+            MsgBox("File " & IO.Path.ChangeExtension(arryTIFFName(1), ".pdf") & " has been Saved with Data redaction")
 
             BurnOrShow = False
 
@@ -239,8 +236,8 @@ Partial Public Class frmIMask_Reflesh
                 ' The status text has the form "current/total". For "3/3" the saved document was
                 ' the last one, so the viewer steps back unless every document is starred. In that
                 ' case the status bar and star list are reset.
-                Dim arrNoIntegers() As String = Split(tsslTIFFNoD.Text.ToString, "/")
-                If arrNoIntegers(0).ToString = arrNoIntegers(1).ToString Then
+                Dim arrNoIntegers() As String = Split(tsslTIFFNoD.Text, "/")
+                If arrNoIntegers(0) = arrNoIntegers(1) Then
 
                     If arryMDir.Length <> udfGethtStarCountR() Then
 
@@ -333,7 +330,7 @@ Partial Public Class frmIMask_Reflesh
 
             End If
 
-            strSelectedFile = OpenFileD.FileName.ToString
+            strSelectedFile = OpenFileD.FileName
             ' The extension is checked again here, whatever the dialog filter allowed.
             If (Path.GetExtension(strSelectedFile).ToLower <> ".tif") And _
                 (Path.GetExtension(strSelectedFile).ToLower <> ".tiff") Then
@@ -369,7 +366,7 @@ Partial Public Class frmIMask_Reflesh
             End If
 
 
-            If strSelectedFile.ToString <> Nothing Then
+            If strSelectedFile <> Nothing Then
                 If arryMDir.Length <= 0 Then
                     MessageBox.Show("Please select the tif File.", ProductTitle, _
                                     MessageBoxButtons.OK, MessageBoxIcon.Information)

@@ -107,10 +107,10 @@ Module modCommon
         Try
             ' Empty, Nothing or "*" falls through and returns Nothing.
             If Not FullFilePath = "" And Not FullFilePath = Nothing And Not FullFilePath = "*" Then
-                strBatch = FullFilePath.ToString.Split("\"c, "/"c)
+                strBatch = FullFilePath.Split("\"c, "/"c)
                 ' With no separator, Length - 2 is -1 and this throws. The error is logged and
                 ' Nothing is returned.
-                If strBatch(strBatch.Length - 2).ToString.ToLower = "temp" Then
+                If strBatch(strBatch.Length - 2).ToLower = "temp" Then
                     'return string concatenated with batch and file name
                     Return strBatch(strBatch.Length - 3) & "*" & strBatch(strBatch.Length - 1)
                 Else
@@ -133,7 +133,7 @@ Module modCommon
                 ' logged and Nothing is returned.
                 ShortFilePath = ShortFilePath.Substring(0, ShortFilePath.LastIndexOfAny("\/".ToCharArray))
                 strBatch = ShortFilePath.Split("\"c, "/"c)
-                Return strBatch(strBatch.Length - 1).ToString
+                Return strBatch(strBatch.Length - 1)
             End If
         Catch ex As Exception
             ErrorLog(ex)
@@ -148,8 +148,8 @@ Module modCommon
         Try
             If Not ShortFilePath = Nothing And Not ShortFilePath = "" Then
                 strBatch = ShortFilePath.Split("\"c, "/"c)
-                Return strBatch(strBatch.Length - 3).ToString & _
-                "*" & strBatch(strBatch.Length - 1).ToString
+                Return strBatch(strBatch.Length - 3) & _
+                "*" & strBatch(strBatch.Length - 1)
             End If
         Catch ex As Exception
             ErrorLog(ex)
@@ -164,8 +164,8 @@ Module modCommon
         Try
             If Not ShortFilePath = Nothing And Not ShortFilePath = "" Then
                 strBatch = ShortFilePath.Split("\"c, "/"c)
-                Return strBatch(strBatch.Length - 2).ToString & _
-                "*" & strBatch(strBatch.Length - 1).ToString
+                Return strBatch(strBatch.Length - 2) & _
+                "*" & strBatch(strBatch.Length - 1)
             End If
         Catch ex As Exception
             ErrorLog(ex)
@@ -221,7 +221,7 @@ Module modCommon
         Dim strBatch() As String
         Try
             If Not FullFilePath = "" And Not FullFilePath = Nothing And Not FullFilePath = "*" Then
-                strBatch = FullFilePath.ToString.Split("\"c, "/"c)
+                strBatch = FullFilePath.Split("\"c, "/"c)
                 Return strBatch(strBatch.Length - 2) & "*" & strBatch(strBatch.Length - 1)
             End If
         Catch ex As Exception
@@ -239,7 +239,7 @@ Module modCommon
             Try
                 ' "/" is replaced because it cannot appear in a file name. The exact name follows
                 ' the culture's short date format.
-                objTxtWriter = File.AppendText(My.Application.Info.DirectoryPath & "\ErrorLog" & DateTime.Now.ToShortDateString.Replace("/", ".").ToString & ".txt")
+                objTxtWriter = File.AppendText(My.Application.Info.DirectoryPath & "\ErrorLog" & DateTime.Now.ToShortDateString.Replace("/", ".") & ".txt")
                 If FunctionName <> "" Then
                     objTxtWriter.WriteLine()
                     objTxtWriter.Write(Now & " : " & FunctionName)
@@ -272,7 +272,7 @@ Module modCommon
     Public Sub ErrorLog(ByVal msg As String)
         Try
             Try
-                objTxtWriter = File.AppendText(My.Application.Info.DirectoryPath & "\ErrorLog" & DateTime.Now.ToShortDateString.Replace("/", ".").ToString & ".txt")
+                objTxtWriter = File.AppendText(My.Application.Info.DirectoryPath & "\ErrorLog" & DateTime.Now.ToShortDateString.Replace("/", ".") & ".txt")
                 objTxtWriter.WriteLine()
                 objTxtWriter.Write(Now & " : Error ::   : " & msg)
                 objTxtWriter.WriteLine()

@@ -43,7 +43,7 @@ Module modSSNLog
             Try
                 ' One log per day. An existing file for the same day is deleted, so each run
                 ' starts a fresh log.
-                strSSNLog = My.Application.Info.DirectoryPath & "\SSNLog " & DateTime.Now.ToShortDateString.Replace("/", ".").ToString & ".txt"
+                strSSNLog = My.Application.Info.DirectoryPath & "\SSNLog " & DateTime.Now.ToShortDateString.Replace("/", ".") & ".txt"
                 If File.Exists(strSSNLog) Then
                     File.Delete(strSSNLog)
                 End If
@@ -78,8 +78,8 @@ Module modSSNLog
             strReadLine = ""
             arlValue = New ArrayList
             strBatch = BatchFile.Split("*")
-            strSearchString = strBatch(0).ToString.PadRight(20, " ").Substring(0, 20) & _
-            strBatch(1).ToString.PadRight(20, " ").Substring(0, 20)
+            strSearchString = strBatch(0).PadRight(20, " ").Substring(0, 20) & _
+            strBatch(1).PadRight(20, " ").Substring(0, 20)
             Try
                 Do While objTxtRe.Peek <> -1
                     strReadLine = objTxtRe.ReadLine()
@@ -91,7 +91,7 @@ Module modSSNLog
                                 arlValue.Add( _
                                 strReadLine.Substring(0, 20) & _
                     strReadLine.Substring(20, 20) & _
-                    LogText.ToString.PadRight(20, " ") & _
+                    LogText.PadRight(20, " ") & _
                     strReadLine.Substring(60, 20) & _
                     strReadLine.Substring(80, 20) & _
                     strReadLine.Substring(100, 20) & _
@@ -101,7 +101,7 @@ Module modSSNLog
                              strReadLine.Substring(0, 20) & _
                  strReadLine.Substring(20, 20) & _
                  strReadLine.Substring(40, 20) & _
-                 LogText.ToString.PadRight(20, " ") & _
+                 LogText.PadRight(20, " ") & _
                  strReadLine.Substring(80, 20) & _
                  strReadLine.Substring(100, 20) & _
                  strReadLine.Substring(120, 20))
@@ -111,7 +111,7 @@ Module modSSNLog
            strReadLine.Substring(20, 20) & _
            strReadLine.Substring(40, 20) & _
            strReadLine.Substring(60, 20) & _
-           LogText.ToString.PadRight(20, " ") & _
+           LogText.PadRight(20, " ") & _
            strReadLine.Substring(100, 20) & _
            strReadLine.Substring(120, 20))
                             Case 6
@@ -121,7 +121,7 @@ Module modSSNLog
            strReadLine.Substring(40, 20) & _
            strReadLine.Substring(60, 20) & _
            strReadLine.Substring(80, 20) & _
-           LogText.ToString.PadRight(20, " ") & _
+           LogText.PadRight(20, " ") & _
            strReadLine.Substring(120, 20))
                             Case 7
                                 arlValue.Add( _
@@ -131,7 +131,7 @@ Module modSSNLog
            strReadLine.Substring(60, 20) & _
            strReadLine.Substring(80, 20) & _
            strReadLine.Substring(100, 20) & _
-           LogText.ToString.PadRight(20, " "))
+           LogText.PadRight(20, " "))
                         End Select
                     Else
                         arlValue.Add(strReadLine)
