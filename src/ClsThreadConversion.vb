@@ -621,7 +621,6 @@ Public Class clsThreadConversion
                     objAnView = Nothing
                 End If
             Catch ex As Exception
-                objAnView.Dispose()
                 modCommon.ErrorLog(ex, "LoadBatchPro")
             Finally
                 If objAnView IsNot Nothing Then objAnView.Dispose()

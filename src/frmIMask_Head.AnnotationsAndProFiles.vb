@@ -210,16 +210,6 @@ Partial Public Class frmIMask_Head
                 Dim objLabel As Atalasoft.Annotate.UI.AnnotationUI = AnnoteView.Annotations.CurrentLayer.Items.Cast(Of Atalasoft.Annotate.UI.AnnotationUI).FirstOrDefault(Function(a) a.UserName = strAnnotString & "Confid")
                 If objLabel IsNot Nothing Then AnnoteView.Annotations.CurrentLayer.Items.Remove(objLabel)
             Next
-            Dim objText As Atalasoft.Annotate.UI.AnnotationUI
-            For Each objText In AnnoteView.Annotations.CurrentLayer.Items
-                ' This uses the user name of the last box removed in the loop above.
-                If objText.UserName = strAnnotString & "Confid" Then
-                    AnnoteView.Annotations.CurrentLayer.Items.Remove(objText)
-                    ' The item collection is being enumerated, so the loop must stop right after
-                    ' removing from it.
-                    Exit For
-                End If
-            Next
             objUISelcted = Nothing
         Catch Ex As Exception
             ErrorLog(Ex, "")
