@@ -32,8 +32,7 @@ Public Class VerificationTests
         Next
         objProHash.ProHashClear()
         File.WriteAllText(AppFile("Path.ini"), strRoot)
-        frm = New frmIMask_Head
-        frm.Show()
+        frm = NewMainWindow()
         Click(Field(frm, "pcPending"))
         view = frm.AnnoteView
         If frm.tsslTIFFNameD.Text <> "a.tif" Then Click(Field(frm, "pcNextDoc"))
